@@ -1,0 +1,301 @@
+Option Strict On
+Option Explicit On 
+
+Imports DigiStore.DataSets
+Imports DigiStore.Imaging.FileTypeFunctions
+Imports DigiStore.Resources.BaseFormResources
+Imports DigiStore.Resources.FrmDocumentResources
+Imports DigiStore.Resources.FrmLoginResources
+
+Partial Friend Class FrmArchiveCo
+    Inherits System.Windows.Forms.Form
+
+
+    ''' <summary>
+    ''' Generates search criteria by field
+    ''' </summary>
+    ''' <param name="vstrFirstSearchCriteria">First search criteria</param>
+    ''' <param name="vstrSecondSearchCriteria">Second search criteria</param>
+    Private Sub GenerateSearchCriteriaByField(ByRef vstrFirstSearchCriteria As String, ByRef vstrSecondSearchCriteria As String)
+        Dim dsDocument As ClsDocumentDs
+        Dim strFirstCriteria As String
+        Dim strSecondCriteria As String
+        Dim strOr As String
+        Dim strAnd As String
+        Dim i As Integer
+        Dim strDocumentList As String
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            dsDocument = New ClsDocumentDs
+            strOr = " OR "
+            strAnd = " AND "
+
+            If cboOwnerName.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colOWNER_NAME) & " = '" & Replace(cboOwnerName.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colOWNER_NAME) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''") & "%' "
+                If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then cboOwnerName.Items.Add(cboOwnerName.Text)
+            End If
+
+            If cboIndex1.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_1) & " = '" & Replace(cboIndex1.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''") & "%' "
+                If cboIndex1.FindString(cboIndex1.Text) = -1 Then cboIndex1.Items.Add(cboIndex1.Text)
+            End If
+
+            If cboIndex2.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_2) & " = '" & Replace(cboIndex2.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''") & "%' "
+                If cboIndex2.FindString(cboIndex2.Text) = -1 Then cboIndex2.Items.Add(cboIndex2.Text)
+            End If
+
+            If cboIndex3.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_3) & " = '" & Replace(cboIndex3.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''") & "%' "
+                If cboIndex3.FindString(cboIndex3.Text) = -1 Then cboIndex3.Items.Add(cboIndex3.Text)
+            End If
+
+            If cboDocumentName.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_NAME) & " = '" & Replace(cboDocumentName.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_NAME) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''") & "%' "
+                If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then cboDocumentName.Items.Add(cboDocumentName.Text)
+            End If
+
+            If cboDocumentDateFrom.Text <> String.Empty Or cboDocumentDateTo.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                If cboDocumentDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59' "
+                    End Select
+                    strSecondCriteria = strFirstCriteria
+                Else
+                    If cboDocumentDateFrom.Text = String.Empty Then
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    Else
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    End If
+                End If
+            End If
+
+            If cboUserDefined1.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_1) & " = '" & Replace(cboUserDefined1.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_1) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''") & "%' "
+                If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then cboUserDefined1.Items.Add(cboUserDefined1.Text)
+            End If
+
+            If cboUserDefined2.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_2) & " = '" & Replace(cboUserDefined2.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_2) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''") & "%' "
+                If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then cboUserDefined2.Items.Add(cboUserDefined2.Text)
+            End If
+
+            If cboUserDefined3.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_3) & " = '" & Replace(cboUserDefined3.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_3) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''") & "%' "
+                If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then cboUserDefined3.Items.Add(cboUserDefined3.Text)
+            End If
+
+            If cboUserDefined4.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_4) & " = '" & Replace(cboUserDefined4.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_4) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''") & "%' "
+                If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then cboUserDefined4.Items.Add(cboUserDefined4.Text)
+            End If
+
+            If cboUserDefined5.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_5) & " = '" & Replace(cboUserDefined5.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_5) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''") & "%' "
+                If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then cboUserDefined5.Items.Add(cboUserDefined5.Text)
+            End If
+
+            If cboUserDefined6.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_6) & " = '" & Replace(cboUserDefined6.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_6) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''") & "%' "
+                If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then cboUserDefined6.Items.Add(cboUserDefined6.Text)
+            End If
+
+            If cboUserDefined7.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_7) & " = '" & Replace(cboUserDefined7.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_7) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''") & "%' "
+                If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then cboUserDefined7.Items.Add(cboUserDefined7.Text)
+            End If
+
+            If cboUserDefined8.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_8) & " = '" & Replace(cboUserDefined8.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_8) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''") & "%' "
+                If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then cboUserDefined8.Items.Add(cboUserDefined8.Text)
+            End If
+
+            If cboUserDefined9.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_9) & " = '" & Replace(cboUserDefined9.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_9) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''") & "%' "
+                If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then cboUserDefined9.Items.Add(cboUserDefined9.Text)
+            End If
+
+            If cboUserDefined10.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_10) & " = '" & Replace(cboUserDefined10.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_10) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''") & "%' "
+                If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then cboUserDefined10.Items.Add(cboUserDefined10.Text)
+            End If
+
+            If cboCreatedDateFrom.Text <> String.Empty Or cboCreatedDateTo.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                If cboCreatedDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59' "
+                    End Select
+                    strSecondCriteria = strFirstCriteria
+                Else
+                    If cboCreatedDateFrom.Text = String.Empty Then
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    Else
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    End If
+                End If
+            End If
+
+            If cboLastModifiedDateFrom.Text <> String.Empty Or cboLastModifiedDateTo.Text <> String.Empty Then
+                If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
+                If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+
+                If cboLastModifiedDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59' "
+                    End Select
+                    strSecondCriteria = strFirstCriteria
+                Else
+                    If cboLastModifiedDateFrom.Text = String.Empty Then
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    Else
+                        Select Case mdsDigiUser.DataSource
+                            Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                        End Select
+                        strSecondCriteria = strFirstCriteria
+                    End If
+                End If
+            End If
+
+            If chkSearchWithin.Checked = True Then
+                If lstvwDocument.Items.Count > 0 Then
+                    For i = 0 To lstvwDocument.Items.Count - 1
+                        strDocumentList &= lstvwDocument.Items(i).SubItems(1).Text
+                        If i <> lstvwDocument.Items.Count - 1 Then strDocumentList &= ", "
+                    Next i
+
+                    If strFirstCriteria <> String.Empty Then
+                        strFirstCriteria = "(" & strFirstCriteria
+                        strFirstCriteria &= ") "
+                        strFirstCriteria &= strAnd
+                    End If
+
+                    If strSecondCriteria <> String.Empty Then
+                        strSecondCriteria = "(" & strSecondCriteria
+                        strSecondCriteria &= ") "
+                        strSecondCriteria &= strAnd
+                    End If
+
+                    strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOCUMENT_ID) & " IN (" & strDocumentList & ") "
+                    strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOCUMENT_ID) & " IN (" & strDocumentList & ") "
+                End If
+            End If
+
+            vstrFirstSearchCriteria = strFirstCriteria
+            vstrSecondSearchCriteria = strSecondCriteria
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class FrmArchiveCo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cboUserDefined10 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined10 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined9 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined9 As System.Windows.Forms.Label
+    Friend WithEvents pnSearchByFieldButton As System.Windows.Forms.Panel
+    Friend WithEvents cboUserDefined8 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined8 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined7 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboDocumentDateTo As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined7 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined1 As System.Windows.Forms.Label
+    Friend WithEvents btnGetDocumentDateTo As System.Windows.Forms.Button
+    Friend WithEvents cboUserDefined6 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined6 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined5 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined5 As System.Windows.Forms.Label
+    Friend WithEvents cboDocumentDateFrom As System.Windows.Forms.ComboBox
+    Friend WithEvents cboUserDefined4 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined4 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined3 As System.Windows.Forms.ComboBox
+    Friend WithEvents btnGetDocumentDateFrom As System.Windows.Forms.Button
+    Friend WithEvents lblUserDefined3 As System.Windows.Forms.Label
+    Friend WithEvents cboUserDefined2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblUserDefined2 As System.Windows.Forms.Label
+    Friend WithEvents lblIndex1 As System.Windows.Forms.Label
+    Friend WithEvents cboDocumentName As System.Windows.Forms.ComboBox
+    Friend WithEvents cboIndex3 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboIndex2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboIndex1 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblIndex2 As System.Windows.Forms.Label
+    Friend WithEvents cboOwnerName As System.Windows.Forms.ComboBox
+    Friend WithEvents btnSearchByField As System.Windows.Forms.Button
+    Friend WithEvents btnClearField As System.Windows.Forms.Button
+    Friend WithEvents lblIndex3 As System.Windows.Forms.Label
+    Friend WithEvents btnSerachByKeyword As System.Windows.Forms.Button
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents btnClearKeyword As System.Windows.Forms.Button
+    Friend WithEvents PanelRightButton As System.Windows.Forms.Panel
+    Friend WithEvents cboKeyword As System.Windows.Forms.ComboBox
+    Friend WithEvents gbSearchByField As System.Windows.Forms.GroupBox
+    Friend WithEvents gbSearchByKeyword As System.Windows.Forms.GroupBox
+    Friend WithEvents lstvwDocument As System.Windows.Forms.ListView
+    Friend WithEvents PanelRight As System.Windows.Forms.Panel
+    Friend WithEvents gbButton As System.Windows.Forms.GroupBox
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents lstvwDocumentArchive As System.Windows.Forms.ListView
+    Friend WithEvents PanelLeftButton As System.Windows.Forms.Panel
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmConfigurationClientCo
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,487 @@
+Imports Microsoft.VisualBasic
+Imports QuickThumbNail
+Imports System.Drawing.Color
+Imports System.Drawing
+Imports DigiStore.DataSets
+Imports DigiStore.Application
+
+Partial Friend Class FrmMainSummaryCo
+    Inherits System.Windows.Forms.Form
+
+#Region "Searching Folders and Documents"
+
+    Private Sub GenerateSearchCriteriaByField(ByRef vstrFirstSearchCriteria As String, ByRef vstrSecondSearchCriteria As String)
+        Dim mblnFirst As Boolean = True
+        Dim mdsDocument As ClsDocumentDs
+
+        Dim mstrFirstSearchCriteria As String
+        Dim mstrSecondSearchCriteria As String
+
+        Dim mstrOR, mstrAND As String
+
+        Dim mintDocument As Integer
+        Dim mstrDocumentID As String
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            mdsDocument = New ClsDocumentDs
+
+            'set AND/OR operator
+            mstrOR = " OR "
+            mstrAND = " AND "
+
+            'Owner Name
+            If cboOwnerName.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & _
+                    Replace(Me.cboOwnerName.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & _
+                    Replace(Me.cboOwnerName.Text, "'", "''") & "%' "
+                'history lists for Owner Name
+                If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then
+                    cboOwnerName.Items.Add(cboOwnerName.Text)
+                End If
+            End If
+
+            'Index 1
+            If cboIndex1.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1) & " = '" & _
+                    Replace(Me.cboIndex1.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1) & " LIKE '%" & _
+                    Replace(Me.cboIndex1.Text, "'", "''") & "%' "
+                'history lists for Index 1
+                If cboIndex1.FindString(cboIndex1.Text) = -1 Then
+                    cboIndex1.Items.Add(cboIndex1.Text)
+                End If
+            End If
+
+            'Index 2
+            If cboIndex2.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2) & " = '" & _
+                    Replace(Me.cboIndex2.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2) & " LIKE '%" & _
+                    Replace(Me.cboIndex2.Text, "'", "''") & "%' "
+                'history lists for Index 2
+                If cboIndex2.FindString(cboIndex2.Text) = -1 Then
+                    cboIndex2.Items.Add(cboIndex2.Text)
+                End If
+            End If
+
+            'Index 3
+            If cboIndex3.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3) & " = '" & _
+                    Replace(Me.cboIndex3.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3) & " LIKE '%" & _
+                    Replace(Me.cboIndex3.Text, "'", "''") & "%' "
+                'history lists for Index 3
+                If cboIndex3.FindString(cboIndex3.Text) = -1 Then
+                    cboIndex3.Items.Add(cboIndex3.Text)
+                End If
+            End If
+
+            'Document Name
+            If cboDocumentName.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = '" & _
+                    Replace(Me.cboDocumentName.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & _
+                    Replace(Me.cboDocumentName.Text, "'", "''") & "%' "
+                'history lists for Document Name
+                If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then
+                    cboDocumentName.Items.Add(cboDocumentName.Text)
+                End If
+            End If
+
+            'Document Date
+            If cboDocumentDateFrom.Text <> String.Empty Or cboDocumentDateTo.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+
+                If Me.cboDocumentDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
+                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
+                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                ElseIf Me.cboDocumentDateFrom.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
+                                CDate(Me.cboDocumentDateTo.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
+                                CDate(Me.cboDocumentDateTo.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                Else
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
+                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
+                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                End If
+
+            End If
+
+            'User Defined 1
+            If cboUserDefined1.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1) & " = '" & _
+                    Replace(Me.cboUserDefined1.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined1.Text, "'", "''") & "%' "
+                'history lists for User Defined 1
+                If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then
+                    cboUserDefined1.Items.Add(cboUserDefined1.Text)
+                End If
+            End If
+
+            'User Defined 2
+            If cboUserDefined2.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2) & " = '" & _
+                    Replace(Me.cboUserDefined2.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined2.Text, "'", "''") & "%' "
+                'history lists for User Defined 2
+                If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then
+                    cboUserDefined2.Items.Add(cboUserDefined2.Text)
+                End If
+            End If
+
+            'User Defined 3
+            If cboUserDefined3.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3) & " = '" & _
+                    Replace(Me.cboUserDefined3.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined3.Text, "'", "''") & "%' "
+                'history lists for User Defined 3
+                If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then
+                    cboUserDefined3.Items.Add(cboUserDefined3.Text)
+                End If
+            End If
+
+            'User Defined 4
+            If cboUserDefined4.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4) & " = '" & _
+                    Replace(Me.cboUserDefined4.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined4.Text, "'", "''") & "%' "
+                'history lists for User Defined 4
+                If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then
+                    cboUserDefined4.Items.Add(cboUserDefined4.Text)
+                End If
+            End If
+
+            'User Defined 5
+            If cboUserDefined5.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5) & " = '" & _
+                    Replace(Me.cboUserDefined5.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined5.Text, "'", "''") & "%' "
+                'history lists for User Defined 5
+                If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then
+                    cboUserDefined5.Items.Add(cboUserDefined5.Text)
+                End If
+            End If
+
+            'User Defined 6
+            If cboUserDefined6.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6) & " = '" & _
+                    Replace(Me.cboUserDefined6.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined6.Text, "'", "''") & "%' "
+                'history lists for User Defined 6
+                If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then
+                    cboUserDefined6.Items.Add(cboUserDefined6.Text)
+                End If
+            End If
+
+            'User Defined 7
+            If cboUserDefined7.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7) & " = '" & _
+                    Replace(Me.cboUserDefined7.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined7.Text, "'", "''") & "%' "
+                'history lists for User Defined 7
+                If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then
+                    cboUserDefined7.Items.Add(cboUserDefined7.Text)
+                End If
+            End If
+
+            'User Defined 8
+            If cboUserDefined8.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8) & " = '" & _
+                    Replace(Me.cboUserDefined8.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined8.Text, "'", "''") & "%' "
+                'history lists for User Defined 8
+                If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then
+                    cboUserDefined8.Items.Add(cboUserDefined8.Text)
+                End If
+            End If
+
+            'User Defined 9
+            If cboUserDefined9.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9) & " = '" & _
+                    Replace(Me.cboUserDefined9.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined9.Text, "'", "''") & "%' "
+                'history lists for User Defined 9
+                If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then
+                    cboUserDefined9.Items.Add(cboUserDefined9.Text)
+                End If
+            End If
+
+            'User Defined 10
+            If cboUserDefined10.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10) & " = '" & _
+                    Replace(Me.cboUserDefined10.Text, "'", "''") & "' "
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10) & " LIKE '%" & _
+                    Replace(Me.cboUserDefined10.Text, "'", "''") & "%' "
+                'history lists for User Defined 10
+                If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then
+                    cboUserDefined10.Items.Add(cboUserDefined10.Text)
+                End If
+            End If
+
+            'Created Date
+            If cboCreatedDateFrom.Text <> String.Empty Or cboCreatedDateTo.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+
+                If Me.cboCreatedDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                ElseIf Me.cboCreatedDateFrom.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                                CDate(Me.cboCreatedDateTo.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                CDate(Me.cboCreatedDateTo.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                Else
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                End If
+
+            End If
+
+            'Last Modified Date
+            If cboLastModifiedDateFrom.Text <> String.Empty Or cboLastModifiedDateTo.Text <> String.Empty Then
+                If mstrFirstSearchCriteria <> String.Empty Then
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrOR
+                End If
+                If mstrSecondSearchCriteria <> String.Empty Then
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
+                End If
+
+                If Me.cboLastModifiedDateTo.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                ElseIf Me.cboLastModifiedDateFrom.Text = String.Empty Then
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                                CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                Else
+                    Select Case mdsDigiUser.DataSource
+                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                    End Select
+                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                End If
+
+            End If
+
+            If Me.chkSearchWithin.Checked = True Then
+                If Me.lstvwDocument.Items.Count > 0 Then
+                    For mintDocument = 0 To Me.lstvwDocument.Items.Count - 1
+                        mstrDocumentID = mstrDocumentID & Me.lstvwDocument.Items.Item(mintDocument).SubItems.Item(1).Text
+                        If mintDocument <> Me.lstvwDocument.Items.Count - 1 Then
+                            mstrDocumentID = mstrDocumentID & ", "
+                        End If
+                    Next
+                    If mstrFirstSearchCriteria <> String.Empty Then
+                        mstrFirstSearchCriteria = "(" & mstrFirstSearchCriteria
+                        mstrFirstSearchCriteria = mstrFirstSearchCriteria & ") "
+                        mstrFirstSearchCriteria = mstrFirstSearchCriteria & mstrAND
+                    End If
+                    If mstrSecondSearchCriteria <> String.Empty Then
+                        mstrSecondSearchCriteria = "(" & mstrSecondSearchCriteria
+                        mstrSecondSearchCriteria = mstrSecondSearchCriteria & ") "
+                        mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrAND
+                    End If
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentID) & " IN (" & _
+                        mstrDocumentID & ") "
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentID) & " IN (" & _
+                        mstrDocumentID & ") "
+                End If
+            End If
+
+            vstrFirstSearchCriteria = mstrFirstSearchCriteria
+            vstrSecondSearchCriteria = mstrSecondSearchCriteria
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+#End Region
+
+End Class
