@@ -1,0 +1,28 @@
+#!/usr/bin/env bash
+# Installs what DigiStore needs (Debian packages), builds the solution and runs the tests under
+# Mono and Xvfb. The last line of tests/summary.txt is "N passed, N failed".
+set -uo pipefail
+cd "$(dirname "$0")"
+export DEBIAN_FRONTEND=noninteractive MONO_IOMAP=all
+need=""
+for p in mono-complete xvfb xauth libgdiplus; do
+    dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
+    apt-get update -q >/dev/null && apt-get install -y -q $need >/dev/null || exit 1
+fi
+dotnet build DigiStore.sln -c Debug -nologo -v q || { echo "0 passed, 1 failed" > tests/summary.txt; exit 1; }
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/DigiStore.Tests.dll \
+    -noappdomain -parallel none -xml tests/results.xml
+python3 - <<'PY' > tests/summary.txt
+import xml.etree.ElementTree as ET
+try:
+    a = ET.parse("tests/results.xml").getroot().findall("assembly")
+    p = sum(int(x.get("passed", 0)) for x in a); f = sum(int(x.get("failed", 0)) + int(x.get("errors", 0) or 0) for x in a)
+except Exception:
+    p, f = 0, 1
+print(f"{p} passed, {f} failed")
+PY
+cat tests/summary.txt
+grep -q " 0 failed" tests/summary.txt
