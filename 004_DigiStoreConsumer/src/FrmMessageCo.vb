@@ -73,7 +73,7 @@ Partial Friend Class FrmMessageCo
         MyBase.Show()
         ' Pumps pending messages so the form paints and a Cancel click is seen while the caller
         ' keeps working on this thread.
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
     End Sub
     Overloads Sub ShowDialog( _
     ByVal vstrMessage As String, ByVal venumTextAlign As ContentAlignment, _
@@ -91,7 +91,7 @@ Partial Friend Class FrmMessageCo
         ProgressBarMaxValue = vint32ProgressBarMaxValue
 
         MyBase.Show()
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

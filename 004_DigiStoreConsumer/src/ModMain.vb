@@ -1,0 +1,40 @@
+Imports DigiStore.DataSets
+Imports DigiStore.Application
+Imports KeyManagement
+
+''' <summary>
+''' The start: the registration check, the splash screen, the login, then the main window.
+''' </summary>
+Module ModMain
+
+    Public Sub Main()
+        Dim objKeyMgr As New KeyManager(REG_MAIN_PATH_2)
+        Dim enmRegState As KeyManager.enumRegState = objKeyMgr.QueryRegistration()
+
+        ' Unless the product is registered, the registration form decides; closing it without
+        ' success ends the program.
+        If enmRegState <> KeyManager.enumRegState.Final_Registered Then
+            If New FrmRegistrationCo(enmRegState).ShowDialog() = False Then Exit Sub
+        End If
+
+        Dim frmSplash As New FrmSplashScreenCo
+        frmSplash.Show()
+        frmSplash.Refresh()
+
+        Dim objRegistryMgr As New ClsRegistryMgrAp(REG_MAIN_PATH)
+        Dim dsUser As New ClsDigiUserDs(String.Empty, String.Empty, objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME2), _
+                                        System.Windows.Forms.Application.ProductName, "(local)", objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME1))
+        If CInt(objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME6)) = 2 Then
+            dsUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.Access
+        Else
+            dsUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+        End If
+        frmSplash.Close()
+
+        If New FrmUserLoginCo().ShowDialog(dsUser) = False Then Exit Sub
+
+        dsUser.Connection = New ClsConnectionMgrAp(dsUser.DataSource, dsUser.LocalServerName, dsUser.LocalDatabaseName) _
+                                .GetConnection(dsUser.UserID, dsUser.Password)
+    End Sub
+
+End Module
