@@ -41,7 +41,7 @@ Partial Friend Class FrmRegistrationCo
 
 		Try
 			Select Case menumRegState
-				Case KeyManagement.KeyManager.enumRegState.enumRS_FirstTimeEnter
+				Case KeyManagement.KeyManager.enumRegState.Not_Registered
 					gbInitialReg.Enabled = True
 					gbFinalRegistration.Enabled = False
 
@@ -49,7 +49,7 @@ Partial Friend Class FrmRegistrationCo
 					Me.txtNumberOfTimeUse.Visible = False
 					btnContinue.Visible = False
 
-				Case KeyManagement.KeyManager.enumRegState.enumRS_PastOn
+				Case KeyManagement.KeyManager.enumRegState.Init_Registered
 					objClsRegistryMgr = New DigiStore.Application.ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
 					txtCompanyName.Text = objClsRegistryMgr.Read("CompanyName")
 
@@ -70,10 +70,10 @@ Partial Friend Class FrmRegistrationCo
 
 				' In this state the dialog makes no changes, and any way of closing it returns
 				' True.
-				Case KeyManagement.KeyManager.enumRegState.enumRS_Continue
+				Case KeyManagement.KeyManager.enumRegState.Final_Registered
 					mblnSuccess = True
 
-				Case KeyManagement.KeyManager.enumRegState.enumRS_Expire
+				Case KeyManagement.KeyManager.enumRegState.Expire_Registered
 					objClsRegistryMgr = New DigiStore.Application.ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
 					txtCompanyName.Text = objClsRegistryMgr.Read("CompanyName")
 

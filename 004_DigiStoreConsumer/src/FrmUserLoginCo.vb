@@ -93,7 +93,7 @@ Friend Class FrmUserLoginCo
 
         Select Case intDataSource
           Case 2
-            enmDataSource = ClsDigiUserDs.DataSourceTypeEnum.MSAccess
+            enmDataSource = ClsDigiUserDs.DataSourceTypeEnum.Access
           Case Else
             enmDataSource = ClsDigiUserDs.DataSourceTypeEnum.SQLServer
         End Select
