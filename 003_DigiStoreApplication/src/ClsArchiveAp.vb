@@ -36,21 +36,21 @@ Public Class ClsArchiveAp
             Dim dsDocument As New ClsDocumentDs
             Dim strFilter As String
             Select Case CType(dsClientConfiguration.Tables(0).Rows(0).Item(dsClientConfiguration.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod)), Integer)
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.DoNotAutoArchive
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.DISABLED
 
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.AutoArchiveAfter30Days
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.OneMonth
                     strFilter = "'" & Now.Date.ToShortDateString & "' - " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DateAdded) & " >= 30 "
                     ArchiveDigiDocument(strFilter)
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.AutoArchiveAfter90Days
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.ThreeMonths
                     strFilter = "'" & Now.Date.ToShortDateString & "' - " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DateAdded) & " >= 90 "
                     ArchiveDigiDocument(strFilter)
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.AutoArchiveAfter180Days
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths
                     strFilter = "'" & Now.Date.ToShortDateString & "' - " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DateAdded) & " >= 180 "
                     ArchiveDigiDocument(strFilter)
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.AutoArchiveAfter270Days
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.NineMonths
                     strFilter = "'" & Now.Date.ToShortDateString & "' - " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DateAdded) & " >= 270 "
                     ArchiveDigiDocument(strFilter)
-                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.AutoArchiveAfter365Days
+                Case ClsClientConfigurationDs.AutoArchivePeriodEnum.OneYear
                     strFilter = "'" & Now.Date.ToShortDateString & "' - " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DateAdded) & " >= 365 "
                     ArchiveDigiDocument(strFilter)
             End Select

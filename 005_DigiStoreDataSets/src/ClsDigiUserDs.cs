@@ -35,6 +35,7 @@ namespace DigiStore.DataSets
             None = 0,
             SqlServer = 1,
             Access = 2,
+            AccessDB = Access,
         }
         public enum TableNameEnum
         {

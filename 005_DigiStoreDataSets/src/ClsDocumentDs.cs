@@ -14,6 +14,9 @@ namespace DigiStore.DataSets
         #region Enum
         public enum TableNameEnum : int
         {
+            // Other names used for the table in 003 and 006.
+            DigiDoc         = DocumentMaster,
+            DigiDocument    = DocumentMaster,
             DocumentMaster	= 1
         }
 
@@ -56,6 +59,13 @@ namespace DigiStore.DataSets
             CreatedOn		= 30,
             ModifiedBy      = 31,   
             ModifiedOn      = 32,                        
+            // Other names used for these columns in 003 and 006.
+            DigiDocRecNum   = RecNum,
+            DigiImageName   = DocGuid,
+            DocName         = Name,
+            Archive         = ArchiveFlag,
+            LastAccessDate  = LastAccessedOn,
+            DateAdded       = CreatedOn,
             RecVersion      = 33
         }
 

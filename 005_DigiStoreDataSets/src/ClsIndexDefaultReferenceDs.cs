@@ -33,11 +33,27 @@ namespace DigiStore.DataSets
             IndexDefaultValue11= 12,
             IndexDefaultValue12= 13,
             IndexDefaultValue13= 14,
+            // The names that the persistent-access layer uses: IndexLevelK is IndexDefaultValue(K+1).
+            IndexDefaultReferenceRecNum = RecNum,
+            IndexDefaultRecNum = IndexLevelRecNum,
+            IndexLevel1 = IndexDefaultValue2,
+            IndexLevel2 = IndexDefaultValue3,
+            IndexLevel3 = IndexDefaultValue4,
+            IndexLevel4 = IndexDefaultValue5,
+            IndexLevel5 = IndexDefaultValue6,
+            IndexLevel6 = IndexDefaultValue7,
+            IndexLevel7 = IndexDefaultValue8,
+            IndexLevel8 = IndexDefaultValue9,
+            IndexLevel9 = IndexDefaultValue10,
+            IndexLevel10 = IndexDefaultValue11,
+            IndexLevel11 = IndexDefaultValue12,
+            IndexLevel12 = IndexDefaultValue13,
             RecVersion      = 15
         }
 
         public enum TableNameEnum : int
         {
+            MainTable = IndexDefaultReference,
          	IndexDefaultReference	= 1
         }
         #endregion

@@ -32,17 +32,17 @@ Public Class ClsArchivePa
         Dim dtimeEntryDateBefore As Date
 
         Select Case venumAutoArchivePeriod
-            Case AutoArchivePeriodEnum.never
+            Case AutoArchivePeriodEnum.DISABLED
                 ' do nth
-            Case AutoArchivePeriodEnum.oneMonthBeforeLastAccess
+            Case AutoArchivePeriodEnum.OneMonth
                 dtimeEntryDateBefore = Now.AddMonths(-1)
-            Case AutoArchivePeriodEnum.threeMonthBeforeLastAccess
+            Case AutoArchivePeriodEnum.ThreeMonths
                 dtimeEntryDateBefore = Now.AddMonths(-3)
-            Case AutoArchivePeriodEnum.sixMonthBeforeLastAccess
+            Case AutoArchivePeriodEnum.SixMonths
                 dtimeEntryDateBefore = Now.AddMonths(-6)
-            Case AutoArchivePeriodEnum.nineMonthBeforeLastAccess
+            Case AutoArchivePeriodEnum.NineMonths
                 dtimeEntryDateBefore = Now.AddMonths(-9)
-            Case AutoArchivePeriodEnum.oneYearBeforeLastAccess
+            Case AutoArchivePeriodEnum.OneYear
                 dtimeEntryDateBefore = Now.AddMonths(-12)
         End Select
 
@@ -136,7 +136,7 @@ Public Class ClsArchivePa
                 + " SET " + dsDocument.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Archive) _
                 + " = 0, " _
                 + dsDocument.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastAccessDate) _
-                + " = @LastAccess" _
+                + " = ?" _
                 + " WHERE " + dsDocument.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DigiDocRecNum) + " = " + CStr(vint32DigiDocMaster) + " "
         cmd = New OleDbCommand(strSql, msqlConnection)
 

@@ -97,7 +97,7 @@ Public Class ClsDigiUserPa
                      & strTableName _
                      & " WHERE " _
                      & vdsDigiUser.GetColumnName( _
-                     ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum) _
+                     ClsDigiUserDs.ColumnNameEnum.RecNum) _
                      & " = " _
                      & vint32DigiUserRecNum
 
@@ -139,7 +139,7 @@ Public Class ClsDigiUserPa
                      & strTableName _
                      & " WHERE " _
                      & vdsDigiUser.GetColumnName( _
-                     ClsDigiUserDs.ColumnNameEnum.DigiUserID) _
+                     ClsDigiUserDs.ColumnNameEnum.UserID) _
                      & " = ?"
 
             dataAdapter = New OleDbDataAdapter(strSql, msqlConnection)
@@ -147,7 +147,7 @@ Public Class ClsDigiUserPa
             ' never sent. The size of 50 matches the DigiUserID parameter used for insert and
             ' update.
             dataAdapter.SelectCommand.Parameters.Add( _
-                    "@" & ClsDigiUserDs.ColumnNameEnum.DigiUserID.ToString, _
+                    "@" & ClsDigiUserDs.ColumnNameEnum.UserID.ToString, _
                     OleDbType.VarChar, 50).Value = "" & vstrDigiUserID
 
             dataAdapter.FillSchema(vdsDigiUser, SchemaType.Source, strTableName)
@@ -177,59 +177,53 @@ Public Class ClsDigiUserPa
             strTableName = vdsColumnName.GetTableName( _
                     ClsDigiUserDs.TableNameEnum.DigiUser)
 
-            ' Fifteen columns are listed, and VALUES has one "?" plus fourteen ", ?", which
-            ' also makes 15. Adding a column means adding a placeholder here and a parameter
+            ' Fourteen columns are listed, and VALUES has one "?" plus thirteen ", ?", which
+            ' also makes 14. Adding a column means adding a placeholder here and a parameter
             ' in AddParameterForInsertCommand at the same position.
             strSqlInsert = "INSERT INTO " _
                 & strTableName _
                 & "( " _
                 & vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.DigiUserID) _
+                   ClsDigiUserDs.ColumnNameEnum.UserID) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Rights) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.FullName) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Company) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Dept) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Email1) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Email2) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Phone1) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Phone2) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Fax1) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Fax2) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Memo1) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Memo2) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12) _
                 & ", " _
                 & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Memo3) _
-                & ", " _
-                & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Memo4) _
-                & ", " _
-                & vdsColumnName.GetColumnName( _
-                  ClsDigiUserDs.ColumnNameEnum.Memo5) _
+                  ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13) _
                 & ") VALUES( ?" _
                 & ", ?" _
                 & ", ?" _
@@ -276,76 +270,68 @@ Public Class ClsDigiUserPa
                ClsDigiUserDs.TableNameEnum.DigiUser)
 
             Dim strSqlUpdate As String
-            ' This has 16 placeholders: fifteen SET values in the order listed, then the
+            ' This has 15 placeholders: fourteen SET values in the order listed, then the
             ' record number for WHERE. OLE DB ignores parameter names and binds strictly by
             ' this order.
             strSqlUpdate = "UPDATE " & strTableName _
                  & " SET " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.DigiUserID) _
+                            ClsDigiUserDs.ColumnNameEnum.UserID) _
                         & " =  ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Rights) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1) _
                         & " =  ?" _
                         & ", " & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.FullName) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Company) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Dept) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Email1) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Email2) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Phone1) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Phone2) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Fax1) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Fax2) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Memo1) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Memo2) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12) _
                         & " = ?" _
                         & ", " _
                         & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Memo3) _
-                        & " = ?" _
-                        & ", " _
-                        & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Memo4) _
-                        & " = ?" _
-                        & ", " _
-                        & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.Memo5) _
+                            ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13) _
                         & " = ?" _
                         & " WHERE " _
                          & vdsColumnName.GetColumnName( _
-                            ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum) _
+                            ClsDigiUserDs.ColumnNameEnum.RecNum) _
                         & " = ? "
 
             oleCommand = New OleDbCommand(strSqlUpdate)
@@ -379,7 +365,7 @@ Public Class ClsDigiUserPa
 
             strSqlDelete = "DELETE FROM " & strTableName _
                          & " WHERE " & vdsColumnName.GetColumnName( _
-                             ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum) _
+                             ClsDigiUserDs.ColumnNameEnum.RecNum) _
                          & " = ? "
 
             oleCommand = New OleDbCommand(strSqlDelete)
@@ -387,11 +373,11 @@ Public Class ClsDigiUserPa
             ' deleted row's DigiUserRecNum. Size is not used for a fixed-length type like
             ' Integer.
             oleCommand.Parameters.Add( _
-                    "@" & ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum.ToString, _
+                    "@" & ClsDigiUserDs.ColumnNameEnum.RecNum.ToString, _
                     OleDbType.Integer, _
                     9, _
                     vdsColumnName.GetColumnName( _
-                        ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum))
+                        ClsDigiUserDs.ColumnNameEnum.RecNum))
 
             Return oleCommand
         Catch oExcept As Exception
@@ -415,85 +401,75 @@ Public Class ClsDigiUserPa
 
             ' At most 50 characters of the ID are sent. The other text columns below allow
             ' 150.
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DigiUserID.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.UserID.ToString, _
                 OleDbType.VarChar, 50, _
                 vdsColumnName.GetColumnName( _
-                 ClsDigiUserDs.ColumnNameEnum.DigiUserID))
+                 ClsDigiUserDs.ColumnNameEnum.UserID))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Rights.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Rights))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.FullName.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.FullName))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Company.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Company))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Dept.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Dept))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Email1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Email1))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Email2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Email2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Phone1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Phone1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Phone2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Phone2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Fax1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Fax1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Fax2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Fax2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo3.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo3))
-
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo4.ToString, _
-                OleDbType.VarChar, 150, _
-                vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo4))
-
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo5.ToString, _
-                OleDbType.VarChar, 150, _
-                vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo5))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13))
 
         End With
 
@@ -512,97 +488,87 @@ Public Class ClsDigiUserPa
 
         With vcmdCommand.Parameters
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DigiUserID.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.UserID.ToString, _
                 OleDbType.VarChar, 50, _
                 vdsColumnName.GetColumnName( _
-                 ClsDigiUserDs.ColumnNameEnum.DigiUserID))
+                 ClsDigiUserDs.ColumnNameEnum.UserID))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Rights.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Rights))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel1))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.FullName.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.FullName))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel2))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Company.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Company))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel3))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Dept.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Dept))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel4))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Email1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                    ClsDigiUserDs.ColumnNameEnum.Email1))
+                    ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel5))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Email2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Email2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel6))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Phone1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Phone1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel7))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Phone2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Phone2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel8))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Fax1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Fax1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel9))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Fax2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Fax2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel10))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo1.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo1))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel11))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo2.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo2))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel12))
 
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo3.ToString, _
+            .Add("@" & ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13.ToString, _
                 OleDbType.VarChar, 150, _
                 vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo3))
-
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo4.ToString, _
-                OleDbType.VarChar, 150, _
-                vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo4))
-
-            .Add("@" & ClsDigiUserDs.ColumnNameEnum.Memo5.ToString, _
-                OleDbType.VarChar, 150, _
-                vdsColumnName.GetColumnName( _
-                   ClsDigiUserDs.ColumnNameEnum.Memo5))
+                   ClsDigiUserDs.ColumnNameEnum.DefaultIndexLevel13))
 
         End With
 
         Dim oleParam As OleDbParameter
-        ' Added last because the WHERE placeholder is the sixteenth "?" in the UPDATE text.
+        ' Added last because the WHERE placeholder is the fifteenth "?" in the UPDATE text.
         ' Moving this earlier would bind the record number to a SET column.
         oleParam = vcmdCommand.Parameters.Add( _
-            "@" & ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum.ToString, _
+            "@" & ClsDigiUserDs.ColumnNameEnum.RecNum.ToString, _
             OleDbType.Integer, _
             9, _
             vdsColumnName.GetColumnName( _
-                ClsDigiUserDs.ColumnNameEnum.DigiUserRecNum))
+                ClsDigiUserDs.ColumnNameEnum.RecNum))
 
         Return vcmdCommand
 

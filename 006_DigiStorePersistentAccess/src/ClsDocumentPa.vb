@@ -70,7 +70,7 @@ Public Class ClsDocumentPa
             ' Self-populating DataSet Method: Update via the Parent Table
             ' =============================================================
             sqlTableAdapter.Update(vdsDigiDocMaster, _
-                vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster))
+                vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
 
         Catch exp As DBConcurrencyException
             Dim strError As String
@@ -99,7 +99,7 @@ Public Class ClsDocumentPa
         Try
             Dim dsClsDocuments As New ClsDocumentDs
             Dim strTableName As String = _
-                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
             Dim strCommand As String = _
                 "SELECT * " & _
                     "FROM " & strTableName & " "
@@ -133,11 +133,11 @@ Public Class ClsDocumentPa
             dsClsDocuments = New ClsDocumentDs
 
             Dim strTableName As String = _
-                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
             Dim strCommand As String = _
                 "SELECT * " & _
                     "FROM " & strTableName & " " & _
-                    "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum) & _
+                    "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & _
                         " = " & CType(vint32DigiDocMasterRecNum, String)
             sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
@@ -168,7 +168,7 @@ Public Class ClsDocumentPa
             dsClsDocuments = New ClsDocumentDs
 
             Dim strTableName As String = _
-                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
             Dim strCommand As String = _
                 "SELECT * " & _
                     "FROM " & strTableName & " WHERE " & _
@@ -203,15 +203,15 @@ Public Class ClsDocumentPa
             dsClsDocuments = New ClsDocumentDs
 
             Dim strTableName As String = _
-                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
             Dim strCommand As String = _
                 "SELECT * " & _
                     "FROM " & strTableName & " " & _
-                    "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid) & _
+                    "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid) & _
                         " = ? "
 
             sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
-            sqlDataAdapter.SelectCommand.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocGuid.ToString(), _
+            sqlDataAdapter.SelectCommand.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), _
                 OleDbType.VarChar, 150).Value = vstrDigiDocGuid & ""
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
             sqlDataAdapter.Fill(dsClsDocuments, strTableName)
@@ -235,40 +235,40 @@ Public Class ClsDocumentPa
         Try
             Dim cmdInsert As OleDbCommand
             Dim strTableName As String = _
-                vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
 
             Dim strCommand As String = "INSERT INTO " & strTableName & "( " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocCabinet) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocClass) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocName) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocTitle) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDate) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PropertyChecksum) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageTotalBytes) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsName) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTitle) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp1) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp2) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp3) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp4) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp5) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedDate) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime) & ", " & _
-                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate) & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedBy) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedOn) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy) & ", " & _
+                                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & _
                                     ") VALUES( ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?) "
 
             cmdInsert = New OleDbCommand(strCommand)
@@ -294,41 +294,41 @@ Public Class ClsDocumentPa
         Try
             Dim cmdUpdate As OleDbCommand
             Dim strTableName As String = _
-                vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+                vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
 
             Dim strCommand As String = "UPDATE " & strTableName & " SET " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum) & " =  ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " =  ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocCabinet) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocClass) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocName) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocTitle) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDate) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PropertyChecksum) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageTotalBytes) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsName) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTitle) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp1) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp2) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp3) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp4) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp5) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedDate) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime) & " = ?, " & _
-                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate) & " = ? " & _
-                                        "WHERE " & vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum) & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum) & " =  ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " =  ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedBy) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedOn) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy) & " = ?, " & _
+                                        vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " = ? " & _
+                                        "WHERE " & vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & _
                                             " = ? "
 
             cmdUpdate = New OleDbCommand(strCommand)
@@ -356,17 +356,17 @@ Public Class ClsDocumentPa
             vdsColumnName = New ClsDocumentDs
 
             'Assign Command Text, specify parameterised WHERE criteria
-            Dim strTableName As String = vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+            Dim strTableName As String = vdsColumnName.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
             Dim strCommand As String = "DELETE FROM " & strTableName & " " & _
-                                        "WHERE " & vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum) & " = ? "
+                                        "WHERE " & vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " = ? "
 
             cmdDelete = New OleDbCommand(strCommand)
 
             With cmdDelete.Parameters
-                .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum.ToString(), _
+                .Add("@" & ClsDocumentDs.ColumnNameEnum.RecNum.ToString(), _
                     OleDbType.Integer, _
                     9, _
-                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum))
+                    vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum))
             End With
 
             DefineDeleteCommand = cmdDelete
@@ -389,37 +389,37 @@ Public Class ClsDocumentPa
         '   was GetColumnName call
         ' ====================================================================
         With vcmdCommand.Parameters
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedDate.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocCabinet.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocCabinet))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocClass.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocClass))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocName.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocName))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocGuid.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocTitle.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocTitle))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.PropertyChecksum.ToString(), OleDbType.VarWChar, 0, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PropertyChecksum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.StorageTotalBytes.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageTotalBytes))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsName.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsName))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTitle.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTitle))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp1))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp2))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp3))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp4.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp4))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp5.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp5))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.LastAccessedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.OwnerRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.OwnerName.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.Name.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.VersionMajor.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.VersionMinor.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.Remark.ToString(), OleDbType.VarWChar, 0, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ArchiveFlag.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.StatusID.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.StatusName.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel4.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel5.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel6.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel7.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel8.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel9.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel10.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel11.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel12.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel13.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.LastAccessedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.PostedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.PostedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn))
         End With
 
         AddParameterForInsertCommand = vcmdCommand
@@ -437,45 +437,45 @@ Public Class ClsDocumentPa
         ' ====================================================================
         Dim param As OleDbParameter
         With vcmdCommand.Parameters
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedDate.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocCabinet.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocCabinet))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocClass.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocClass))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocName.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocName))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocGuid.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocTitle.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocTitle))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterViewRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReadOnlyBitValue))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.PropertyChecksum.ToString(), OleDbType.VarWChar, 0, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PropertyChecksum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.StorageTotalBytes.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageTotalBytes))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.WriteLockUserRecNum))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StorageHashAlgorithm))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp1))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp2))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMagicTemp3))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsName.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsName))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTitle.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTitle))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp1))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp2))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp3))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp4.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp4))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.KeywordsTemp5.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.KeywordsTemp5))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.LastAccessedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastAccessedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentLastModifiedDate))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedTime))
-            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreatedDate))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.OwnerRecNum.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.OwnerName.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel1.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel2.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel3.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.Name.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.VersionMajor.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.VersionMinor.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.DocumentDate.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.Remark.ToString(), OleDbType.VarWChar, 0, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ArchiveFlag.ToString(), OleDbType.Numeric, 4, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.StatusID.ToString(), OleDbType.Numeric, 9, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.StatusName.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel4.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel5.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel6.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel7.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel8.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel9.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel10.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel11.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel12.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.IndexLevel13.ToString(), OleDbType.VarChar, 150, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.LastAccessedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.PostedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.PostedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.PostedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.CreatedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedBy.ToString(), OleDbType.VarChar, 50, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy))
+            .Add("@" & ClsDocumentDs.ColumnNameEnum.ModifiedOn.ToString(), OleDbType.DBDate, 8, vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn))
         End With
 
         ' The final "Where" criteria uses an original identifier value
         param = vcmdCommand.Parameters.Add( _
-            "@" & ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum.ToString(), _
+            "@" & ClsDocumentDs.ColumnNameEnum.RecNum.ToString(), _
             OleDbType.Numeric, _
             9, _
-            vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum))
+            vdsColumnName.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum))
 
         AddParameterForUpdateCommand = vcmdCommand
 
@@ -501,7 +501,7 @@ Public Class ClsDocumentPa
         Dim strCommand As String
 
         Dim strTableName As String = _
-            dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.digidocmaster)
+            dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)
         strColumnName = dsClsDocuments.GetColumnName(venumColumnName)
         strCommand = "SELECT DISTINCT(" & strColumnName & ") " & _
             "FROM " & strTableName & " "
@@ -527,10 +527,10 @@ Public Class ClsDocumentPa
         Dim dsClsDocuments As New ClsDocumentDs
         Dim strCommand As String
         strCommand = "UPDATE " & _
-            dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DigiDocMaster) & " SET " & _
-                dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedDate) & " = '" & _
+            dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster) & " SET " & _
+                dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn) & " = '" & _
                 CType(DateTime.Now, String) & "' " & _
-            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum) & _
+            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & _
                 " = " & CType(vint32RecNum, String)
 
         Dim cmdToExecute As OleDbCommand
@@ -550,13 +550,13 @@ Public Class ClsDocumentPa
         Dim dsClsDocuments As New ClsDocumentDs
         Dim strCommand As String
         strCommand = "SELECT COUNT('X') " & _
-            "FROM " & dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DigiDocMaster) & " " & _
-            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid) & _
+            "FROM " & dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster) & " " & _
+            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid) & _
                 " = ? "
 
         Dim cmdToExecute As OleDbCommand
         cmdToExecute = New OleDbCommand(strCommand, Me.msqlConnection)
-        cmdToExecute.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocGuid.ToString(), _
+        cmdToExecute.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), _
             OleDbType.VarChar, 150).Value = vstrDocGuid & ""
 
         'Although it is possible that the ExecuteScalar() method will 
@@ -584,14 +584,14 @@ Public Class ClsDocumentPa
     Public Function GetDocRecNumViaDocGuid(ByVal vstrDocGuid As String) As Object
         Dim dsClsDocuments As New ClsDocumentDs
         Dim strCommand As String
-        strCommand = "SELECT " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocMasterRecNum) & _
-            " FROM " & dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DigiDocMaster) & " " & _
-            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocGuid) & _
+        strCommand = "SELECT " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & _
+            " FROM " & dsClsDocuments.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster) & " " & _
+            "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid) & _
                 " = ? "
 
         Dim cmdToExecute As OleDbCommand
         cmdToExecute = New OleDbCommand(strCommand, Me.msqlConnection)
-        cmdToExecute.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DigiDocGuid.ToString(), _
+        cmdToExecute.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), _
             OleDbType.VarChar, 150).Value = vstrDocGuid & ""
 
         Dim objTemp As Object

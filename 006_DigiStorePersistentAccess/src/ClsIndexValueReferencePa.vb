@@ -67,7 +67,7 @@ Public Class ClsIndexValueReferencePa
             Dim dsIndexValueReferece As New DataSets.ClsIndexValueReferenceDs
             Dim strTableName, strSql As String
             strTableName = dsIndexValueReferece.GetTableName(DataSets.ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference)
-            strSql = "SELECT * FROM " + strTableName + " WHERE " + dsIndexValueReferece.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + " = " + CStr(venumIndexNameList)
+            strSql = "SELECT * FROM " + strTableName + " WHERE " + dsIndexValueReferece.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(venumIndexNameList)
             Dim dataAdapter As New OleDbDataAdapter(strSql, msqlConnection)
             dataAdapter.FillSchema(dsIndexValueReferece, SchemaType.Mapped, strTableName)
             dataAdapter.Fill(dsIndexValueReferece, strTableName)
@@ -117,12 +117,12 @@ Public Class ClsIndexValueReferencePa
             strTableName = vdsColumnName.GetTableName(DataSets.ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference)
 
             strSql = "INSERT INTO " + strTableName + "( " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + ", " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02) + ", " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03) + ", " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue) + ", " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName) + ", " _
-                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount) _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + ", " _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + ", " _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy) + ", " _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn) + ", " _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy) + ", " _
+                        + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn) _
                         + ") VALUES( ?, ?, ?, ?, ?, ?) "
             Dim cmd As New OleDbCommand(strSql)
             cmd = AddParameterForInsertCommand(cmd, vdsColumnName)
@@ -146,12 +146,12 @@ Public Class ClsIndexValueReferencePa
             Dim strTableName, strSql As String
             strTableName = vdsColumnName.GetTableName(DataSets.ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference)
             strSql = "UPDATE " + strTableName + " SET " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + " =  ?, " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02) + " =  ?, " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03) + " = ?, " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue) + " = ?, " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName) + " = ?, " _
-                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount) + " = ?" _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " =  ?, " _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + " =  ?, " _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy) + " = ?, " _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn) + " = ?, " _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy) + " = ?, " _
+                               + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn) + " = ?" _
                        + " WHERE " _
                                + vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum) + " = ? "
 
@@ -200,12 +200,12 @@ Public Class ClsIndexValueReferencePa
     ''' <remarks></remarks>
     Private Function AddParameterForInsertCommand(ByVal vcmdCommand As OleDbCommand, ByVal vdsColumnName As DataSets.ClsIndexValueReferenceDs) As OleDbCommand
         With vcmdCommand.Parameters
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName.ToString, OleDbType.Integer, 4, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02.ToString, OleDbType.VarChar, 150, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel.ToString, OleDbType.Integer, 4, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name.ToString, OleDbType.VarChar, 150, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn))
         End With
 
         Return vcmdCommand
@@ -222,12 +222,12 @@ Public Class ClsIndexValueReferencePa
         Dim prmRecNum As OleDbParameter
 
         With vcmdCommand.Parameters
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName.ToString, OleDbType.Integer, 4, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02.ToString, OleDbType.VarChar, 150, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue03))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexValue))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ParentIndexName))
-            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecCount))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel.ToString, OleDbType.Integer, 4, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name.ToString, OleDbType.VarChar, 150, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy.ToString, OleDbType.VarChar, 50, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy))
+            .Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn.ToString, OleDbType.Date, 8, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn))
         End With
 
         prmRecNum = vcmdCommand.Parameters.Add("@" + DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum.ToString, OleDbType.Integer, 9, vdsColumnName.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum))
@@ -254,8 +254,8 @@ Public Class ClsIndexValueReferencePa
 
         numVenumString = CInt(venumIndexName)
 
-        strCriteria = "SELECT DISTINCT(" + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02) + ") " _
-                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + " = " + CStr(numVenumString)
+        strCriteria = "SELECT DISTINCT(" + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + ") " _
+                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(numVenumString)
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
         dataTable = New DataTable(venumIndexName.ToString)
@@ -290,8 +290,8 @@ Public Class ClsIndexValueReferencePa
         numVenumString = CInt(venumIndexName)
 
         strCriteria = "SELECT DISTINCT(" + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum) + ") " _
-                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + " = " + CStr(numVenumString) _
-                        + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02) + " = ? "
+                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(numVenumString) _
+                        + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + " = ? "
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@IndexValue", If(vstrIndexValue, String.Empty))
@@ -325,8 +325,8 @@ Public Class ClsIndexValueReferencePa
 
         intVenumString = 1
         strCriteria = "SELECT " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum) + " " _
-                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexName) + " = " + CStr(intVenumString) _
-                        + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue02) + " = ? "
+                        + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(intVenumString) _
+                        + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + " = ? "
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@IndexValue", If(vstrIndexValue, String.Empty))
