@@ -49,10 +49,10 @@ Partial Friend Class FrmMainSummaryCo
 
             ' Single quotes are doubled so the keyword stays inside its quoted literal; it's
             ' becomes 'it''s'.
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentNumber) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
             ' The keyword is wrapped in % on both sides, so "abc" matches any value containing
             ' abc anywhere.
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentNumber) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             ' From here on both strings are non-empty, so " OR " goes between every pair of
             ' columns. Each separator must come before the next column is added, and none
             ' follows the last column.
@@ -63,8 +63,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Subject) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Subject) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -72,8 +72,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -81,8 +81,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.AuthorizedBy) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.AuthorizedBy) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -90,8 +90,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReleasedBy) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.ReleasedBy) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -99,8 +99,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.ProjectName) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.ProjectName) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -108,8 +108,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Manufacture) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Manufacture) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -117,8 +117,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Supplier) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Supplier) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -126,8 +126,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Photo1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Photo1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -135,8 +135,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Photo2) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Photo2) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -144,8 +144,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Chemical1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Chemical1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -153,8 +153,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Chemical2) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Chemical2) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -162,8 +162,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.EquipmentName) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.EquipmentName) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -171,8 +171,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.EquipmentNumber) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.EquipmentNumber) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -180,8 +180,8 @@ Partial Friend Class FrmMainSummaryCo
                 strSecondSearchCriteria = strSecondSearchCriteria & strConnectingString
             End If
 
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Hazard1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Hazard1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
             If strFirstSearchCriteria <> String.Empty Then
                 strFirstSearchCriteria = strFirstSearchCriteria & strConnectingString
             End If
@@ -191,8 +191,8 @@ Partial Friend Class FrmMainSummaryCo
 
             ' This is the last column, so no separator follows it and the OR chain ends
             ' without a dangling " OR ".
-            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             ' The search is limited to the listed documents only when the box is checked and
             ' the list has rows. With an empty list, the filter covers all documents and the
@@ -229,8 +229,8 @@ Partial Friend Class FrmMainSummaryCo
 
                 ' Both filters get the same document limit, so the exact and partial searches
                 ' cover the same rows.
-                strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocumentGuid) & " IN (" & strDigiDocuments & ") "
-                strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.DigiDocumentGuid) & " IN (" & strDigiDocuments & ") "
+                strFirstSearchCriteria = strFirstSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDigiDocuments & ") "
+                strSecondSearchCriteria = strSecondSearchCriteria & objDigiDocumentDs.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDigiDocuments & ") "
 
             End If
 

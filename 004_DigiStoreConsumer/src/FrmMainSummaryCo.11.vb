@@ -26,8 +26,12 @@ Partial Friend Class FrmMainSummaryCo
                     ' Column 7 holds the document guid; rows are matched on it here, in
                     ' DeleteDocument and after a backup. A guid that matches no row leaves the
                     ' list unchanged.
-                    If lstvwDocument.Items.Item(vintCount).SubItems(7).Text = CStr(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.colDigiDocGuid))) Then
+                    If lstvwDocument.Items.Item(vintCount).SubItems(7).Text = CStr(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocGuid))) Then
                         lsiUpdate = lstvwDocument.Items.Item(vintCount)
+                        ' The row is filled again below, so its old sub-items go first.
+                        Do While lsiUpdate.SubItems.Count > 1
+                            lsiUpdate.SubItems.RemoveAt(1)
+                        Loop
                         mblnNotFound = False
                         Exit For
                     End If
@@ -39,109 +43,108 @@ Partial Friend Class FrmMainSummaryCo
         ' shown in the delete confirmation. Moving a column means changing those readers too.
         If mblnNotFound = False Then
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.OwnerPhysicalName)))
-            ' Insert at a fixed index places this value at that position and shifts any sub-item
-            ' already there, and all after it, one place to the right.
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.RecNum)))
+            ' Each Insert index equals the current count, so every value lands under its header.
             lsiUpdate.SubItems.Insert(1, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.OwnerName)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.OwnerRecNum)))
             lsiUpdate.SubItems.Insert(2, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.VersionNo)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.OwnerName)))
             lsiUpdate.SubItems.Insert(3, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.SecurityLevel)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel1)))
             lsiUpdate.SubItems.Insert(4, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DeletionFlag)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel2)))
             lsiUpdate.SubItems.Insert(5, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DeletedBy)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel3)))
             lsiUpdate.SubItems.Insert(6, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.colDigiDocGuid)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocGuid)))
             lsiUpdate.SubItems.Insert(7, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Keyword)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Name)))
             lsiUpdate.SubItems.Insert(8, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocumentDate)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.VersionMajor)))
             lsiUpdate.SubItems.Insert(9, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocumentNo)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.VersionMinor)))
             lsiUpdate.SubItems.Insert(10, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocumentName)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocumentDate)))
             lsiUpdate.SubItems.Insert(11, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.MimeType)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Remark)))
             lsiUpdate.SubItems.Insert(12, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Title)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel4)))
             lsiUpdate.SubItems.Insert(13, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Description)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel5)))
             lsiUpdate.SubItems.Insert(14, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Index1)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel6)))
             lsiUpdate.SubItems.Insert(15, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Index2)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel7)))
             lsiUpdate.SubItems.Insert(16, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.Index3)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel8)))
             lsiUpdate.SubItems.Insert(17, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined1)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel9)))
             lsiUpdate.SubItems.Insert(18, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined2)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel10)))
             lsiUpdate.SubItems.Insert(19, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined3)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel11)))
             lsiUpdate.SubItems.Insert(20, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined4)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel12)))
             lsiUpdate.SubItems.Insert(21, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined5)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.IndexLevel13)))
             lsiUpdate.SubItems.Insert(22, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined6)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.CreatedBy)))
             lsiUpdate.SubItems.Insert(23, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined7)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.CreatedOn)))
             lsiUpdate.SubItems.Insert(24, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.UserDefined8)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.ModifiedBy)))
             lsiUpdate.SubItems.Insert(25, lsub)
 
             lsub = New System.Windows.Forms.ListViewItem.ListViewSubItem
-            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocumentFile)))
+            lsub.Text = GetDBStringValue(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.ModifiedOn)))
             lsiUpdate.SubItems.Insert(26, lsub)
 
             ' Only a new item needs adding and selecting; an existing row is already in the list

@@ -7,14 +7,6 @@ Imports DigiStore.DataSets
 Partial Friend Class FrmMainSummaryCo
 	Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Win32 call. It returns the length of the short path it writes into lpszShortPath, limited to
-    ''' cchBuffer characters.
-    ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="GetShortPathName")> _
-    Public Shared Function GetShortPathName(ByVal lpszLongPath As String, ByVal lpszShortPath As StringBuilder, ByVal cchBuffer As Integer) As Integer
-    End Function
-
 	''' <summary>
 	''' Clicking a caption moves focus to its matching combo box. The handlers below follow the same
 	''' pattern.
@@ -65,7 +57,7 @@ Partial Friend Class FrmMainSummaryCo
         dsClientConfigurationDs = objClientConfigurationAp.GetClientConfiguration
 
         With dsClientConfigurationDs
-            dtClientConfiguration = .Tables(.GetTableName(ClsClientConfigurationDs.TableNameEnum.enumClientConfiguration))
+            dtClientConfiguration = .Tables(.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
 
             ' An existing configuration row is never touched. Defaults go in only when no row
             ' exists.
@@ -73,59 +65,58 @@ Partial Friend Class FrmMainSummaryCo
                 drNewRow = dtClientConfiguration.NewRow
 
                 With drNewRow
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumMaxKeywordRetain)) = 1
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumAutoArchivePeriod)) = ClsClientConfigurationDs.AutoArchivePeriodEnum.enumAutoArchiveMedium
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod)) = ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths
                     ' Labels 1 to 3 have fixed captions. Labels 4 to 13 become "User Define 1" to
                     ' "User Define 10", each with Retain 0, Presentation 3 and Reference 0.
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel1)) = "Client No"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel2)) = "Client Name"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel3)) = "Document Type"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel4)) = "User Define 1"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel4Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel4Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel4Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel5)) = "User Define 2"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel5Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel5Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel5Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel6)) = "User Define 3"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel6Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel6Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel6Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel7)) = "User Define 4"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel7Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel7Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel7Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel8)) = "User Define 5"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel8Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel8Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel8Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel9)) = "User Define 6"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel9Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel9Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel9Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel10)) = "User Define 7"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel10Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel10Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel10Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel11)) = "User Define 8"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel11Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel11Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel11Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel12)) = "User Define 9"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel12Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel12Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel12Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel13)) = "User Define 10"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel13Retain)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel13Presentation)) = 3
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumIndexLabel13Reference)) = 0
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumCreatedBy)) = "System"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)) = "Client No"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)) = "Client Name"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)) = "Document Type"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)) = "User Define 1"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)) = "User Define 2"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)) = "User Define 3"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)) = "User Define 4"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)) = "User Define 5"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)) = "User Define 6"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)) = "User Define 7"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)) = "User Define 8"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)) = "User Define 9"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)) = "User Define 10"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Style)) = 3
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Mandatory)) = 0
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.CreatedBy)) = "System"
                     ' Now.Date has its time part at midnight, so the audit columns record only the
                     ' day.
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumCreatedOn)) = Now.Date
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumLastModifiedBy)) = "System"
-                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.enumLastModifiedOn)) = Now.Date
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.CreatedOn)) = Now.Date
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ModifiedBy)) = "System"
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ModifiedOn)) = Now.Date
                 End With
 
                 dtClientConfiguration.Rows.Add(drNewRow)
@@ -149,22 +140,22 @@ Partial Friend Class FrmMainSummaryCo
 
         ' Only the client document type list is fetched, so the empty check below looks at that
         ' list alone.
-        dsIndexValueReferenceDs = objIndexValueReferenceAp.GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.enumClientDocumentType)
+        dsIndexValueReferenceDs = objIndexValueReferenceAp.GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel3)
 
         With dsIndexValueReferenceDs
-            dtIndexValueReference = .Tables(.GetTableName(ClsIndexValueReferenceDs.TableNameEnum.enumIndexValueReference))
+            dtIndexValueReference = .Tables(.GetTableName(ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference))
             If dtIndexValueReference.Rows.Count = 0 Then
                 For intCurrentRow = 0 To marrIndex.Length - 1
                     drNewRow = dtIndexValueReference.NewRow
 
                     With drNewRow
                         ' Every default value is written with index name list ID 3.
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumIndexNameListID)) = 3
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumIndexValue)) = marrIndex(intCurrentRow)
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumCreatedBy)) = "System"
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumCreatedOn)) = Now.Date
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumLastModifiedBy)) = "System"
-                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.enumLastModifiedOn)) = Now.Date
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel)) = 3
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.Name)) = marrIndex(intCurrentRow)
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy)) = "System"
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn)) = Now.Date
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy)) = "System"
+                        .Item(dsIndexValueReferenceDs.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn)) = Now.Date
                     End With
 
                     dtIndexValueReference.Rows.Add(drNewRow)

@@ -58,8 +58,8 @@ Partial Class FrmMainSummaryCo
         ' Any row count above zero uses row 0, and further rows are ignored. With no rows the
         ' label text is used. The index columns have no visibility setting, so they always get 85
         ' pixels, whichever branch runs.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.VehicleIndex1Col)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         Else
             objColumnHeader.Text = lblIndex1.Text
         End If
@@ -69,8 +69,8 @@ Partial Class FrmMainSummaryCo
 
         ' Column to store Vehicle Index2 number
         objColumnHeader = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.VehicleIndex2Col)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         Else
             objColumnHeader.Text = lblIndex2.Text
         End If
@@ -80,8 +80,8 @@ Partial Class FrmMainSummaryCo
 
         ' Column to store Vehicle Index3 date
         objColumnHeader = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.VehicleIndex3Col)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         Else
             objColumnHeader.Text = lblIndex3.Text
         End If
@@ -141,13 +141,13 @@ Partial Class FrmMainSummaryCo
         ' k, so user-defined 1 is at 13 and user-defined 10 at 22. Heading and visibility come
         ' from the Document{k}UserDefinedCol and Document{k}UserDefinedVisibleCol settings of row
         ' 0.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document1UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
             ' Only a visibility value of exactly 0 hides the column, with width 0. Any other
             ' value, including negatives, shows it at 85. The column is added either way, so the
             ' index of every later column stays fixed.
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document1UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -164,10 +164,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 2
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 14.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document2UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document2UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -181,10 +181,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 3
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 15.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document3UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document3UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -198,10 +198,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 4
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 16.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document4UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document4UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -215,10 +215,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 5
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 17.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document5UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document5UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -232,10 +232,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 6
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 18.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document6UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document6UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -249,10 +249,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 7
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 19.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document7UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document7UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -266,10 +266,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 8
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 20.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document8UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document8UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -283,10 +283,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 9
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 21.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document9UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document9UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -300,10 +300,10 @@ Partial Class FrmMainSummaryCo
         ' Column to store User Defined 10
         objColumnHeader = New ColumnHeader
         ' Same rule as user-defined 1, at index 22, the last of the user-defined block.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document10UserDefinedCol)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.ClientConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Document10UserDefinedVisibleCol))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85

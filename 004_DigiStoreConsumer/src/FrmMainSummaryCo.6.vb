@@ -9,7 +9,7 @@ Partial Friend Class FrmMainSummaryCo
 #Region "Member Variables/Constants"
 
     ''' <summary>
-    ''' Holds the last result from a criteria-based database search. It is the source for
+    ''' Holds the last result from a database search or show-all. It is the source for
     ''' search-within filtering and stays Nothing until the first such search.
     ''' </summary>
     Private mdsDigiDocument As ClsDocumentDs
@@ -34,7 +34,7 @@ Partial Friend Class FrmMainSummaryCo
         ' The row pitch is the height of cboUserDefined1. That height is read even when this combo
         ' ends up hidden. Rows therefore follow one another with no extra spacing.
         intHeightOfTextBox = Me.cboUserDefined1.Height
-        dtbClientInfo = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.CLIENT_CONFIG_TABLE))
+        dtbClientInfo = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
         ' With an empty configuration table, nothing is moved or relabelled, and every control
         ' keeps its designer position, text and visibility.
         If dtbClientInfo.Rows.Count > 0 Then
@@ -50,20 +50,20 @@ Partial Friend Class FrmMainSummaryCo
                 Me.cboIndex1.Location = New Point(Me.cboIndex1.Location.X, intNextYPosition)
                 ' Index labels always take their text from the configuration, with " : " appended.
                 ' Document name and the date rows keep their designer text.
-                Me.lblIndex1.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_ONE))) & " : "
+                Me.lblIndex1.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text))) & " : "
 
                 'Index 2
                 intNextYPosition = intNextYPosition + intHeightOfTextBox
                 Me.lblIndex2.Location = New Point(Me.lblIndex2.Location.X, intNextYPosition)
                 Me.cboIndex2.Location = New Point(Me.cboIndex2.Location.X, intNextYPosition)
-                Me.lblIndex2.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_TWO))) & " : "
+                Me.lblIndex2.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text))) & " : "
 
 
                 'Index 3
                 intNextYPosition = intNextYPosition + intHeightOfTextBox
                 Me.lblIndex3.Location = New Point(Me.lblIndex3.Location.X, intNextYPosition)
                 Me.cboIndex3.Location = New Point(Me.cboIndex3.Location.X, intNextYPosition)
-                Me.lblIndex3.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_THREE))) & " : "
+                Me.lblIndex3.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text))) & " : "
 
 
                 'Document Name
@@ -87,7 +87,7 @@ Partial Friend Class FrmMainSummaryCo
 
                 'User Define 1
                 Dim flgUserDefined1 As Integer
-                flgUserDefined1 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_ONE)))
+                flgUserDefined1 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible)))
                 ' Only 0 hides the field. Any other value shows it, moves it to the next row and
                 ' sets its label from the configured name. A DBNull flag makes CInt throw.
                 If flgUserDefined1 = 0 Then
@@ -98,7 +98,7 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined1.Location = New Point(Me.lblUserDefined1.Location.X, intNextYPosition)
                     Me.cboUserDefined1.Location = _
                        New Point(Me.cboUserDefined1.Location.X, intNextYPosition)
-                    Me.lblUserDefined1.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_ONE))) & " : "
+                    Me.lblUserDefined1.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text))) & " : "
                     Me.lblUserDefined1.Visible = True
                     Me.cboUserDefined1.Visible = True
                 End If
@@ -107,7 +107,7 @@ Partial Friend Class FrmMainSummaryCo
                 Dim flgUserDefined2 As Integer
                 ' Same rule as user-defined field 1. Each field's position depends only on how
                 ' many earlier flags were nonzero.
-                flgUserDefined2 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_TWO)))
+                flgUserDefined2 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible)))
                 If flgUserDefined2 = 0 Then
                     Me.lblUserDefined2.Visible = False
                     Me.cboUserDefined2.Visible = False
@@ -116,13 +116,13 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined2.Location = New Point(Me.lblUserDefined2.Location.X, intNextYPosition)
                     Me.cboUserDefined2.Location = _
                        New Point(Me.cboUserDefined2.Location.X, intNextYPosition)
-                    Me.lblUserDefined2.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_TWO))) & " : "
+                    Me.lblUserDefined2.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text))) & " : "
                     Me.lblUserDefined2.Visible = True
                     Me.cboUserDefined2.Visible = True
                 End If
                 'User Define 3
                 Dim flgUserDefined3 As Integer
-                flgUserDefined3 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_THREE)))
+                flgUserDefined3 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible)))
                 If flgUserDefined3 = 0 Then
                     Me.lblUserDefined3.Visible = False
                     Me.cboUserDefined3.Visible = False
@@ -131,13 +131,13 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined3.Location = New Point(Me.lblUserDefined3.Location.X, intNextYPosition)
                     Me.cboUserDefined3.Location = _
                        New Point(Me.cboUserDefined3.Location.X, intNextYPosition)
-                    Me.lblUserDefined3.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_THREE))) & " : "
+                    Me.lblUserDefined3.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text))) & " : "
                     Me.lblUserDefined3.Visible = True
                     Me.cboUserDefined3.Visible = True
                 End If
                 'User Define 4
                 Dim flgUserDefined4 As Integer
-                flgUserDefined4 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_FOUR)))
+                flgUserDefined4 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible)))
                 If flgUserDefined4 = 0 Then
                     Me.lblUserDefined4.Visible = False
                     Me.cboUserDefined4.Visible = False
@@ -146,14 +146,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined4.Location = New Point(Me.lblUserDefined4.Location.X, intNextYPosition)
                     Me.cboUserDefined4.Location = _
                        New Point(Me.cboUserDefined4.Location.X, intNextYPosition)
-                    Me.lblUserDefined4.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_FOUR))) & " : "
+                    Me.lblUserDefined4.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text))) & " : "
                     Me.lblUserDefined4.Visible = True
                     Me.cboUserDefined4.Visible = True
                 End If
 
                 'User Define 5
                 Dim flgUserDefined5 As Integer
-                flgUserDefined5 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_FIVE)))
+                flgUserDefined5 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible)))
                 If flgUserDefined5 = 0 Then
                     Me.lblUserDefined5.Visible = False
                     Me.cboUserDefined5.Visible = False
@@ -162,14 +162,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined5.Location = New Point(Me.lblUserDefined5.Location.X, intNextYPosition)
                     Me.cboUserDefined5.Location = _
                        New Point(Me.cboUserDefined5.Location.X, intNextYPosition)
-                    Me.lblUserDefined5.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_FIVE))) & " : "
+                    Me.lblUserDefined5.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text))) & " : "
                     Me.lblUserDefined5.Visible = True
                     Me.cboUserDefined5.Visible = True
                 End If
 
                 'User Define 6
                 Dim flgUserDefined6 As Integer
-                flgUserDefined6 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_SIX)))
+                flgUserDefined6 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible)))
                 If flgUserDefined6 = 0 Then
                     Me.lblUserDefined6.Visible = False
                     Me.cboUserDefined6.Visible = False
@@ -178,14 +178,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined6.Location = New Point(Me.lblUserDefined6.Location.X, intNextYPosition)
                     Me.cboUserDefined6.Location = _
                        New Point(Me.cboUserDefined6.Location.X, intNextYPosition)
-                    Me.lblUserDefined6.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_SIX))) & " : "
+                    Me.lblUserDefined6.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text))) & " : "
                     Me.lblUserDefined6.Visible = True
                     Me.cboUserDefined6.Visible = True
                 End If
 
                 'User Define 7
                 Dim flgUserDefined7 As Integer
-                flgUserDefined7 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_SEVEN)))
+                flgUserDefined7 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible)))
                 If flgUserDefined7 = 0 Then
                     Me.lblUserDefined7.Visible = False
                     Me.cboUserDefined7.Visible = False
@@ -194,14 +194,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined7.Location = New Point(Me.lblUserDefined7.Location.X, intNextYPosition)
                     Me.cboUserDefined7.Location = _
                        New Point(Me.cboUserDefined7.Location.X, intNextYPosition)
-                    Me.lblUserDefined7.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_SEVEN))) & " : "
+                    Me.lblUserDefined7.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text))) & " : "
                     Me.lblUserDefined7.Visible = True
                     Me.cboUserDefined7.Visible = True
                 End If
 
                 'User Define 8
                 Dim flgUserDefined8 As Integer
-                flgUserDefined8 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_EIGHT)))
+                flgUserDefined8 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible)))
                 If flgUserDefined8 = 0 Then
                     Me.lblUserDefined8.Visible = False
                     Me.cboUserDefined8.Visible = False
@@ -210,14 +210,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined8.Location = New Point(Me.lblUserDefined8.Location.X, intNextYPosition)
                     Me.cboUserDefined8.Location = _
                        New Point(Me.cboUserDefined8.Location.X, intNextYPosition)
-                    Me.lblUserDefined8.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_EIGHT))) & " : "
+                    Me.lblUserDefined8.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text))) & " : "
                     Me.lblUserDefined8.Visible = True
                     Me.cboUserDefined8.Visible = True
                 End If
 
                 'User Define 9
                 Dim flgUserDefined9 As Integer
-                flgUserDefined9 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_NINE)))
+                flgUserDefined9 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible)))
                 If flgUserDefined9 = 0 Then
                     Me.lblUserDefined9.Visible = False
                     Me.cboUserDefined9.Visible = False
@@ -226,14 +226,14 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined9.Location = New Point(Me.lblUserDefined9.Location.X, intNextYPosition)
                     Me.cboUserDefined9.Location = _
                        New Point(Me.cboUserDefined9.Location.X, intNextYPosition)
-                    Me.lblUserDefined9.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_NINE))) & " : "
+                    Me.lblUserDefined9.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text))) & " : "
                     Me.lblUserDefined9.Visible = True
                     Me.cboUserDefined9.Visible = True
                 End If
 
                 'User Define 10
                 Dim flgUserDefined10 As Integer
-                flgUserDefined10 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.FLG_USERDEFINE_TEN)))
+                flgUserDefined10 = CInt(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible)))
                 If flgUserDefined10 = 0 Then
                     Me.lblUserDefined10.Visible = False
                     Me.cboUserDefined10.Visible = False
@@ -242,7 +242,7 @@ Partial Friend Class FrmMainSummaryCo
                     Me.lblUserDefined10.Location = New Point(Me.lblUserDefined10.Location.X, intNextYPosition)
                     Me.cboUserDefined10.Location = _
                        New Point(Me.cboUserDefined10.Location.X, intNextYPosition)
-                    Me.lblUserDefined10.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.NAME_USERDEFINE_TEN))) & " : "
+                    Me.lblUserDefined10.Text = GetDBStringValue(dtbClientInfo.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text))) & " : "
                     Me.lblUserDefined10.Visible = True
                     Me.cboUserDefined10.Visible = True
                 End If
@@ -298,7 +298,7 @@ Partial Friend Class FrmMainSummaryCo
             mdsDigiDocument = objDocumentEntryAp.GetDigiDocumentMaster(vstrSecondSearchCriteria)
 
             Dim dtbDigiMaster As DataTable
-            dtbDigiMaster = mdsDigiDocument.Tables(mdsDigiDocument.GetTableName(ClsDocumentDs.TableNameEnum.DIGIMASTER_TABLE))
+            dtbDigiMaster = mdsDigiDocument.Tables(mdsDigiDocument.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
             ' The count is taken on the table named DIGIMASTER_TABLE, and results are shown only
             ' when it has at least one row.
             If dtbDigiMaster.Rows.Count <> 0 Then
@@ -335,17 +335,15 @@ Partial Friend Class FrmMainSummaryCo
     End Sub
 
     ''' <summary>
-    ''' Uses the parameterless fetch and stores the result only in a local. mdsDigiDocument is left
-    ''' unchanged, so search-within still filters the last criteria-based result. This overload
-    ''' never shows the no-match message.
+    ''' Uses the parameterless fetch and keeps the result in mdsDigiDocument, so search-within
+    ''' filters the documents shown. This overload never shows the no-match message.
     ''' </summary>
     Private Sub PopulateDigiDocumentData()
         'Get data from database
         Dim objDocumentEntryAp As New ClsDocumentEntryAp(mdsDigiUser)
 
-        Dim dsDigiDocument As ClsDocumentDs
-        dsDigiDocument = objDocumentEntryAp.GetDigiDocumentMaster()
-        DisplayDigiDocumentData(dsDigiDocument)
+        mdsDigiDocument = objDocumentEntryAp.GetDigiDocumentMaster()
+        DisplayDigiDocumentData(mdsDigiDocument)
     End Sub
 
 #End Region

@@ -88,111 +88,111 @@ Partial Friend Class FrmMainSummaryCo
 					mlstviwItem.Checked = True
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ID)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
 					' SubItems(0) is the item's own empty text, so each Insert index equals the
 					' current count and maps straight to its column. The inserts must stay in this
-					' order, because an index past the count throws. View reads index 1 as the ID
-					' and index 7 as the Project text.
+					' order, because an index past the count throws. View reads index 1 as the RecNum
+					' and index 7 as the DocGuid.
 					mlstviwItem.SubItems.Insert(1, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Number)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
 					mlstviwItem.SubItems.Insert(2, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.AlphaNumberic)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
 					mlstviwItem.SubItems.Insert(3, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentModel)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
 					mlstviwItem.SubItems.Insert(4, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Department)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
 					mlstviwItem.SubItems.Insert(5, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Category)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
 					mlstviwItem.SubItems.Insert(6, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Project)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
 					mlstviwItem.SubItems.Insert(7, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Location)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
 					mlstviwItem.SubItems.Insert(8, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Machine)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
 					mlstviwItem.SubItems.Insert(9, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentType)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
 					mlstviwItem.SubItems.Insert(10, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
 					mlstviwItem.SubItems.Insert(11, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remarks)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
 					mlstviwItem.SubItems.Insert(12, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Initiator)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
 					mlstviwItem.SubItems.Insert(13, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OriginalCreationDate)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
 					mlstviwItem.SubItems.Insert(14, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OriginalLastUpdatedDate)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
 					mlstviwItem.SubItems.Insert(15, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate1)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
 					mlstviwItem.SubItems.Insert(16, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate2)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
 					mlstviwItem.SubItems.Insert(17, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate3)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
 					mlstviwItem.SubItems.Insert(18, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate4)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
 					mlstviwItem.SubItems.Insert(19, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate5)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
 					mlstviwItem.SubItems.Insert(20, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreationDate)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
 					mlstviwItem.SubItems.Insert(21, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastUpdatedDate)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
 					mlstviwItem.SubItems.Insert(22, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ImageDescription)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
 					mlstviwItem.SubItems.Insert(23, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Author)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
 					mlstviwItem.SubItems.Insert(24, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Source)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
 					mlstviwItem.SubItems.Insert(25, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Destination)))
+					mlstviwSubItem.Text = GetDBStringValue(mdtbDigiDocumentDetail.Rows(mintRowCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 					mlstviwItem.SubItems.Insert(26, mlstviwSubItem)
 					
 					lstvwDocument.Items.Add(mlstviwItem)
@@ -228,14 +228,14 @@ Partial Friend Class FrmMainSummaryCo
 				
 				For mintRowCounter = 0 To mintLoopCount - 1
 					If CType(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Archive)), Integer) = 1 Then
-						vdrDigiDocMaster(mintRowCounter).Delete()
+						mintLoopCount -= 1
 					End If
 				Next 
 				
-				' With archives hidden, this is reached with zero rows when the filter in the
+				' With archives hidden, this is reached with no row to show when the filter in the
 				' other overload matched nothing. Clear has not run yet, so the list keeps its
 				' previous items and Finally closes the progress form.
-				If vdrDigiDocMaster.Length = 0 Then
+				If mintLoopCount = 0 Then
 					MessageBox.Show("No matched document is found. " & vbCrLf & "Please change your search criteria. ", "No Document Found", 0, MessageBoxIcon.Information)
 					Exit Sub
 				End If
@@ -285,107 +285,107 @@ Partial Friend Class FrmMainSummaryCo
 					Dim mlstviwSubItem As ListViewItem.ListViewSubItem
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.ID)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
 					mlstviwItem.SubItems.Insert(1, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Number)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
 					mlstviwItem.SubItems.Insert(2, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.AlphaNumberic)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
 					mlstviwItem.SubItems.Insert(3, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentModel)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
 					mlstviwItem.SubItems.Insert(4, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Department)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
 					mlstviwItem.SubItems.Insert(5, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Category)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
 					mlstviwItem.SubItems.Insert(6, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Project)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
 					mlstviwItem.SubItems.Insert(7, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Location)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
 					mlstviwItem.SubItems.Insert(8, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Machine)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
 					mlstviwItem.SubItems.Insert(9, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentType)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
 					mlstviwItem.SubItems.Insert(10, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
 					mlstviwItem.SubItems.Insert(11, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remarks)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
 					mlstviwItem.SubItems.Insert(12, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Initiator)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
 					mlstviwItem.SubItems.Insert(13, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.OriginalCreationDate)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
 					mlstviwItem.SubItems.Insert(14, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.OriginalLastUpdatedDate)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
 					mlstviwItem.SubItems.Insert(15, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate1)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
 					mlstviwItem.SubItems.Insert(16, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate2)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
 					mlstviwItem.SubItems.Insert(17, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate3)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
 					mlstviwItem.SubItems.Insert(18, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate4)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
 					mlstviwItem.SubItems.Insert(19, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentCreationDate5)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
 					mlstviwItem.SubItems.Insert(20, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreationDate)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
 					mlstviwItem.SubItems.Insert(21, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastUpdatedDate)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
 					mlstviwItem.SubItems.Insert(22, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.ImageDescription)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
 					mlstviwItem.SubItems.Insert(23, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Author)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
 					mlstviwItem.SubItems.Insert(24, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Source)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
 					mlstviwItem.SubItems.Insert(25, mlstviwSubItem)
 					
 					mlstviwSubItem = New ListViewItem.ListViewSubItem
-					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.Destination)))
+					mlstviwSubItem.Text = GetDBStringValue(vdrDigiDocMaster(mintRowCounter).Item(mdsDigiDocMaster_Renamed.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 					mlstviwItem.SubItems.Insert(26, mlstviwSubItem)
 					
 					lstvwDocument.Items.Add(mlstviwItem)
@@ -417,7 +417,7 @@ Partial Friend Class FrmMainSummaryCo
 				' The configuration check runs before ViewDocument, so nothing is opened or
 				' unarchived without a configuration.
 				If mclsClientConfiguration.CanFindClientConfiguration = True Then
-					' Index 7 is filled from the Project column and index 1 from ID in both
+					' Index 7 is filled from the DocGuid column and index 1 from RecNum in both
 					' DisplayDigiDocumentData overloads. Reordering those inserts changes what is
 					' passed here and what CInt parses below.
 					If ViewDocument(lstvwDocument.Items.Item(lstvwDocument.SelectedIndices(0)).SubItems(7).Text) = True Then

@@ -21,13 +21,14 @@ Partial Friend Class FrmMainSummaryCo
 
         Dim mintDocument As Integer
         Dim mstrDocumentID As String
+        Dim mintDateClauseStart As Integer
 
         Try
             Cursor.Current = Cursors.WaitCursor
             mdsDocument = New ClsDocumentDs
 
-            'set AND/OR operator
-            mstrOR = " OR "
+            'set AND/OR operator: every filled field narrows the search
+            mstrOR = " AND "
             mstrAND = " AND "
 
             'Owner Name
@@ -56,9 +57,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & _
                     Replace(Me.cboIndex1.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & _
                     Replace(Me.cboIndex1.Text, "'", "''") & "%' "
                 'history lists for Index 1
                 If cboIndex1.FindString(cboIndex1.Text) = -1 Then
@@ -74,9 +75,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & _
                     Replace(Me.cboIndex2.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & _
                     Replace(Me.cboIndex2.Text, "'", "''") & "%' "
                 'history lists for Index 2
                 If cboIndex2.FindString(cboIndex2.Text) = -1 Then
@@ -92,9 +93,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & _
                     Replace(Me.cboIndex3.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & _
                     Replace(Me.cboIndex3.Text, "'", "''") & "%' "
                 'history lists for Index 3
                 If cboIndex3.FindString(cboIndex3.Text) = -1 Then
@@ -129,42 +130,43 @@ Partial Friend Class FrmMainSummaryCo
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
 
+                mintDateClauseStart = Len(mstrFirstSearchCriteria) + 1
                 If Me.cboDocumentDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
                                 CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
                                 CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboDocumentDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
                                 CDate(Me.cboDocumentDateTo.Text) & " 00:00:00# AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
                                 CDate(Me.cboDocumentDateTo.Text) & " 00:00:00' AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
                                 CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
                                 CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
                                 mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
 
             End If
@@ -177,9 +179,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & _
                     Replace(Me.cboUserDefined1.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & _
                     Replace(Me.cboUserDefined1.Text, "'", "''") & "%' "
                 'history lists for User Defined 1
                 If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then
@@ -195,9 +197,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & _
                     Replace(Me.cboUserDefined2.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & _
                     Replace(Me.cboUserDefined2.Text, "'", "''") & "%' "
                 'history lists for User Defined 2
                 If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then
@@ -213,9 +215,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & _
                     Replace(Me.cboUserDefined3.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & _
                     Replace(Me.cboUserDefined3.Text, "'", "''") & "%' "
                 'history lists for User Defined 3
                 If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then
@@ -231,9 +233,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & _
                     Replace(Me.cboUserDefined4.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & _
                     Replace(Me.cboUserDefined4.Text, "'", "''") & "%' "
                 'history lists for User Defined 4
                 If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then
@@ -249,9 +251,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & _
                     Replace(Me.cboUserDefined5.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & _
                     Replace(Me.cboUserDefined5.Text, "'", "''") & "%' "
                 'history lists for User Defined 5
                 If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then
@@ -267,9 +269,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & _
                     Replace(Me.cboUserDefined6.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & _
                     Replace(Me.cboUserDefined6.Text, "'", "''") & "%' "
                 'history lists for User Defined 6
                 If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then
@@ -285,9 +287,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & _
                     Replace(Me.cboUserDefined7.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & _
                     Replace(Me.cboUserDefined7.Text, "'", "''") & "%' "
                 'history lists for User Defined 7
                 If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then
@@ -303,9 +305,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & _
                     Replace(Me.cboUserDefined8.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & _
                     Replace(Me.cboUserDefined8.Text, "'", "''") & "%' "
                 'history lists for User Defined 8
                 If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then
@@ -321,9 +323,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & _
                     Replace(Me.cboUserDefined9.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & _
                     Replace(Me.cboUserDefined9.Text, "'", "''") & "%' "
                 'history lists for User Defined 9
                 If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then
@@ -339,9 +341,9 @@ Partial Friend Class FrmMainSummaryCo
                 If mstrSecondSearchCriteria <> String.Empty Then
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
-                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10) & " = '" & _
+                mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & _
                     Replace(Me.cboUserDefined10.Text, "'", "''") & "' "
-                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10) & " LIKE '%" & _
+                mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & _
                     Replace(Me.cboUserDefined10.Text, "'", "''") & "%' "
                 'history lists for User Defined 10
                 If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then
@@ -358,42 +360,43 @@ Partial Friend Class FrmMainSummaryCo
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
 
+                mintDateClauseStart = Len(mstrFirstSearchCriteria) + 1
                 If Me.cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
                                 CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
                                 CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboCreatedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
                                 CDate(Me.cboCreatedDateTo.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
                                 CDate(Me.cboCreatedDateTo.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
                                 CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
                                 CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDate) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
 
             End If
@@ -407,42 +410,43 @@ Partial Friend Class FrmMainSummaryCo
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrOR
                 End If
 
+                mintDateClauseStart = Len(mstrFirstSearchCriteria) + 1
                 If Me.cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
                                 CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
                                 CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboLastModifiedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
                                 CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
                                 CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
-                        Case ClsDigiUserDs.DataSourceTypeEnum.MSSQLServer
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= #" & _
+                        Case ClsDigiUserDs.DataSourceTypeEnum.Access
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
                                 CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.DataStoreProfessional
-                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " >= '" & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
                                 CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDate) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
-                    mstrSecondSearchCriteria = mstrFirstSearchCriteria
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
 
             End If
@@ -465,9 +469,9 @@ Partial Friend Class FrmMainSummaryCo
                         mstrSecondSearchCriteria = mstrSecondSearchCriteria & ") "
                         mstrSecondSearchCriteria = mstrSecondSearchCriteria & mstrAND
                     End If
-                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentID) & " IN (" & _
+                    mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & _
                         mstrDocumentID & ") "
-                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentID) & " IN (" & _
+                    mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & _
                         mstrDocumentID & ") "
                 End If
             End If
