@@ -5,7 +5,7 @@ set -uo pipefail
 cd "$(dirname "$0")"
 export DEBIAN_FRONTEND=noninteractive MONO_IOMAP=all
 need=""
-for p in mono-complete xvfb xauth libgdiplus; do
+for p in mono-complete xvfb xauth libgdiplus gcc libc6-dev; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
