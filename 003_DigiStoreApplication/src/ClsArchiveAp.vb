@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports DigiStore.PersistentAccess
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 Imports DigiStore.DataSets
 
 Public Class ClsArchiveAp

@@ -185,9 +185,9 @@ Public Class ClsConnectionMgrAp
 
     ' Get an instance of the connection, given the current values 
     Function GetConnection() As  _
-                     System.Data.OleDb.OleDbConnection
+                     Stubs.OleDb.OleDbConnection
 
-        Dim objConnection As New System.Data.OleDb.OleDbConnection
+        Dim objConnection As New Stubs.OleDb.OleDbConnection
         Dim strConnection As String
 
         strConnection = GetConnectionString()
@@ -200,9 +200,9 @@ Public Class ClsConnectionMgrAp
 
     Function GetConnection(ByVal vstrUserID As String, _
                            ByVal vstrPassword As String) As  _
-                     System.Data.OleDb.OleDbConnection
+                     Stubs.OleDb.OleDbConnection
 
-        Dim objConnection As New System.Data.OleDb.OleDbConnection
+        Dim objConnection As New Stubs.OleDb.OleDbConnection
         Dim strConnection As String
 
         strConnection = GetConnectionString(vstrUserID, _
@@ -217,7 +217,7 @@ Public Class ClsConnectionMgrAp
     ' Can connet to database?
     Public Function CanConnectToDatabase() As Boolean
 
-        Dim objConnection As System.Data.OleDb.OleDbConnection
+        Dim objConnection As Stubs.OleDb.OleDbConnection
 
         objConnection = GetConnection()
 
@@ -225,7 +225,7 @@ Public Class ClsConnectionMgrAp
             objConnection.Open()
 
             Return True
-        Catch vobjException As System.Data.OleDb.OleDbException
+        Catch vobjException As Stubs.OleDb.OleDbException
             Return False
         Finally
             objConnection.Close()
@@ -238,7 +238,7 @@ Public Class ClsConnectionMgrAp
              (ByVal vstrUserID As String, _
               ByVal vstrPassword As String) As Boolean
 
-        Dim objConnection As System.Data.OleDb.OleDbConnection
+        Dim objConnection As Stubs.OleDb.OleDbConnection
 
         objConnection = GetConnection(vstrUserID, _
                                       vstrPassword)
@@ -247,7 +247,7 @@ Public Class ClsConnectionMgrAp
             objConnection.Open()
 
             Return True
-        Catch vobjException As System.Data.OleDb.OleDbException
+        Catch vobjException As Stubs.OleDb.OleDbException
             Return False
         Finally
             objConnection.Close()

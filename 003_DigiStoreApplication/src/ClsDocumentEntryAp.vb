@@ -1,6 +1,6 @@
 Imports DigiStore.DataSets
 Imports DigiStore.PersistentAccess
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 
 Public Class ClsDocumentEntryAp
 

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports DigiStore.DataSets
 Imports DigiStore.PersistentAccess
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 
 Public Class ClsIndexValueReferenceAp
     Private Const CLASS_NAME As String = "ClsIndexValueReferenceAp"

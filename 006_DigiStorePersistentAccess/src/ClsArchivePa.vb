@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 Imports DigiStore.DataSets.ClsClientConfigurationDs
 
 Public Class ClsArchivePa
@@ -17,7 +17,7 @@ Public Class ClsArchivePa
     ' parameter:
     '           1) OleDbConnection,
     '           2) OleDbTransaction
-    Public Sub New(ByVal vsqlConnection As System.Data.OleDb.OleDbConnection, ByVal vsqlTransaction As System.Data.OleDb.OleDbTransaction)
+    Public Sub New(ByVal vsqlConnection As Stubs.OleDb.OleDbConnection, ByVal vsqlTransaction As Stubs.OleDb.OleDbTransaction)
         msqlConnection = vsqlConnection
         msqlTransaction = vsqlTransaction
     End Sub

@@ -1,5 +1,5 @@
 Imports DigiStore.DataSets
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 
 Imports DigiStore.DataSets.ClsClientConfigurationDs
 

@@ -1,6 +1,6 @@
 Option Strict On
 Imports DigiStore.DataSets
-Imports system.Data.OleDb
+Imports Stubs.OleDb
 
 Public Class ClsDocumentPa
     ' ==============================================================================================

@@ -1,6 +1,6 @@
 Imports System
 Imports DigiStore.DataSets
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 ''' <summary>
 ''' Data access for the main table of ClsIndexDefaultReferenceDs. It loads rows by
 ''' IndexDefaultRecNum, writes a dataset's pending changes through the caller's connection and

@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports Stubs.OleDb
 Imports DigiStore.DataSets
 
 
@@ -20,7 +20,7 @@ Public Class ClsIndexValueReferencePa
     ''' <param name="vsqlConnection"></param>
     ''' <param name="vsqlTransaction"></param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal vsqlConnection As System.Data.OleDb.OleDbConnection, ByVal vsqlTransaction As System.Data.OleDb.OleDbTransaction)
+    Public Sub New(ByVal vsqlConnection As Stubs.OleDb.OleDbConnection, ByVal vsqlTransaction As Stubs.OleDb.OleDbTransaction)
         msqlConnection = vsqlConnection
         msqlTransaction = vsqlTransaction
     End Sub
