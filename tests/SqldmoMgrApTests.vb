@@ -1,0 +1,71 @@
+Imports System.Linq
+Imports Npgsql
+Imports DigiStore.Application
+Imports DigiStore.DataSets
+
+' Logins and database users made through ClsSqldmoMgrAp as the login form makes them, on the local
+' PostgreSQL that .ci/run starts, where the setup made the admin login digiuser. The tests use a
+' database and a login of their own and drop them again.
+Public Class SqldmoMgrApTests
+    Implements IDisposable
+
+    Private Const SERVER_NAME As String = "(local)"
+    Private Const ADMIN_NAME As String = "digiuser"
+    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
+    Private Const DATABASE_NAME As String = "digistore_sqldmo_test"
+    Private Const LOGIN_NAME As String = "digistore_sqldmo_login"
+
+    Private ReadOnly mgr As New ClsSqldmoMgrAp(SERVER_NAME, ADMIN_NAME, ADMIN_PASSWORD)
+
+    Public Sub New()
+        DropOwnNames()
+        mgr.CreateDatabase(DATABASE_NAME)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DropOwnNames()
+    End Sub
+
+    ' FrmUserLoginCo: a user with no login gets one and a database user, and can then log in.
+    <Fact>
+    Public Sub NewLoginAndDatabaseUserAreFoundAndTheLoginConnects()
+        Assert.False(mgr.CanFindServerLogin(LOGIN_NAME))
+        mgr.CreateServerLogin(LOGIN_NAME, "Secret-1", "db_owner")
+        Assert.False(mgr.CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
+        mgr.CreateDatabaseUser(DATABASE_NAME, LOGIN_NAME, LOGIN_NAME, "db_owner")
+
+        Assert.True(mgr.CanFindServerLogin(LOGIN_NAME.ToUpper()))
+        Assert.True(mgr.CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
+
+        Dim connectionMgr As New ClsConnectionMgrAp(ClsDigiUserDs.DataSourceTypeEnum.SqlServer, SERVER_NAME, DATABASE_NAME, 15)
+        Assert.True(connectionMgr.CanConnectToDatabase(LOGIN_NAME, "Secret-1"))
+        Assert.False(connectionMgr.CanConnectToDatabase(LOGIN_NAME, "Secret-2"))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseUserForAMissingDatabaseThrowsItsMessage()
+        Dim ex As Exception = Assert.Throws(Of Exception)( _
+            Sub() mgr.CreateDatabaseUser("digistore_sqldmo_none", LOGIN_NAME, LOGIN_NAME))
+        Assert.Contains("The database digistore_sqldmo_none does not exist in server (local).", ex.Message)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseNamesAndFindDatabaseSeeTheNewDatabase()
+        Assert.Contains(DATABASE_NAME, mgr.GetDatabaseNames().Cast(Of String)())
+        Assert.True(mgr.CanFindDatabase(DATABASE_NAME.ToUpper()))
+        Assert.False(mgr.CanFindDatabase("digistore_sqldmo_none"))
+    End Sub
+
+    Private Shared Sub DropOwnNames()
+        Using cn As New NpgsqlConnection("Host=localhost;Database=postgres;Pooling=false;Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
+            cn.Open()
+            For Each strSql As String In New String() { _
+                    "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", _
+                    "DROP ROLE IF EXISTS " & LOGIN_NAME}
+                Using cmd As New NpgsqlCommand(strSql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+End Class
