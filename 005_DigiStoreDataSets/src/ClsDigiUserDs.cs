@@ -1,6 +1,6 @@
 using System;
 using System.Data;
-using System.Data.OleDb;
+using Stubs.OleDb;
 
 namespace DigiStore.DataSets
 {
@@ -35,6 +35,7 @@ namespace DigiStore.DataSets
             None = 0,
             SqlServer = 1,
             Access = 2,
+            AccessDB = Access,
         }
         public enum TableNameEnum
         {
