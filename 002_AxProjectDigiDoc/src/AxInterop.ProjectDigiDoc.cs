@@ -13,7 +13,7 @@ namespace AxProjectDigiDoc
     /// </summary>
     [DesignTimeVisible(true)]
     [ClsidAttribute("{b797b7ee-44f3-4117-a61c-0ac4b39dbdee}")]
-    public class AxDigiDoc : System.Windows.Forms.AxHost
+    public class AxDigiDoc : Stubs.DigiDoc.AxHost
     {
         /// <summary>
         /// Typed interface to the live control. It stays null until AttachInterfaces runs, which
