@@ -1,7 +1,9 @@
 // Stand-in for System.Windows.Forms.AxHost, the host of an ActiveX control. Mono's AxHost cannot
 // create a window or the control, so 002's AxDigiDoc derives from this one: it creates the managed
-// stand-in registered for the CLSID, docks it as its child, then calls AttachInterfaces and
-// CreateSink as AxHost does once the control exists.
+// stand-in registered for the CLSID, docks it as its child, then calls AttachInterfaces as AxHost
+// does once the control exists. It does not call CreateSink and DetachSink: the control has no
+// events (__DigiDoc is empty), and the Mono AxHost.ConnectionPointCookie that 002's CreateSink
+// makes throws from its finalizer, which ends the process.
 namespace Stubs.DigiDoc
 {
     using System;
@@ -29,7 +31,6 @@ namespace Stubs.DigiDoc
             ocx.Dock = DockStyle.Fill;
             Controls.Add(ocx);
             AttachInterfaces();
-            CreateSink();
         }
 
         public object GetOcx()
@@ -47,15 +48,6 @@ namespace Stubs.DigiDoc
 
         protected virtual void DetachSink()
         {
-        }
-
-        protected override void Dispose(bool disposing)
-        {
-            if (disposing)
-            {
-                DetachSink();
-            }
-            base.Dispose(disposing);
         }
 
         [AttributeUsage(AttributeTargets.Class, Inherited = false)]
