@@ -76,7 +76,7 @@ Public Class DigiDocTests
             ILDocOcxMain.ReadImage(file, 2)
             ILDocOcxMain.SetAbsoluteZoomLevel(1)
             ILDocOcxMain.Visible = True
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
             Using shown As New Bitmap(ILDocOcxMain.Width, ILDocOcxMain.Height), g As Graphics = Graphics.FromImage(shown)
                 g.CopyFromScreen(ILDocOcxMain.PointToScreen(Point.Empty), Point.Empty, shown.Size)
                 Assert.Equal(Color.Blue.ToArgb(), shown.GetPixel(shown.Width \ 2 + 20, shown.Height \ 2 + 10).ToArgb())
