@@ -601,7 +601,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnGetDocumentDateFrom.Location = New System.Drawing.Point(276, 115)
         Me.btnGetDocumentDateFrom.Name = "btnGetDocumentDateFrom"
-        Me.btnGetDocumentDateFrom.Size = New System.Drawing.Size(24, 18)
+        Me.btnGetDocumentDateFrom.Size = New System.Drawing.Size(24, 19)
         Me.btnGetDocumentDateFrom.TabIndex = 12
         Me.btnGetDocumentDateFrom.Text = "..."
         '
@@ -624,7 +624,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnGetDocumentDateTo.Location = New System.Drawing.Point(276, 136)
         Me.btnGetDocumentDateTo.Name = "btnGetDocumentDateTo"
-        Me.btnGetDocumentDateTo.Size = New System.Drawing.Size(24, 18)
+        Me.btnGetDocumentDateTo.Size = New System.Drawing.Size(24, 19)
         Me.btnGetDocumentDateTo.TabIndex = 15
         Me.btnGetDocumentDateTo.Text = "..."
         '
@@ -797,7 +797,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnCreatedFromDate.Location = New System.Drawing.Point(276, 367)
         Me.btnCreatedFromDate.Name = "btnCreatedFromDate"
-        Me.btnCreatedFromDate.Size = New System.Drawing.Size(24, 18)
+        Me.btnCreatedFromDate.Size = New System.Drawing.Size(24, 19)
         Me.btnCreatedFromDate.TabIndex = 38
         Me.btnCreatedFromDate.Text = "..."
         '
@@ -820,7 +820,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnCreatedToDate.Location = New System.Drawing.Point(276, 388)
         Me.btnCreatedToDate.Name = "btnCreatedToDate"
-        Me.btnCreatedToDate.Size = New System.Drawing.Size(24, 18)
+        Me.btnCreatedToDate.Size = New System.Drawing.Size(24, 19)
         Me.btnCreatedToDate.TabIndex = 41
         Me.btnCreatedToDate.Text = "..."
         '
@@ -843,7 +843,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnModifiedFromDate.Location = New System.Drawing.Point(276, 409)
         Me.btnModifiedFromDate.Name = "btnModifiedFromDate"
-        Me.btnModifiedFromDate.Size = New System.Drawing.Size(24, 18)
+        Me.btnModifiedFromDate.Size = New System.Drawing.Size(24, 19)
         Me.btnModifiedFromDate.TabIndex = 44
         Me.btnModifiedFromDate.Text = "..."
         '
@@ -866,7 +866,7 @@ Partial Friend Class FrmMainSummaryCo
         '
         Me.btnModifiedToDate.Location = New System.Drawing.Point(276, 430)
         Me.btnModifiedToDate.Name = "btnModifiedToDate"
-        Me.btnModifiedToDate.Size = New System.Drawing.Size(24, 18)
+        Me.btnModifiedToDate.Size = New System.Drawing.Size(24, 19)
         Me.btnModifiedToDate.TabIndex = 47
         Me.btnModifiedToDate.Text = "..."
         '
