@@ -1,0 +1,140 @@
+Imports Microsoft.Win32
+Imports Npgsql
+Imports KeyManagement
+Imports DigiStore.Application
+Imports DigiStore.Consumer
+Imports DigiStore.DataSets
+
+' The start and the forms around it: registration, login and about. Registry values that a test
+' writes under the client key are put back afterwards.
+Public Class StartTests
+    Implements IDisposable
+
+    Private Const CLIENT_KEY As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
+    Private Const ADMIN_NAME As String = "digiuser"
+    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in ModCommon
+    Private Const DATABASE_NAME As String = "digistore_login_test"
+    Private Const LOGIN_NAME As String = "digistore_login_user"
+
+    Private ReadOnly mOldValues As New Dictionary(Of String, Object)
+
+    Private Sub SetClientValue(ByVal vstrName As String, ByVal vstrValue As String)
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(CLIENT_KEY)
+            If Not mOldValues.ContainsKey(vstrName) Then mOldValues(vstrName) = key.GetValue(vstrName)
+            key.SetValue(vstrName, vstrValue)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(CLIENT_KEY)
+            For Each pair As KeyValuePair(Of String, Object) In mOldValues
+                If pair.Value Is Nothing Then key.DeleteValue(pair.Key, False) Else key.SetValue(pair.Key, pair.Value)
+            Next
+        End Using
+    End Sub
+
+    ' J1: on a fresh registry the start shows the registration form in its first-time state, and
+    ' its Close ends the program before the login or the main window.
+    <Fact>
+    Public Sub TheStartOnAFreshRegistryAsksForRegistrationAndItsCloseEndsTheProgram()
+        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(CLIENT_KEY & "\RKey", True)
+            If key IsNot Nothing Then key.Flush()
+        End Using
+        Registry.LocalMachine.DeleteSubKeyTree(CLIENT_KEY & "\RKey", False)
+
+        Dim blnInitialEnabled, blnFinalEnabled, blnContinueVisible As Boolean
+        Using driver As New FormDriver(Sub(f)
+                                           If TypeOf f Is FrmRegistrationCo Then
+                                               blnInitialEnabled = FormDriver.Find(Of GroupBox)(f, "gbInitialReg").Enabled
+                                               blnFinalEnabled = FormDriver.Find(Of GroupBox)(f, "gbFinalRegistration").Enabled
+                                               blnContinueVisible = FormDriver.Find(Of Button)(f, "btnContinue").Visible
+                                               FormDriver.Find(Of Button)(f, "btnClose").PerformClick()
+                                           End If
+                                       End Sub)
+            ModMain.Main()
+            Assert.Equal(New String() {"FrmRegistrationCo"}, driver.Seen.ToArray())
+        End Using
+        Assert.True(blnInitialEnabled)
+        Assert.False(blnFinalEnabled)
+        Assert.False(blnContinueVisible)
+        Assert.Equal(KeyManager.enumRegState.Not_Registered, New KeyManager(REG_MAIN_PATH_2).CurrentState)
+    End Sub
+
+    ' J2: with the key boxes empty, Initial Register changes neither the licence nor the settings.
+    <Fact>
+    Public Sub InitialRegisterWithEmptyKeyBoxesChangesNothing()
+        Dim objRegistry As New ClsRegistryMgrAp(REG_MAIN_PATH)
+        SetClientValue("CompanyName", objRegistry.Read("CompanyName"))
+        Dim strBefore As String = objRegistry.Read("InitialRegKey") & "|" & objRegistry.Read("SerialKey")
+
+        Using form As New FrmRegistrationCo(KeyManager.enumRegState.Not_Registered)
+            CType(form, Form).Show()
+            FormDriver.Find(Of Button)(form, "btnInitialRegister").PerformClick()
+            Assert.False(FormDriver.Find(Of Button)(form, "btnContinue").Visible)
+            form.Close()
+        End Using
+
+        Assert.Equal(strBefore, objRegistry.Read("InitialRegKey") & "|" & objRegistry.Read("SerialKey"))
+        Assert.Equal(KeyManager.enumRegState.Not_Registered, New KeyManager(REG_MAIN_PATH_2).QueryRegistration())
+    End Sub
+
+    ' J16: About shows the registration details that the registry holds.
+    <Fact>
+    Public Sub AboutShowsTheRegistrationDetailsThatTheRegistryHolds()
+        SetClientValue("CompanyName", "About Test Company")
+        SetClientValue("SerialKey", "about-test-serial")
+        Using form As New FrmAboutCo()
+            form.Show()
+            Dim strText As String = FormDriver.Find(Of Label)(form, "lblReg").Text
+            Assert.Contains("licensed to : About Test Company", strText)
+            Assert.Contains("Serial Key : about-test-serial", strText)
+            form.Close()
+        End Using
+    End Sub
+
+    ' J3: the login form refuses a wrong password (the offer of a new login is declined), then
+    ' lets the user in with the right one and makes the user a database user.
+    <Fact>
+    Public Sub LoginRefusesAWrongPasswordThenLetsTheUserIn()
+        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
+              "CREATE DATABASE " & DATABASE_NAME, "CREATE ROLE " & LOGIN_NAME & " LOGIN PASSWORD 'Right-1'")
+        Try
+            SetClientValue("DataSource", "1")
+            Dim dsUser As New ClsDigiUserDs(String.Empty, String.Empty, "Demo", "DigiStore", "(local)", DATABASE_NAME)
+            Dim intTries As Integer
+            Dim blnRefused As Boolean
+            Dim blnLoggedIn As Boolean
+            Using driver As New FormDriver(Sub(f)
+                                               If FormDriver.IsMessageBox(f) Then
+                                                   blnRefused = f.Text = "Cannot Connect"
+                                                   f.DialogResult = DialogResult.No
+                                               ElseIf TypeOf f Is FrmUserLoginCo Then
+                                                   intTries += 1
+                                                   FormDriver.Find(Of TextBox)(f, "txtUserID").Text = LOGIN_NAME
+                                                   FormDriver.Find(Of TextBox)(f, "txtPassword").Text = If(intTries = 1, "Wrong-1", "Right-1")
+                                                   FormDriver.Click(f, "btnOK")
+                                               End If
+                                           End Sub)
+                blnLoggedIn = New FrmUserLoginCo().ShowDialog(dsUser)
+            End Using
+            Assert.True(blnRefused)
+            Assert.True(blnLoggedIn)
+            Assert.Equal(LOGIN_NAME, dsUser.UserID)
+            Assert.True(New ClsSqldmoMgrAp("(local)", ADMIN_NAME, ADMIN_PASSWORD).CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
+        Finally
+            NpgsqlConnection.ClearAllPools()
+            Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
+        End Try
+    End Sub
+
+    Private Shared Sub Admin(ByVal ParamArray varrSql() As String)
+        Using cn As New NpgsqlConnection("Host=localhost;Database=postgres;Pooling=false;Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
+            cn.Open()
+            For Each strSql As String In varrSql
+                Using cmd As New NpgsqlCommand(strSql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+End Class
