@@ -105,6 +105,13 @@ Public MustInherit Class DataLayerTests
         Return abytTif
     End Function
 
+    ' FrmUserLoginCo: a database that is not there is a failed login, not an error.
+    <Fact>
+    Public Sub CanConnectToDatabaseIsFalseForAMissingDatabase()
+        Assert.True(New ClsConnectionMgrAp(DataSourceType, "(local)", DATABASE_NAME, 15).CanConnectToDatabase(ADMIN_NAME, ADMIN_PASSWORD))
+        Assert.False(New ClsConnectionMgrAp(DataSourceType, "(local)", "digistore_oledb_none", 15).CanConnectToDatabase(ADMIN_NAME, ADMIN_PASSWORD))
+    End Sub
+
     <Fact>
     Public Sub AddedDocumentIsFoundByADateRangeSearch()
         Dim dtmToday As Date = Now
@@ -331,6 +338,11 @@ Public Class PostgreSqlDataLayerTests
         MyBase.Dispose()
         NpgsqlConnection.ClearAllPools()
         Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "postgres")
+    End Sub
+
+    <Fact>
+    Public Sub CanConnectToDatabaseIsFalseForAWrongPassword()
+        Assert.False(New ClsConnectionMgrAp(DataSourceType, "(local)", DATABASE_NAME, 15).CanConnectToDatabase(ADMIN_NAME, "wrong"))
     End Sub
 
     Private Shared Sub Admin(ByVal vstrSql As String, ByVal vstrDatabase As String)
