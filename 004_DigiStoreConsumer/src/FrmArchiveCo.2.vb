@@ -241,7 +241,7 @@ Partial Friend Class FrmArchiveCo
         '* 1. Get the data from database (Application Layer)
         lds = loDocumentEntry.GetDigiDocumentMaster(vstrSecondSearchCriteria)
         '* 2. Display the data (Presentaiton Layer)
-        If lds.Tables(lds.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows.Count <> 0 Then
+        If lds.Tables(lds.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows.Count <> 0 Then
             ' When the search matches nothing, the list is not redrawn, so the previous
             ' results stay visible behind the message.
             Call DisplayDigiDocumentData(lds)

@@ -35,7 +35,7 @@ Partial Friend Class FrmArchiveCo
 
 		' Both lists read this same table and split it by the Archive column. The dataset must
 		' already hold the document table under the name GetTableName returns.
-		Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable))
+		Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
 
 		' Cleared before loading so that a reload replaces the rows rather than appending
 		' duplicates.
@@ -59,7 +59,7 @@ Partial Friend Class FrmArchiveCo
 			' the threshold makes cancelling slower to react; lowering it makes loading slower.
 			If intCntrRecPc > 15 Then
 				lstvwDocument.EndUpdate()
-				Application.DoEvents()
+				System.Windows.Forms.Application.DoEvents()
 				lstvwDocument.BeginUpdate()
 				' Cancel is only checked at these yield points, so up to 16 more rows can be added
 				' after the click. Rows already added stay in the list; it is not cleared on
@@ -78,7 +78,7 @@ Partial Friend Class FrmArchiveCo
 			' The Archive column must convert to Integer and be exactly 0 (current) or 1
 			' (archived). Any other value throws, which stops the load partway with the rows so
 			' far already in the list.
-			Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Archive)))
+			Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
 				Case Is = 0
 					blnStatus = True
 				Case Is = 1
@@ -96,107 +96,107 @@ Partial Friend Class FrmArchiveCo
 				objListView = New ListViewItem()
 				objListViewSub = New ListViewItem.ListViewSubItem()
 
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileID)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
 				objListView.SubItems.Insert(1, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentName)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
 				objListView.SubItems.Insert(2, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
 				objListView.SubItems.Insert(3, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Owner)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
 				objListView.SubItems.Insert(4, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
 				objListView.SubItems.Insert(5, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
 				objListView.SubItems.Insert(6, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
 				objListView.SubItems.Insert(7, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
 				objListView.SubItems.Insert(8, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
 				objListView.SubItems.Insert(9, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
 				objListView.SubItems.Insert(10, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
 				objListView.SubItems.Insert(11, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
 				objListView.SubItems.Insert(12, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
 				objListView.SubItems.Insert(13, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
 				objListView.SubItems.Insert(14, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
 				objListView.SubItems.Insert(15, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
 				objListView.SubItems.Insert(16, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
 				objListView.SubItems.Insert(17, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
 				objListView.SubItems.Insert(18, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedWhen)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
 				objListView.SubItems.Insert(19, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastUpdatedWhen)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
 				objListView.SubItems.Insert(20, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionIndex)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
 				objListView.SubItems.Insert(21, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
 				objListView.SubItems.Insert(22, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileName)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
 				objListView.SubItems.Insert(23, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileUrl)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
 				objListView.SubItems.Insert(24, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileExtension)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
 				objListView.SubItems.Insert(25, objListViewSub)
 
 				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileSize)))
+				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 				objListView.SubItems.Insert(26, objListViewSub)
 
 				' The item is added only after all 26 fields are filled, so a conversion failure
@@ -239,12 +239,12 @@ Partial Friend Class FrmArchiveCo
 			' duplicates.
 			lstvwDocumentArchive.Items.Clear()
 
-			Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable))
+			Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
 
 			Dim intTotalRows, intCntr As Integer
 			intTotalRows = objTable.Rows.Count
 
-			lstvwDocument.BeginUpdate()
+			lstvwDocumentArchive.BeginUpdate()
 
 			Dim intCntrRecPc As Integer
 
@@ -255,11 +255,11 @@ Partial Friend Class FrmArchiveCo
 
 				intCntrRecPc += 1
 				If intCntrRecPc > 15 Then
-					lstvwDocument.EndUpdate()
-					Application.DoEvents()
-					lstvwDocument.BeginUpdate()
+					lstvwDocumentArchive.EndUpdate()
+					System.Windows.Forms.Application.DoEvents()
+					lstvwDocumentArchive.BeginUpdate()
 					If frmMessage.Cancel = blnTRUE Then
-						lstvwDocument.EndUpdate()
+						lstvwDocumentArchive.EndUpdate()
 						' Exit Sub still runs the Finally block, so the progress form is closed on
 						' cancel as well.
 						Exit Sub
@@ -272,7 +272,7 @@ Partial Friend Class FrmArchiveCo
 
 				' The same Archive rule as the current list, inverted. Only rows with 1 are shown
 				' here, so between the two methods each valid row appears in exactly one list.
-				Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Archive)))
+				Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
 					Case Is = 0
 						blnStatus = False
 					Case Is = 1
@@ -288,107 +288,107 @@ Partial Friend Class FrmArchiveCo
 					objListView = New ListViewItem()
 					objListViewSub = New ListViewItem.ListViewSubItem()
 
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileID)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
 					objListView.SubItems.Insert(1, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentName)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
 					objListView.SubItems.Insert(2, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
 					objListView.SubItems.Insert(3, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Owner)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
 					objListView.SubItems.Insert(4, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
 					objListView.SubItems.Insert(5, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
 					objListView.SubItems.Insert(6, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
 					objListView.SubItems.Insert(7, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
 					objListView.SubItems.Insert(8, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
 					objListView.SubItems.Insert(9, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
 					objListView.SubItems.Insert(10, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
 					objListView.SubItems.Insert(11, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
 					objListView.SubItems.Insert(12, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
 					objListView.SubItems.Insert(13, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
 					objListView.SubItems.Insert(14, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
 					objListView.SubItems.Insert(15, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
 					objListView.SubItems.Insert(16, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
 					objListView.SubItems.Insert(17, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
 					objListView.SubItems.Insert(18, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedWhen)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
 					objListView.SubItems.Insert(19, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastUpdatedWhen)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
 					objListView.SubItems.Insert(20, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionIndex)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
 					objListView.SubItems.Insert(21, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
 					objListView.SubItems.Insert(22, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileName)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
 					objListView.SubItems.Insert(23, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileUrl)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
 					objListView.SubItems.Insert(24, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileExtension)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
 					objListView.SubItems.Insert(25, objListViewSub)
 
 					objListViewSub = New ListViewItem.ListViewSubItem()
-					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FileSize)))
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 					objListView.SubItems.Insert(26, objListViewSub)
 
 					lstvwDocumentArchive.Items.Add(objListView)
@@ -397,7 +397,7 @@ Partial Friend Class FrmArchiveCo
 
 		Finally
 			frmMessage.Close()
-			lstvwDocument.EndUpdate()
+			lstvwDocumentArchive.EndUpdate()
 		End Try
 
 	End Sub

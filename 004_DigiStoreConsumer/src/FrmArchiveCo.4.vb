@@ -24,6 +24,7 @@ Partial Friend Class FrmArchiveCo
         Dim strAnd As String
         Dim i As Integer
         Dim strDocumentList As String
+        Dim intDateStart As Integer
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -35,8 +36,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colOWNER_NAME) & " = '" & Replace(cboOwnerName.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colOWNER_NAME) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & Replace(cboOwnerName.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''") & "%' "
                 If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then cboOwnerName.Items.Add(cboOwnerName.Text)
             End If
 
@@ -44,8 +45,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_1) & " = '" & Replace(cboIndex1.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboIndex1.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''") & "%' "
                 If cboIndex1.FindString(cboIndex1.Text) = -1 Then cboIndex1.Items.Add(cboIndex1.Text)
             End If
 
@@ -53,8 +54,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_2) & " = '" & Replace(cboIndex2.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboIndex2.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''") & "%' "
                 If cboIndex2.FindString(cboIndex2.Text) = -1 Then cboIndex2.Items.Add(cboIndex2.Text)
             End If
 
@@ -62,8 +63,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_3) & " = '" & Replace(cboIndex3.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colINDEX_3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboIndex3.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''") & "%' "
                 If cboIndex3.FindString(cboIndex3.Text) = -1 Then cboIndex3.Items.Add(cboIndex3.Text)
             End If
 
@@ -71,40 +72,41 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_NAME) & " = '" & Replace(cboDocumentName.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_NAME) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboDocumentName.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''") & "%' "
                 If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then cboDocumentName.Items.Add(cboDocumentName.Text)
             End If
 
             If cboDocumentDateFrom.Text <> String.Empty Or cboDocumentDateTo.Text <> String.Empty Then
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+                intDateStart = Len(strFirstCriteria)
 
                 If cboDocumentDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboDocumentDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOC_DATE) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If
                 End If
             End If
@@ -113,8 +115,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_1) & " = '" & Replace(cboUserDefined1.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_1) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboUserDefined1.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''") & "%' "
                 If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then cboUserDefined1.Items.Add(cboUserDefined1.Text)
             End If
 
@@ -122,8 +124,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_2) & " = '" & Replace(cboUserDefined2.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_2) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboUserDefined2.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''") & "%' "
                 If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then cboUserDefined2.Items.Add(cboUserDefined2.Text)
             End If
 
@@ -131,8 +133,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_3) & " = '" & Replace(cboUserDefined3.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_3) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboUserDefined3.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''") & "%' "
                 If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then cboUserDefined3.Items.Add(cboUserDefined3.Text)
             End If
 
@@ -140,8 +142,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_4) & " = '" & Replace(cboUserDefined4.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_4) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboUserDefined4.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''") & "%' "
                 If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then cboUserDefined4.Items.Add(cboUserDefined4.Text)
             End If
 
@@ -149,8 +151,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_5) & " = '" & Replace(cboUserDefined5.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_5) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboUserDefined5.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''") & "%' "
                 If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then cboUserDefined5.Items.Add(cboUserDefined5.Text)
             End If
 
@@ -158,8 +160,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_6) & " = '" & Replace(cboUserDefined6.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_6) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboUserDefined6.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''") & "%' "
                 If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then cboUserDefined6.Items.Add(cboUserDefined6.Text)
             End If
 
@@ -167,8 +169,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_7) & " = '" & Replace(cboUserDefined7.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_7) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboUserDefined7.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''") & "%' "
                 If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then cboUserDefined7.Items.Add(cboUserDefined7.Text)
             End If
 
@@ -176,8 +178,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_8) & " = '" & Replace(cboUserDefined8.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_8) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboUserDefined8.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''") & "%' "
                 If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then cboUserDefined8.Items.Add(cboUserDefined8.Text)
             End If
 
@@ -185,8 +187,8 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_9) & " = '" & Replace(cboUserDefined9.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_9) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboUserDefined9.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''") & "%' "
                 If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then cboUserDefined9.Items.Add(cboUserDefined9.Text)
             End If
 
@@ -194,40 +196,41 @@ Partial Friend Class FrmArchiveCo
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
 
-                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_10) & " = '" & Replace(cboUserDefined10.Text, "'", "''") & "' "
-                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUD_10) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''") & "%' "
+                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboUserDefined10.Text, "'", "''") & "' "
+                strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''") & "%' "
                 If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then cboUserDefined10.Items.Add(cboUserDefined10.Text)
             End If
 
             If cboCreatedDateFrom.Text <> String.Empty Or cboCreatedDateTo.Text <> String.Empty Then
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+                intDateStart = Len(strFirstCriteria)
 
                 If cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboCreatedDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.COL_CREATED_DATE) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If
                 End If
             End If
@@ -235,32 +238,33 @@ Partial Friend Class FrmArchiveCo
             If cboLastModifiedDateFrom.Text <> String.Empty Or cboLastModifiedDateTo.Text <> String.Empty Then
                 If strFirstCriteria <> String.Empty Then strFirstCriteria &= strOr
                 If strSecondCriteria <> String.Empty Then strSecondCriteria &= strOr
+                intDateStart = Len(strFirstCriteria)
 
                 If cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59# "
-                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59# "
+                        Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboLastModifiedDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
-                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlClient
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colUPDATED_DATE) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                            Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
                         End Select
-                        strSecondCriteria = strFirstCriteria
+                        strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If
                 End If
             End If
@@ -284,8 +288,8 @@ Partial Friend Class FrmArchiveCo
                         strSecondCriteria &= strAnd
                     End If
 
-                    strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOCUMENT_ID) & " IN (" & strDocumentList & ") "
-                    strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.colDOCUMENT_ID) & " IN (" & strDocumentList & ") "
+                    strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentList & ") "
+                    strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentList & ") "
                 End If
             End If
 

@@ -28,7 +28,7 @@ Partial Friend Class FrmArchiveCo
             strOperatorJoin = " OR "
             strRelationalJoin = " AND "
 
-            'Search based on account number
+            'Search based on owner name
             If strFirstCriteriaSearch <> String.Empty Then
                 ' Both strings start as Nothing, which VB compares equal to String.Empty, so
                 ' the first field gets no leading OR. Every later field is preceded by one.
@@ -38,163 +38,161 @@ Partial Friend Class FrmArchiveCo
                 strSecondCriteriaSearch += strOperatorJoin
             End If
             ' Single quotes in the keyword are doubled so they stay inside the literal. For
-            ' example, O'Neil becomes AccountNumber = 'O''Neil'.
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnAccountNumber) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            ' example, O'Neil becomes OwnerName = 'O''Neil'.
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
             ' The keyword is wrapped in % on both sides, so a keyword of 12 matches 2012, 120
             ' or A12B.
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnAccountNumber) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on year
+            'Search based on index level 1
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            ' Year and period are compared as quoted text, the same way as the text fields, so
-            ' one keyword can be tested against every field.
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnYear) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnYear) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on period
+            'Search based on index level 2
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnPeriod) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnPeriod) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on document desc 1
+            'Search based on index level 3
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentDesc1) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentDesc1) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on document desc 2
+            'Search based on document name
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentDesc2) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentDesc2) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 16
+            'Search based on index level 4
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText16) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText16) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 17
+            'Search based on index level 5
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText17) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText17) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 18
+            'Search based on index level 6
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText18) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText18) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 19
+            'Search based on index level 7
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText19) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText19) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 20
+            'Search based on index level 8
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText20) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText20) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 21
+            'Search based on index level 9
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText21) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText21) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 22
+            'Search based on index level 10
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText22) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText22) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 23
+            'Search based on index level 11
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText23) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText23) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 24
+            'Search based on index level 12
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText24) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText24) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 25
+            'Search based on index level 13
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText25) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText25) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
-            'Search based on custom text 12
+            'Search based on remark
             If strFirstCriteriaSearch <> String.Empty Then
                 strFirstCriteriaSearch += strOperatorJoin
             End If
             If strSecondCriteriaSearch <> String.Empty Then
                 strSecondCriteriaSearch += strOperatorJoin
             End If
-            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText12) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
-            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnCustomText12) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
+            strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & " = '" & Replace(cboKeyword.Text, "'", "''") & "' "
+            strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark) & " LIKE '%" & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             ' The result is limited to the listed documents only when the box is checked and
             ' the list has at least one item. With an empty list, the filters cover the whole
@@ -230,9 +228,9 @@ Partial Friend Class FrmArchiveCo
                         strSecondCriteriaSearch += strRelationalJoin
                     End If
                     ' The same ID list limits both filters. For example, the first filter ends
-                    ' as (... OR CustomText12 = 'x' ) AND DocumentID IN (5, 9, 12).
-                    strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentID) & " IN (" & strDocumentID & ") "
-                    strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentColumnDocumentID) & " IN (" & strDocumentID & ") "
+                    ' as (... OR Remark = 'x' ) AND RecNum IN (5, 9, 12).
+                    strFirstCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentID & ") "
+                    strSecondCriteriaSearch += objDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentID & ") "
                 End If
             End If
 

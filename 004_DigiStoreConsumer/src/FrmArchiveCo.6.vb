@@ -31,7 +31,7 @@ Partial Friend Class FrmArchiveCo
         intHeight = cboUserDefined1.Height
         ' The table and column names come from the data set's own name lookups, so a renamed
         ' column changes here only through the enums.
-        dtConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration))
+        dtConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
         If dtConfig.Rows.Count > 0 Then
             ' The panel is hidden while its controls move. The Finally block always makes it
             ' visible again, even if it was hidden before this call or a read below throws.
@@ -45,17 +45,17 @@ Partial Friend Class FrmArchiveCo
                 cboIndex1.Location = New Point(cboIndex1.Location.X, intTop)
                 ' Each index caption comes from the configuration with " : " appended. The three
                 ' index rows are always shown and are not governed by an active flag.
-                lblIndex1.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Caption))) & " : "
+                lblIndex1.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text))) & " : "
 
                 intTop = intTop + intHeight
                 lblIndex2.Location = New Point(lblIndex2.Location.X, intTop)
                 cboIndex2.Location = New Point(cboIndex2.Location.X, intTop)
-                lblIndex2.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Caption))) & " : "
+                lblIndex2.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text))) & " : "
 
                 intTop = intTop + intHeight
                 lblIndex3.Location = New Point(lblIndex3.Location.X, intTop)
                 cboIndex3.Location = New Point(cboIndex3.Location.X, intTop)
-                lblIndex3.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Caption))) & " : "
+                lblIndex3.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text))) & " : "
 
                 ' The document name row takes its place in the stack but keeps its designer
                 ' caption.
@@ -79,7 +79,7 @@ Partial Friend Class FrmArchiveCo
                 ' The active flag must convert with CInt. A DBNull or non-numeric value throws
                 ' here, which leaves this field and every row below it unplaced. Zero hides the
                 ' field, and any other number shows it.
-                intUserDefined1 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined1Active)))
+                intUserDefined1 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible)))
                 ' A hidden field does not advance intTop, so the next shown field closes the gap.
                 ' With only fields 1 and 3 switched on, field 3 sits directly below field 1. A
                 ' hidden field keeps its old location and caption.
@@ -92,12 +92,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined1.Location = New Point(lblUserDefined1.Location.X, intTop)
                     cboUserDefined1.Location = New Point(cboUserDefined1.Location.X, intTop)
-                    lblUserDefined1.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined1Caption))) & " : "
+                    lblUserDefined1.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text))) & " : "
                     lblUserDefined1.Visible = True
                     cboUserDefined1.Visible = True
                 End If
 
-                intUserDefined2 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined2Active)))
+                intUserDefined2 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible)))
                 If intUserDefined2 = 0 Then
                     lblUserDefined2.Visible = False
                     cboUserDefined2.Visible = False
@@ -105,12 +105,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined2.Location = New Point(lblUserDefined2.Location.X, intTop)
                     cboUserDefined2.Location = New Point(cboUserDefined2.Location.X, intTop)
-                    lblUserDefined2.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined2Caption))) & " : "
+                    lblUserDefined2.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text))) & " : "
                     lblUserDefined2.Visible = True
                     cboUserDefined2.Visible = True
                 End If
 
-                intUserDefined3 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined3Active)))
+                intUserDefined3 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible)))
                 If intUserDefined3 = 0 Then
                     lblUserDefined3.Visible = False
                     cboUserDefined3.Visible = False
@@ -118,12 +118,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined3.Location = New Point(lblUserDefined3.Location.X, intTop)
                     cboUserDefined3.Location = New Point(cboUserDefined3.Location.X, intTop)
-                    lblUserDefined3.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined3Caption))) & " : "
+                    lblUserDefined3.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text))) & " : "
                     lblUserDefined3.Visible = True
                     cboUserDefined3.Visible = True
                 End If
 
-                intUserDefined4 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined4Active)))
+                intUserDefined4 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible)))
                 If intUserDefined4 = 0 Then
                     lblUserDefined4.Visible = False
                     cboUserDefined4.Visible = False
@@ -131,12 +131,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined4.Location = New Point(lblUserDefined4.Location.X, intTop)
                     cboUserDefined4.Location = New Point(cboUserDefined4.Location.X, intTop)
-                    lblUserDefined4.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined4Caption))) & " : "
+                    lblUserDefined4.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text))) & " : "
                     lblUserDefined4.Visible = True
                     cboUserDefined4.Visible = True
                 End If
 
-                intUserDefined5 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined5Active)))
+                intUserDefined5 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible)))
                 If intUserDefined5 = 0 Then
                     lblUserDefined5.Visible = False
                     cboUserDefined5.Visible = False
@@ -144,12 +144,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined5.Location = New Point(lblUserDefined5.Location.X, intTop)
                     cboUserDefined5.Location = New Point(cboUserDefined5.Location.X, intTop)
-                    lblUserDefined5.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined5Caption))) & " : "
+                    lblUserDefined5.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text))) & " : "
                     lblUserDefined5.Visible = True
                     cboUserDefined5.Visible = True
                 End If
 
-                intUserDefined6 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined6Active)))
+                intUserDefined6 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible)))
                 If intUserDefined6 = 0 Then
                     lblUserDefined6.Visible = False
                     cboUserDefined6.Visible = False
@@ -157,12 +157,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined6.Location = New Point(lblUserDefined6.Location.X, intTop)
                     cboUserDefined6.Location = New Point(cboUserDefined6.Location.X, intTop)
-                    lblUserDefined6.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined6Caption))) & " : "
+                    lblUserDefined6.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text))) & " : "
                     lblUserDefined6.Visible = True
                     cboUserDefined6.Visible = True
                 End If
 
-                intUserDefined7 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined7Active)))
+                intUserDefined7 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible)))
                 If intUserDefined7 = 0 Then
                     lblUserDefined7.Visible = False
                     cboUserDefined7.Visible = False
@@ -170,12 +170,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined7.Location = New Point(lblUserDefined7.Location.X, intTop)
                     cboUserDefined7.Location = New Point(cboUserDefined7.Location.X, intTop)
-                    lblUserDefined7.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined7Caption))) & " : "
+                    lblUserDefined7.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text))) & " : "
                     lblUserDefined7.Visible = True
                     cboUserDefined7.Visible = True
                 End If
 
-                intUserDefined8 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined8Active)))
+                intUserDefined8 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible)))
                 If intUserDefined8 = 0 Then
                     lblUserDefined8.Visible = False
                     cboUserDefined8.Visible = False
@@ -183,12 +183,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined8.Location = New Point(lblUserDefined8.Location.X, intTop)
                     cboUserDefined8.Location = New Point(cboUserDefined8.Location.X, intTop)
-                    lblUserDefined8.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined8Caption))) & " : "
+                    lblUserDefined8.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text))) & " : "
                     lblUserDefined8.Visible = True
                     cboUserDefined8.Visible = True
                 End If
 
-                intUserDefined9 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined9Active)))
+                intUserDefined9 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible)))
                 If intUserDefined9 = 0 Then
                     lblUserDefined9.Visible = False
                     cboUserDefined9.Visible = False
@@ -196,12 +196,12 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined9.Location = New Point(lblUserDefined9.Location.X, intTop)
                     cboUserDefined9.Location = New Point(cboUserDefined9.Location.X, intTop)
-                    lblUserDefined9.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined9Caption))) & " : "
+                    lblUserDefined9.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text))) & " : "
                     lblUserDefined9.Visible = True
                     cboUserDefined9.Visible = True
                 End If
 
-                intUserDefined10 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined10Active)))
+                intUserDefined10 = CInt(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible)))
                 If intUserDefined10 = 0 Then
                     lblUserDefined10.Visible = False
                     cboUserDefined10.Visible = False
@@ -209,7 +209,7 @@ Partial Friend Class FrmArchiveCo
                     intTop = intTop + intHeight
                     lblUserDefined10.Location = New Point(lblUserDefined10.Location.X, intTop)
                     cboUserDefined10.Location = New Point(cboUserDefined10.Location.X, intTop)
-                    lblUserDefined10.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined10Caption))) & " : "
+                    lblUserDefined10.Text = ModCommon.GetDBStringValue(dtConfig.Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text))) & " : "
                     lblUserDefined10.Visible = True
                     cboUserDefined10.Visible = True
                 End If

@@ -64,7 +64,7 @@ Partial Friend Class FrmArchiveCo
             With objColHdr
                 ' These headers take their text from the first row of the configuration table, so
                 ' the titles follow the client's own names for these fields.
-                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_ReferenceNo)))
+                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
                 .TextAlign = HorizontalAlignment.Left
                 .Width = 85
             End With
@@ -72,7 +72,7 @@ Partial Friend Class FrmArchiveCo
 
             objColHdr = New ColumnHeader
             With objColHdr
-                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_PropertyId)))
+                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
                 .TextAlign = HorizontalAlignment.Left
                 .Width = 85
             End With
@@ -80,7 +80,7 @@ Partial Friend Class FrmArchiveCo
 
             objColHdr = New ColumnHeader
             With objColHdr
-                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_PurchaseOrderNo)))
+                .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
                 .TextAlign = HorizontalAlignment.Left
                 .Width = 85
             End With
@@ -138,13 +138,13 @@ Partial Friend Class FrmArchiveCo
             ' With no configuration row, the column falls back to the matching label's text at
             ' full width. The column is still added either way, so the positions of the columns
             ' that follow do not change.
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined1)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
                     .TextAlign = HorizontalAlignment.Left
                     ' A visible flag of 0 hides the column by giving it width 0. Any other value
                     ' shows it at 85.
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined1Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -159,11 +159,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined2)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined2Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -178,11 +178,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined3)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined3Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -197,11 +197,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined4)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined4Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -216,11 +216,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined5)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined5Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -235,11 +235,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined6)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined6Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -254,11 +254,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined7)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined7Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -273,11 +273,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined8)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined8Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -292,11 +292,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined9)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined9Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85
@@ -311,11 +311,11 @@ Partial Friend Class FrmArchiveCo
             End If
             Call .Columns.Add(objColHdr)
             objColHdr = New ColumnHeader()
-            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows.Count > 0 Then
+            If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
                 With objColHdr
-                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined10)))
+                    .Text = ModCommon.GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
                     .TextAlign = HorizontalAlignment.Left
-                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.tbConfig)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.tbConfig_UserDefined10Visible))) = 0 Then
+                    If ModCommon.GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                         .Width = 0
                     Else
                         .Width = 85

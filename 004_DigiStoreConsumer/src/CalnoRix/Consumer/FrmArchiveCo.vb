@@ -1,38 +1,10 @@
 Imports DigiStore.Consumer
 Imports System.Drawing.Printing
-Imports CalnoRix.Common
-Imports CalnoRix.DataSets
-
-Namespace Global.CalnoRix.Consumer
+Imports DigiStore.Consumer.ModCommon
+Imports DigiStore.DataSets
 
 Partial Friend Class FrmArchiveCo
     Inherits System.Windows.Forms.Form
-
-    ''' <summary>
-    ''' Client configuration dataset read by InitDocumentListViewColumn. It must be filled before
-    ''' that method runs, because the method dereferences it and its configuration table with no
-    ''' Nothing check.
-    ''' </summary>
-    Private mdsClientConfig As ClsClientConfigurationDs
-
-#Region " Windows Form Designer generated code "
-
-    ''' <summary>
-    ''' The Text of the ten lblUserDefined labels is the fallback caption for the matching
-    ''' user-defined column when the configuration table has no rows.
-    ''' </summary>
-    Friend WithEvents lblUserDefined10 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined9 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined8 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined7 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined1 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined6 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined5 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined4 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined3 As System.Windows.Forms.Label
-    Friend WithEvents lblUserDefined2 As System.Windows.Forms.Label
-    Friend WithEvents lstvwDocument As System.Windows.Forms.ListView
-#End Region
 
     ''' <summary>
     ''' Rebuilds every column of lstvwDocument in a fixed order, 27 columns with indexes 0 to 26.
@@ -78,19 +50,19 @@ Partial Friend Class FrmArchiveCo
         objColumnHeader = New ColumnHeader
         ' Index captions (indexes 4 to 6) read Rows(0) with no row-count check. The client
         ' configuration table must therefore hold at least one row before this method is called.
-        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableIndex1Caption)))
+        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         objColumnHeader.TextAlign = HorizontalAlignment.Left
         objColumnHeader.Width = 85
         lstvwDocument.Columns.Add(objColumnHeader)
 
         objColumnHeader = New ColumnHeader
-        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableIndex2Caption)))
+        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         objColumnHeader.TextAlign = HorizontalAlignment.Left
         objColumnHeader.Width = 85
         lstvwDocument.Columns.Add(objColumnHeader)
 
         objColumnHeader = New ColumnHeader
-        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableIndex3Caption)))
+        objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         objColumnHeader.TextAlign = HorizontalAlignment.Left
         objColumnHeader.Width = 85
         lstvwDocument.Columns.Add(objColumnHeader)
@@ -138,12 +110,12 @@ Partial Friend Class FrmArchiveCo
         ' User-defined field 1 (index 13) starts the block of ten user-defined columns, which runs
         ' to field 10 at index 22. With configuration rows, the caption and visibility come from
         ' the first row. Without rows, the caption comes from the matching label.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField1Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
             ' An IsVisible value of 0 hides the column with width 0. Any other value, for example
             ' 1 or -1, gives it width 85.
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField1IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -158,10 +130,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' Same pattern as field 1, for user-defined field 2 at index 14.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField2Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField2IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -174,10 +146,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 3, index 15.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField3Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField3IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -190,10 +162,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 4, index 16.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField4Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField4IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -206,10 +178,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 5, index 17.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField5Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField5IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -222,10 +194,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 6, index 18.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField6Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField6IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -238,10 +210,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 7, index 19.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField7Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField7IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -254,10 +226,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 8, index 20.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField8Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField8IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -270,10 +242,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 9, index 21.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField9Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField9IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -286,10 +258,10 @@ Partial Friend Class FrmArchiveCo
 
         objColumnHeader = New ColumnHeader
         ' User-defined field 10, index 22, the last of the user-defined block.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows.Count > 0 Then
-            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField10Caption)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            objColumnHeader.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             objColumnHeader.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ClientConfigurationTableUserDefinedField10IsVisible))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                 objColumnHeader.Width = 0
             Else
                 objColumnHeader.Width = 85
@@ -328,4 +300,3 @@ Partial Friend Class FrmArchiveCo
     End Sub
 
 End Class
-End Namespace
