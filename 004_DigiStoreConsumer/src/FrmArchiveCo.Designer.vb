@@ -186,7 +186,7 @@ Partial Class FrmArchiveCo
         Me.ToolBar1.Location = New System.Drawing.Point(0, 0)
         Me.ToolBar1.Name = "ToolBar1"
         Me.ToolBar1.ShowToolTips = True
-        Me.ToolBar1.Size = New System.Drawing.Size(1016, 28)
+        Me.ToolBar1.Size = New System.Drawing.Size(960, 28)
         Me.ToolBar1.TabIndex = 0
         Me.ToolBar1.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
         '
@@ -234,7 +234,7 @@ Partial Class FrmArchiveCo
         Me.PanelSearch.Dock = System.Windows.Forms.DockStyle.Left
         Me.PanelSearch.Location = New System.Drawing.Point(0, 28)
         Me.PanelSearch.Name = "PanelSearch"
-        Me.PanelSearch.Size = New System.Drawing.Size(323, 652)
+        Me.PanelSearch.Size = New System.Drawing.Size(323, 612)
         Me.PanelSearch.TabIndex = 1
         '
         'gbMain
@@ -243,7 +243,7 @@ Partial Class FrmArchiveCo
         Me.gbMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbMain.Location = New System.Drawing.Point(0, 0)
         Me.gbMain.Name = "gbMain"
-        Me.gbMain.Size = New System.Drawing.Size(323, 652)
+        Me.gbMain.Size = New System.Drawing.Size(323, 612)
         Me.gbMain.TabIndex = 0
         Me.gbMain.TabStop = False
         '
@@ -253,7 +253,7 @@ Partial Class FrmArchiveCo
         Me.gbSearchByField.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbSearchByField.Location = New System.Drawing.Point(3, 16)
         Me.gbSearchByField.Name = "gbSearchByField"
-        Me.gbSearchByField.Size = New System.Drawing.Size(317, 509)
+        Me.gbSearchByField.Size = New System.Drawing.Size(317, 469)
         Me.gbSearchByField.TabIndex = 0
         Me.gbSearchByField.TabStop = False
         Me.gbSearchByField.Text = "Search By Field"
@@ -265,7 +265,7 @@ Partial Class FrmArchiveCo
         Me.pnSearchByFieldContent.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnSearchByFieldContent.Location = New System.Drawing.Point(3, 16)
         Me.pnSearchByFieldContent.Name = "pnSearchByFieldContent"
-        Me.pnSearchByFieldContent.Size = New System.Drawing.Size(311, 434)
+        Me.pnSearchByFieldContent.Size = New System.Drawing.Size(311, 394)
         Me.pnSearchByFieldContent.TabIndex = 0
         '
         'lblOwnerName
@@ -683,7 +683,7 @@ Partial Class FrmArchiveCo
         '
         Me.pnSearchByFieldButton.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkSearchWithin, Me.btnSearchByField, Me.btnClearField})
         Me.pnSearchByFieldButton.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.pnSearchByFieldButton.Location = New System.Drawing.Point(3, 450)
+        Me.pnSearchByFieldButton.Location = New System.Drawing.Point(3, 410)
         Me.pnSearchByFieldButton.Name = "pnSearchByFieldButton"
         Me.pnSearchByFieldButton.Size = New System.Drawing.Size(311, 56)
         Me.pnSearchByFieldButton.TabIndex = 1
@@ -717,7 +717,7 @@ Partial Class FrmArchiveCo
         '
         Me.gbSearchByKeyword.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblKeyword, Me.cboKeyword, Me.chkSearchWithin2, Me.btnSerachByKeyword, Me.btnClearKeyword})
         Me.gbSearchByKeyword.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.gbSearchByKeyword.Location = New System.Drawing.Point(3, 525)
+        Me.gbSearchByKeyword.Location = New System.Drawing.Point(3, 485)
         Me.gbSearchByKeyword.Name = "gbSearchByKeyword"
         Me.gbSearchByKeyword.Size = New System.Drawing.Size(317, 124)
         Me.gbSearchByKeyword.TabIndex = 1
@@ -770,7 +770,7 @@ Partial Class FrmArchiveCo
         '
         Me.Splitter1.Location = New System.Drawing.Point(323, 28)
         Me.Splitter1.Name = "Splitter1"
-        Me.Splitter1.Size = New System.Drawing.Size(4, 652)
+        Me.Splitter1.Size = New System.Drawing.Size(4, 612)
         Me.Splitter1.TabIndex = 2
         Me.Splitter1.TabStop = False
         '
@@ -780,7 +780,7 @@ Partial Class FrmArchiveCo
         Me.PanelDoc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelDoc.Location = New System.Drawing.Point(327, 28)
         Me.PanelDoc.Name = "PanelDoc"
-        Me.PanelDoc.Size = New System.Drawing.Size(689, 652)
+        Me.PanelDoc.Size = New System.Drawing.Size(633, 612)
         Me.PanelDoc.TabIndex = 3
         '
         'PanelMain
@@ -789,7 +789,7 @@ Partial Class FrmArchiveCo
         Me.PanelMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelMain.Location = New System.Drawing.Point(0, 0)
         Me.PanelMain.Name = "PanelMain"
-        Me.PanelMain.Size = New System.Drawing.Size(689, 596)
+        Me.PanelMain.Size = New System.Drawing.Size(633, 556)
         Me.PanelMain.TabIndex = 0
         '
         'PanelLeft
@@ -798,7 +798,7 @@ Partial Class FrmArchiveCo
         Me.PanelLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.PanelLeft.Location = New System.Drawing.Point(0, 0)
         Me.PanelLeft.Name = "PanelLeft"
-        Me.PanelLeft.Size = New System.Drawing.Size(330, 596)
+        Me.PanelLeft.Size = New System.Drawing.Size(310, 556)
         Me.PanelLeft.TabIndex = 0
         '
         'PanelLeftDoc
@@ -807,7 +807,7 @@ Partial Class FrmArchiveCo
         Me.PanelLeftDoc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelLeftDoc.Location = New System.Drawing.Point(0, 0)
         Me.PanelLeftDoc.Name = "PanelLeftDoc"
-        Me.PanelLeftDoc.Size = New System.Drawing.Size(330, 540)
+        Me.PanelLeftDoc.Size = New System.Drawing.Size(310, 500)
         Me.PanelLeftDoc.TabIndex = 0
         '
         'gbArchive
@@ -816,7 +816,7 @@ Partial Class FrmArchiveCo
         Me.gbArchive.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbArchive.Location = New System.Drawing.Point(0, 0)
         Me.gbArchive.Name = "gbArchive"
-        Me.gbArchive.Size = New System.Drawing.Size(330, 540)
+        Me.gbArchive.Size = New System.Drawing.Size(310, 500)
         Me.gbArchive.TabIndex = 0
         Me.gbArchive.TabStop = False
         '
@@ -825,7 +825,7 @@ Partial Class FrmArchiveCo
         Me.lblLsitOfNormalDoc.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblLsitOfNormalDoc.Location = New System.Drawing.Point(3, 16)
         Me.lblLsitOfNormalDoc.Name = "lblLsitOfNormalDoc"
-        Me.lblLsitOfNormalDoc.Size = New System.Drawing.Size(324, 20)
+        Me.lblLsitOfNormalDoc.Size = New System.Drawing.Size(304, 20)
         Me.lblLsitOfNormalDoc.TabIndex = 0
         Me.lblLsitOfNormalDoc.Text = "List of documents"
         Me.lblLsitOfNormalDoc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -839,7 +839,7 @@ Partial Class FrmArchiveCo
         Me.lstvwDocument.Location = New System.Drawing.Point(3, 36)
         Me.lstvwDocument.MultiSelect = True
         Me.lstvwDocument.Name = "lstvwDocument"
-        Me.lstvwDocument.Size = New System.Drawing.Size(324, 501)
+        Me.lstvwDocument.Size = New System.Drawing.Size(304, 461)
         Me.lstvwDocument.TabIndex = 1
         Me.lstvwDocument.View = System.Windows.Forms.View.Details
         '
@@ -847,9 +847,9 @@ Partial Class FrmArchiveCo
         '
         Me.PanelLeftButton.Controls.AddRange(New System.Windows.Forms.Control() {Me.gbButton})
         Me.PanelLeftButton.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.PanelLeftButton.Location = New System.Drawing.Point(0, 540)
+        Me.PanelLeftButton.Location = New System.Drawing.Point(0, 500)
         Me.PanelLeftButton.Name = "PanelLeftButton"
-        Me.PanelLeftButton.Size = New System.Drawing.Size(330, 56)
+        Me.PanelLeftButton.Size = New System.Drawing.Size(310, 56)
         Me.PanelLeftButton.TabIndex = 1
         '
         'gbButton
@@ -858,7 +858,7 @@ Partial Class FrmArchiveCo
         Me.gbButton.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbButton.Location = New System.Drawing.Point(0, 0)
         Me.gbButton.Name = "gbButton"
-        Me.gbButton.Size = New System.Drawing.Size(330, 56)
+        Me.gbButton.Size = New System.Drawing.Size(310, 56)
         Me.gbButton.TabIndex = 0
         Me.gbButton.TabStop = False
         '
@@ -866,34 +866,34 @@ Partial Class FrmArchiveCo
         '
         Me.btnSelectAll.Location = New System.Drawing.Point(8, 16)
         Me.btnSelectAll.Name = "btnSelectAll"
-        Me.btnSelectAll.Size = New System.Drawing.Size(80, 30)
+        Me.btnSelectAll.Size = New System.Drawing.Size(72, 30)
         Me.btnSelectAll.TabIndex = 0
         Me.btnSelectAll.Text = "Select All"
         Me.ToolTipMain.SetToolTip(Me.btnSelectAll, "Select all documents")
         '
         'btnUnselectAll
         '
-        Me.btnUnselectAll.Location = New System.Drawing.Point(92, 16)
+        Me.btnUnselectAll.Location = New System.Drawing.Point(84, 16)
         Me.btnUnselectAll.Name = "btnUnselectAll"
-        Me.btnUnselectAll.Size = New System.Drawing.Size(80, 30)
+        Me.btnUnselectAll.Size = New System.Drawing.Size(72, 30)
         Me.btnUnselectAll.TabIndex = 1
         Me.btnUnselectAll.Text = "Unselect All"
         Me.ToolTipMain.SetToolTip(Me.btnUnselectAll, "Unselect all documents")
         '
         'btnAdd
         '
-        Me.btnAdd.Location = New System.Drawing.Point(176, 16)
+        Me.btnAdd.Location = New System.Drawing.Point(160, 16)
         Me.btnAdd.Name = "btnAdd"
-        Me.btnAdd.Size = New System.Drawing.Size(80, 30)
+        Me.btnAdd.Size = New System.Drawing.Size(72, 30)
         Me.btnAdd.TabIndex = 2
         Me.btnAdd.Text = "Archive >>"
         Me.ToolTipMain.SetToolTip(Me.btnAdd, "Archive the selected documents")
         '
         'Splitter2
         '
-        Me.Splitter2.Location = New System.Drawing.Point(330, 0)
+        Me.Splitter2.Location = New System.Drawing.Point(310, 0)
         Me.Splitter2.Name = "Splitter2"
-        Me.Splitter2.Size = New System.Drawing.Size(4, 596)
+        Me.Splitter2.Size = New System.Drawing.Size(4, 556)
         Me.Splitter2.TabIndex = 1
         Me.Splitter2.TabStop = False
         '
@@ -901,9 +901,9 @@ Partial Class FrmArchiveCo
         '
         Me.PanelRight.Controls.AddRange(New System.Windows.Forms.Control() {Me.PanelRightDoc, Me.PanelRightButton})
         Me.PanelRight.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PanelRight.Location = New System.Drawing.Point(334, 0)
+        Me.PanelRight.Location = New System.Drawing.Point(314, 0)
         Me.PanelRight.Name = "PanelRight"
-        Me.PanelRight.Size = New System.Drawing.Size(355, 596)
+        Me.PanelRight.Size = New System.Drawing.Size(319, 556)
         Me.PanelRight.TabIndex = 2
         '
         'PanelRightDoc
@@ -912,7 +912,7 @@ Partial Class FrmArchiveCo
         Me.PanelRightDoc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelRightDoc.Location = New System.Drawing.Point(0, 0)
         Me.PanelRightDoc.Name = "PanelRightDoc"
-        Me.PanelRightDoc.Size = New System.Drawing.Size(355, 540)
+        Me.PanelRightDoc.Size = New System.Drawing.Size(319, 500)
         Me.PanelRightDoc.TabIndex = 0
         '
         'gbRestore
@@ -921,7 +921,7 @@ Partial Class FrmArchiveCo
         Me.gbRestore.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbRestore.Location = New System.Drawing.Point(0, 0)
         Me.gbRestore.Name = "gbRestore"
-        Me.gbRestore.Size = New System.Drawing.Size(355, 540)
+        Me.gbRestore.Size = New System.Drawing.Size(319, 500)
         Me.gbRestore.TabIndex = 0
         Me.gbRestore.TabStop = False
         '
@@ -930,7 +930,7 @@ Partial Class FrmArchiveCo
         Me.lblLsitOfArchivedDoc.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblLsitOfArchivedDoc.Location = New System.Drawing.Point(3, 16)
         Me.lblLsitOfArchivedDoc.Name = "lblLsitOfArchivedDoc"
-        Me.lblLsitOfArchivedDoc.Size = New System.Drawing.Size(324, 20)
+        Me.lblLsitOfArchivedDoc.Size = New System.Drawing.Size(313, 20)
         Me.lblLsitOfArchivedDoc.TabIndex = 0
         Me.lblLsitOfArchivedDoc.Text = "List of archived documents"
         Me.lblLsitOfArchivedDoc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -944,7 +944,7 @@ Partial Class FrmArchiveCo
         Me.lstvwDocumentArchive.Location = New System.Drawing.Point(3, 36)
         Me.lstvwDocumentArchive.MultiSelect = True
         Me.lstvwDocumentArchive.Name = "lstvwDocumentArchive"
-        Me.lstvwDocumentArchive.Size = New System.Drawing.Size(324, 501)
+        Me.lstvwDocumentArchive.Size = New System.Drawing.Size(313, 461)
         Me.lstvwDocumentArchive.TabIndex = 1
         Me.lstvwDocumentArchive.View = System.Windows.Forms.View.Details
         '
@@ -952,9 +952,9 @@ Partial Class FrmArchiveCo
         '
         Me.PanelRightButton.Controls.AddRange(New System.Windows.Forms.Control() {Me.gbButtonArchive})
         Me.PanelRightButton.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.PanelRightButton.Location = New System.Drawing.Point(0, 540)
+        Me.PanelRightButton.Location = New System.Drawing.Point(0, 500)
         Me.PanelRightButton.Name = "PanelRightButton"
-        Me.PanelRightButton.Size = New System.Drawing.Size(355, 56)
+        Me.PanelRightButton.Size = New System.Drawing.Size(319, 56)
         Me.PanelRightButton.TabIndex = 1
         '
         'gbButtonArchive
@@ -963,7 +963,7 @@ Partial Class FrmArchiveCo
         Me.gbButtonArchive.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gbButtonArchive.Location = New System.Drawing.Point(0, 0)
         Me.gbButtonArchive.Name = "gbButtonArchive"
-        Me.gbButtonArchive.Size = New System.Drawing.Size(355, 56)
+        Me.gbButtonArchive.Size = New System.Drawing.Size(319, 56)
         Me.gbButtonArchive.TabIndex = 0
         Me.gbButtonArchive.TabStop = False
         '
@@ -971,34 +971,34 @@ Partial Class FrmArchiveCo
         '
         Me.btnSelectAllArchive.Location = New System.Drawing.Point(8, 16)
         Me.btnSelectAllArchive.Name = "btnSelectAllArchive"
-        Me.btnSelectAllArchive.Size = New System.Drawing.Size(80, 30)
+        Me.btnSelectAllArchive.Size = New System.Drawing.Size(72, 30)
         Me.btnSelectAllArchive.TabIndex = 0
         Me.btnSelectAllArchive.Text = "Select All"
         Me.ToolTipMain.SetToolTip(Me.btnSelectAllArchive, "Select all archived documents")
         '
         'btnUnselectAllArchive
         '
-        Me.btnUnselectAllArchive.Location = New System.Drawing.Point(92, 16)
+        Me.btnUnselectAllArchive.Location = New System.Drawing.Point(84, 16)
         Me.btnUnselectAllArchive.Name = "btnUnselectAllArchive"
-        Me.btnUnselectAllArchive.Size = New System.Drawing.Size(80, 30)
+        Me.btnUnselectAllArchive.Size = New System.Drawing.Size(72, 30)
         Me.btnUnselectAllArchive.TabIndex = 1
         Me.btnUnselectAllArchive.Text = "Unselect All"
         Me.ToolTipMain.SetToolTip(Me.btnUnselectAllArchive, "Unselect all archived documents")
         '
         'btnRemove
         '
-        Me.btnRemove.Location = New System.Drawing.Point(176, 16)
+        Me.btnRemove.Location = New System.Drawing.Point(160, 16)
         Me.btnRemove.Name = "btnRemove"
-        Me.btnRemove.Size = New System.Drawing.Size(80, 30)
+        Me.btnRemove.Size = New System.Drawing.Size(72, 30)
         Me.btnRemove.TabIndex = 2
         Me.btnRemove.Text = "<< Unarchive"
         Me.ToolTipMain.SetToolTip(Me.btnRemove, "Unarchive the selected documents")
         '
         'btnbtnShowAllArchive
         '
-        Me.btnbtnShowAllArchive.Location = New System.Drawing.Point(260, 16)
+        Me.btnbtnShowAllArchive.Location = New System.Drawing.Point(236, 16)
         Me.btnbtnShowAllArchive.Name = "btnbtnShowAllArchive"
-        Me.btnbtnShowAllArchive.Size = New System.Drawing.Size(80, 30)
+        Me.btnbtnShowAllArchive.Size = New System.Drawing.Size(72, 30)
         Me.btnbtnShowAllArchive.TabIndex = 3
         Me.btnbtnShowAllArchive.Text = "Show All"
         Me.ToolTipMain.SetToolTip(Me.btnbtnShowAllArchive, "Show all archived documents")
@@ -1007,9 +1007,9 @@ Partial Class FrmArchiveCo
         '
         Me.gbClose.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnShowAll, Me.btnClose})
         Me.gbClose.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.gbClose.Location = New System.Drawing.Point(0, 596)
+        Me.gbClose.Location = New System.Drawing.Point(0, 556)
         Me.gbClose.Name = "gbClose"
-        Me.gbClose.Size = New System.Drawing.Size(689, 56)
+        Me.gbClose.Size = New System.Drawing.Size(633, 56)
         Me.gbClose.TabIndex = 1
         Me.gbClose.TabStop = False
         '
@@ -1026,7 +1026,7 @@ Partial Class FrmArchiveCo
         '
         Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnClose.Location = New System.Drawing.Point(601, 16)
+        Me.btnClose.Location = New System.Drawing.Point(545, 16)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(80, 30)
         Me.btnClose.TabIndex = 1
@@ -1038,10 +1038,10 @@ Partial Class FrmArchiveCo
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.AliceBlue
         Me.CancelButton = Me.btnClose
-        Me.ClientSize = New System.Drawing.Size(1016, 680)
+        Me.ClientSize = New System.Drawing.Size(960, 640)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.PanelDoc, Me.Splitter1, Me.PanelSearch, Me.ToolBar1})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.MinimumSize = New System.Drawing.Size(800, 600)
+        Me.MinimumSize = New System.Drawing.Size(760, 560)
         Me.Name = "FrmArchiveCo"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "DigiStore - Archive"
