@@ -5,13 +5,16 @@ set -uo pipefail
 cd "$(dirname "$0")"
 export DEBIAN_FRONTEND=noninteractive MONO_IOMAP=all
 need=""
-for p in mono-complete xvfb xauth libgdiplus gcc libc6-dev; do
+for p in mono-complete xvfb xauth libgdiplus gcc libc6-dev postgresql libsqlite3-0; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
     apt-get update -q >/dev/null && apt-get install -y -q $need >/dev/null || exit 1
 fi
 dotnet build DigiStore.sln -c Debug -nologo -v q || { echo "0 passed, 1 failed" > tests/summary.txt; exit 1; }
+bash setup.sh >/dev/null || { echo "0 passed, 1 failed" > tests/summary.txt; exit 1; }
+# The tests run on a registry of their own, so the machine's settings and licence stay as they are.
+export MONO_REGISTRY_PATH=$(mktemp -d)
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/DigiStore.Tests.dll \
     -noappdomain -parallel none -xml tests/results.xml
