@@ -1,16 +1,10 @@
 #!/usr/bin/env bash
-# Installs what DigiStore needs (Debian packages), builds the solution and runs the tests under
+# Installs what DigiStore needs (install.sh), builds the solution and runs the tests under
 # Mono and Xvfb. The last line of tests/summary.txt is "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
-export DEBIAN_FRONTEND=noninteractive MONO_IOMAP=all
-need=""
-for p in mono-complete xvfb xauth libgdiplus gcc libc6-dev postgresql libsqlite3-0; do
-    dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
-done
-if [ -n "$need" ]; then
-    apt-get update -q >/dev/null && apt-get install -y -q $need >/dev/null || exit 1
-fi
+export MONO_IOMAP=all
+bash ./install.sh || exit 1
 dotnet build DigiStore.sln -c Debug -nologo -v q || { echo "0 passed, 1 failed" > tests/summary.txt; exit 1; }
 bash setup.sh >/dev/null || { echo "0 passed, 1 failed" > tests/summary.txt; exit 1; }
 # The tests run on a registry of their own, so the machine's settings and licence stay as they are.
