@@ -65,9 +65,10 @@ Partial Friend Class FrmMainSummaryCo
                 drNewRow = dtClientConfiguration.NewRow
 
                 With drNewRow
+                    .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = 1
                     .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod)) = ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths
                     ' Labels 1 to 3 have fixed captions. Labels 4 to 13 become "User Define 1" to
-                    ' "User Define 10", each with Retain 0, Presentation 3 and Reference 0.
+                    ' "User Define 10", each with Visible 0, Style 3 and Mandatory 0.
                     .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)) = "Client No"
                     .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)) = "Client Name"
                     .Item(dsClientConfigurationDs.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)) = "Document Type"
