@@ -71,7 +71,7 @@ Partial Friend Class FrmBackupCo
         Dim c1 As New ColumnHeader()
         ' Rows(0) is read here with no row-count check, so the configuration table must hold at
         ' least one row when this runs; an empty table raises an index error at this line.
-        c1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.QSearch1)))
+        c1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         c1.TextAlign = HorizontalAlignment.Left
         ' Quick-search columns are always shown at 85 whatever their caption; unlike the
         ' user-defined fields they have no result flag.
@@ -79,13 +79,13 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(c1)
 
         Dim c2 As New ColumnHeader()
-        c2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.QSearch2)))
+        c2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         c2.TextAlign = HorizontalAlignment.Left
         c2.Width = 85
         lstvwDocumentAvailableBackup.Columns.Add(c2)
 
         Dim c3 As New ColumnHeader()
-        c3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.QSearch3)))
+        c3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         c3.TextAlign = HorizontalAlignment.Left
         c3.Width = 85
         lstvwDocumentAvailableBackup.Columns.Add(c3)
@@ -138,13 +138,13 @@ Partial Friend Class FrmBackupCo
         ' same pattern repeats for fields 2 to 10 in col10 to col18, each paired with the
         ' lblUserDefined label and the AllowSearch/AllowResultUserDefined settings of the same
         ' number.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
             ' The caption comes from the AllowSearchUserDefined1 setting, so a configured row
             ' takes precedence over the label text.
-            col9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined1)))
+            col9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             col9.TextAlign = HorizontalAlignment.Left
             ' A result flag of 0 hides the column with zero width; any other value shows it at 85.
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined1))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                 col9.Width = 0
             Else
                 col9.Width = 85
@@ -158,10 +158,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col9)
 
         Dim col10 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined2)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             col10.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined2))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                 col10.Width = 0
             Else
                 col10.Width = 85
@@ -173,10 +173,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col10)
 
         Dim col11 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col11.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined3)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col11.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             col11.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined3))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                 col11.Width = 0
             Else
                 col11.Width = 85
@@ -188,10 +188,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col11)
 
         Dim col12 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col12.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined4)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col12.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             col12.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined4))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                 col12.Width = 0
             Else
                 col12.Width = 85
@@ -203,10 +203,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col12)
 
         Dim col13 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col13.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined5)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col13.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             col13.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined5))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                 col13.Width = 0
             Else
                 col13.Width = 85
@@ -218,10 +218,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col13)
 
         Dim col14 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col14.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined6)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col14.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             col14.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined6))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                 col14.Width = 0
             Else
                 col14.Width = 85
@@ -233,10 +233,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col14)
 
         Dim col15 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col15.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined7)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col15.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             col15.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined7))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                 col15.Width = 0
             Else
                 col15.Width = 85
@@ -248,10 +248,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col15)
 
         Dim col16 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col16.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined8)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col16.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             col16.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined8))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                 col16.Width = 0
             Else
                 col16.Width = 85
@@ -263,10 +263,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col16)
 
         Dim col17 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col17.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined9)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col17.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             col17.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined9))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                 col17.Width = 0
             Else
                 col17.Width = 85
@@ -278,10 +278,10 @@ Partial Friend Class FrmBackupCo
         lstvwDocumentAvailableBackup.Columns.Add(col17)
 
         Dim col18 As New ColumnHeader()
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows.Count > 0 Then
-            col18.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowSearchUserDefined10)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            col18.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             col18.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.TblClientConfiguration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AllowResultUserDefined10))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                 col18.Width = 0
             Else
                 col18.Width = 85

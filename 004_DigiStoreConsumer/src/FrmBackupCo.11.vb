@@ -62,21 +62,21 @@ Partial Friend Class FrmBackupCo
         ' configuration table to hold at least one row. Fields 1 to 3 take their headers from
         ' ExternalMetaKey1 to 3 and are always 85 wide, unlike the user-defined columns, which can
         ' be hidden.
-        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExternalMetaKey1)))
+        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         lvwColumn.TextAlign = HorizontalAlignment.Left
         lvwColumn.Width = 85
         lstvwDocumentToBeRestored.Columns.Add(lvwColumn)
 
         ' Add Field 2 column
         lvwColumn = New ColumnHeader
-        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExternalMetaKey2)))
+        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         lvwColumn.TextAlign = HorizontalAlignment.Left
         lvwColumn.Width = 85
         lstvwDocumentToBeRestored.Columns.Add(lvwColumn)
 
         ' Add Field 3 column
         lvwColumn = New ColumnHeader
-        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExternalMetaKey3)))
+        lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         lvwColumn.TextAlign = HorizontalAlignment.Left
         lvwColumn.Width = 85
         lstvwDocumentToBeRestored.Columns.Add(lvwColumn)
@@ -129,10 +129,10 @@ Partial Friend Class FrmBackupCo
         ' hidden only when ExtendedMetaKey1IsShown is 0; any other value shows it 85 wide. Without
         ' a row, the matching label's text is used and the column is always shown. User-defined
         ' columns 2 to 10 follow the same rule with their own keys and labels.
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey1)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey1IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -145,10 +145,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 2 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey2)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey2IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -161,10 +161,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 3 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey3)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey3IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -177,10 +177,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 4 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey4)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey4IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -193,10 +193,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 5 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey5)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey5IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -209,10 +209,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 6 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey6)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey6IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -225,10 +225,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 7 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey7)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey7IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -241,10 +241,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 8 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey8)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey8IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -257,10 +257,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 9 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey9)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey9IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -273,10 +273,10 @@ Partial Friend Class FrmBackupCo
 
         ' Add User Defined 10 column
         lvwColumn = New ColumnHeader
-        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows.Count > 0 Then
-            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey10)))
+        If mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0 Then
+            lvwColumn.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             lvwColumn.TextAlign = HorizontalAlignment.Left
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.FirstRowTable)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.ExtendedMetaKey10IsShown))) = 0 Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(DataSets.ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0)(mdsClientConfig.GetColumnName(DataSets.ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                 lvwColumn.Width = 0
             Else
                 lvwColumn.Width = 85
@@ -387,7 +387,7 @@ Partial Friend Class FrmBackupCo
                 ' items or fewer is never checked for cancel.
                 If intLoopCancelled > 30 Then
                     lstvwDocumentToBeRestored.EndUpdate()
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     lstvwDocumentToBeRestored.BeginUpdate()
                     ' blnOverwrite is always True, so this ends the loop when the progress form
                     ' reports Cancel as True. Items copied before the cancel stay in the
@@ -408,10 +408,10 @@ Partial Friend Class FrmBackupCo
                     lstvwDocumentToBeRestored.Items.Add(lvwItem)
                 Else
                     ' With a partial selection, an item is added only when
-                    ' CanFindSameItemInToBeRestoredListView returns False for its DocPath sub-item
-                    ' text. The sub-item at the DocPath index of the available-backup list must
+                    ' CanFindSameItemInToBeRestoredListView returns False for its DocGuid sub-item
+                    ' text. The sub-item at the DocGuid index of the available-backup list must
                     ' therefore hold the value used for matching.
-                    If CanFindSameItemInToBeRestoredListView(lstvwDocumentAvailableBackup.SelectedItems(i).SubItems(ToBeRestoreDocumentListViewColumnEnum.DocPath).Text) = False Then
+                    If CanFindSameItemInToBeRestoredListView(lstvwDocumentAvailableBackup.SelectedItems(i).SubItems(DocumentListViewColumnEnum.DocGuid).Text) = False Then
                         Dim lvwItem As ListViewItem = CType(lstvwDocumentAvailableBackup.SelectedItems.Item(i).Clone, ListViewItem)
                         lstvwDocumentToBeRestored.Items.Add(lvwItem)
                     End If
@@ -424,7 +424,7 @@ Partial Friend Class FrmBackupCo
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This runs on both success and error, after the copy loop has ended.
-            lstvwDocumentToBeBackuped.Refresh()
+            lstvwDocumentToBeRestored.Refresh()
             Cursor.Current = Cursors.Default
         End Try
     End Sub

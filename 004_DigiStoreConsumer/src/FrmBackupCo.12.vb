@@ -17,7 +17,7 @@ Partial Friend Class FrmBackupCo
             Dim mfrmMessage As FrmMessageCo
             Dim mrdrDigiDocMaster As DataRow
             Dim mstrDocGuid As String
-            Dim mstrDocFileName As String
+            Dim mstrOwnerName As String
             Dim mdteInFile As Date
             Dim mdteInDs As Date
             Dim mstrAccessDbFilePath As String
@@ -25,7 +25,7 @@ Partial Friend Class FrmBackupCo
             Dim mfrmMessageProgressBar As FrmMessageCo
             Dim mintSleepCounter As Integer
 
-            Cursor.Current = Cursors.Default
+            Cursor.Current = Cursors.WaitCursor
 
             mfrmMessage = New FrmMessageCo
             mfrmMessage.Show("Reading documents, please wait...", _
@@ -82,9 +82,9 @@ Partial Friend Class FrmBackupCo
                     ' CStr and CDate throw on DBNull, so every backed-up row needs DocGUID,
                     ' DocFileName, DocName and ModifiedDateTime filled.
                     mstrDocGuid = CStr(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGUID)))
-                    mstrDocFileName = CStr(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocFileName)))
-                    Dim maStrDocName As String = CStr(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName)))
-                    mdteInFile = CDate(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDateTime)))
+                    mstrOwnerName = CStr(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
+                    Dim maStrDocName As String = CStr(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
+                    mdteInFile = CDate(marrDataRow(mintRowCounter)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 
                     ' A GUID that is not in the database is added under its old GUID without
                     ' asking the user.
@@ -102,16 +102,16 @@ Partial Friend Class FrmBackupCo
                            (maDialogReturnEnum <> FrmRestoreConfirmationCo.RestoreButtonOptionEnum.SkipToAll) Then
 
                             '==Which document name is this document name? Inside directory or the new one?
-                            Dim maStrDocFileNameInDir As String = CStr(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocFileName)))
+                            Dim maStrOwnerNameInDir As String = CStr(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
                             ' Column names come from the backup data set, so the database row must
                             ' use the same column names.
-                            Dim maStrDocNameInDir As String = CStr(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName)))
-                            mdteInDs = CDate(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDateTime)))
+                            Dim maStrDocNameInDir As String = CStr(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
+                            mdteInDs = CDate(mrdrDigiDocMaster(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
 
                             ' The progress form is hidden while the modal dialog is open and shown
                             ' again afterwards.
                             mfrmMessageProgressBar.Visible = False
-                            maFrmRestoreConfirmationCo = New FrmRestoreConfirmationCo(maStrDocNameInDir, maStrDocFileNameInDir, mdteInDs, maStrDocName, mstrDocFileName, mdteInFile)
+                            maFrmRestoreConfirmationCo = New FrmRestoreConfirmationCo(maStrOwnerNameInDir, maStrDocNameInDir, mdteInDs, mstrOwnerName, maStrDocName, mdteInFile)
                             maDialogReturnEnum = maFrmRestoreConfirmationCo.ShowDialog()
                             mfrmMessageProgressBar.Visible = True
                             '==Open the dialog
@@ -199,11 +199,11 @@ Partial Friend Class FrmBackupCo
                                 mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) = mstrNewGUID
                                 ' A new record starts at version 0, with Created and Modified set
                                 ' to the current user and time.
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocVersion)) = 0
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserID)) = mdsDigiUser.UserID
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDateTime)) = Date.Now
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedByUserID)) = mdsDigiUser.UserID
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDateTime)) = Date.Now
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)) = 0
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = Date.Now
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Date.Now
                                 maDdmsTemp.Tables(0).Rows.Add(mrowTemp)                     '==Add the new row into the dataSet
 
                                 ' This File.Copy has no overwrite flag, so it throws if a file
@@ -216,11 +216,11 @@ Partial Friend Class FrmBackupCo
                                 Dim maCopyFileDocgui As String = CStr(mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
                                 ' The restored record keeps its GUID but starts at version 0 with
                                 ' fresh Created and Modified stamps.
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocVersion)) = 0
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserID)) = mdsDigiUser.UserID
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDateTime)) = Date.Now
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedByUserID)) = mdsDigiUser.UserID
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDateTime)) = Date.Now
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)) = 0
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = Date.Now
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Date.Now
                                 maDdmsTemp.Tables(0).Rows.Add(mrowTemp)                     '==Add the new row into the dataSet
 
                                 ' The same GUID names both the source and the target file. Without
@@ -235,42 +235,35 @@ Partial Friend Class FrmBackupCo
                                 Dim maCopyFileDocgui As String = CStr(maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
 
                                 mrowTemp.BeginEdit()
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocType)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocType))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDescription)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDescription))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocOwnerName)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocOwnerName))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocKeyWord)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocKeyWord))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName))
                                 ' This writes back the same GUID, because the record was looked up
                                 ' by that GUID.
                                 mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGUID)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGUID))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocFileName)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocFileName))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocNotes)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocNotes))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.PreviousVersionDocGUID)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.PreviousVersionDocGUID))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.NextVersionDocGUID)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.NextVersionDocGUID))
                                 ' Version is set to 0 whatever value the backup or the database
                                 ' held.
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocVersion)) = 0
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDateFrom)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDateFrom))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDateTo)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocDateTo))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index1))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index2))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.Index3))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)) = 0
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13))
                                 ' Modified is stamped with the current user and time, while
                                 ' Created is taken from the backup row.
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedByUserID)) = mdsDigiUser.UserID
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedDateTime)) = Date.Now
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserID)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedByUserID))
-                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDateTime)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedDateTime))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Date.Now
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy))
+                                mrowTemp.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = maClsRestoreHpTemp.RestoreDataRow.Item(maDdmsTemp.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn))
                                 mrowTemp.EndEdit()
 
                                 ' Overwrite is True because the stored file for this GUID is
@@ -298,7 +291,7 @@ Partial Friend Class FrmBackupCo
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
         End Try
     End Sub
 

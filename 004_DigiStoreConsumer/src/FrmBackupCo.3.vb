@@ -27,7 +27,7 @@ Partial Friend Class FrmBackupCo
         ' The DataTableCollection string indexer returns Nothing for an unknown table name.
         ' Reading Rows from that throws before the Try block, so the panel is not hidden in
         ' that case.
-        dtConfiguration = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ConfigurationDB))
+        dtConfiguration = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
         ' With no configuration row the method changes nothing and the designer layout stays
         ' as it is. Only row 0 is ever read, and any further rows are ignored.
         If dtConfiguration.Rows.Count > 0 Then
@@ -46,7 +46,7 @@ Partial Friend Class FrmBackupCo
                     cboIndex1.Location = New Point(cboIndex1.Location.X, nPreviousBottom)
 
                     ' The caption is the configured field name with " : " appended.
-                    lblIndex1.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumIndex1))) & " : "
+                    lblIndex1.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text))) & " : "
 
 
                     ' Modify Index 2 position
@@ -54,14 +54,14 @@ Partial Friend Class FrmBackupCo
                     lblIndex2.Location = New Point(lblIndex2.Location.X, nPreviousBottom)
                     cboIndex2.Location = New Point(cboIndex2.Location.X, nPreviousBottom)
 
-                    lblIndex2.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumIndex2))) & " : "
+                    lblIndex2.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text))) & " : "
 
                     ' Modify Index 3 position
                     nPreviousBottom += nOriginalY
                     lblIndex3.Location = New Point(lblIndex3.Location.X, nPreviousBottom)
                     cboIndex3.Location = New Point(cboIndex3.Location.X, nPreviousBottom)
 
-                    lblIndex3.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumIndex3))) & " : "
+                    lblIndex3.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text))) & " : "
 
                     ' Modify Document Name position
                     nPreviousBottom += nOriginalY
@@ -87,7 +87,7 @@ Partial Friend Class FrmBackupCo
                     ' Any nonzero value shows the row and only 0 hides it. A null value cannot
                     ' convert to Integer and throws, which leaves the rows above already moved
                     ' and those below untouched.
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine1_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))
                     'Modify User Define 1 visibility
                     If nIsVisible = 0 Then
                         ' A hidden row keeps whatever location it had, since it is never
@@ -105,7 +105,7 @@ Partial Friend Class FrmBackupCo
                         ' The captions come from paired column names. Label N reads column
                         ' (2N−1)And(2N), so label 1 reads 1And2 and label 5 reads 9And10. Keep
                         ' this pairing if labels or columns are added.
-                        lblUserDefined1.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine1And2))) & " : "
+                        lblUserDefined1.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text))) & " : "
                         ' Visibility is set back to True explicitly so a row hidden by an
                         ' earlier call with other settings appears again.
                         lblUserDefined1.Visible = True
@@ -113,7 +113,7 @@ Partial Friend Class FrmBackupCo
                     End If
 
                     'Modify User Define 2 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine2_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined2.Visible = False
                         cboUserDefined2.Visible = False
@@ -122,13 +122,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined2.Location = New Point(lblUserDefined2.Location.X, nPreviousBottom)
                         cboUserDefined2.Location = New Point(cboUserDefined2.Location.X, nPreviousBottom)
 
-                        lblUserDefined2.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine3And4))) & " : "
+                        lblUserDefined2.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text))) & " : "
                         lblUserDefined2.Visible = True
                         cboUserDefined2.Visible = True
                     End If
 
                     'Modify User Define 3 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine3_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined3.Visible = False
                         cboUserDefined3.Visible = False
@@ -137,13 +137,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined3.Location = New Point(lblUserDefined3.Location.X, nPreviousBottom)
                         cboUserDefined3.Location = New Point(cboUserDefined3.Location.X, nPreviousBottom)
 
-                        lblUserDefined3.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine5And6))) & " : "
+                        lblUserDefined3.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text))) & " : "
                         lblUserDefined3.Visible = True
                         cboUserDefined3.Visible = True
                     End If
 
                     'Modify User Define 4 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine4_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined4.Visible = False
                         cboUserDefined4.Visible = False
@@ -152,13 +152,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined4.Location = New Point(lblUserDefined4.Location.X, nPreviousBottom)
                         cboUserDefined4.Location = New Point(cboUserDefined4.Location.X, nPreviousBottom)
 
-                        lblUserDefined4.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine7And8))) & " : "
+                        lblUserDefined4.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text))) & " : "
                         lblUserDefined4.Visible = True
                         cboUserDefined4.Visible = True
                     End If
 
                     'Modify User Define 5 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine5_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined5.Visible = False
                         cboUserDefined5.Visible = False
@@ -167,13 +167,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined5.Location = New Point(lblUserDefined5.Location.X, nPreviousBottom)
                         cboUserDefined5.Location = New Point(cboUserDefined5.Location.X, nPreviousBottom)
 
-                        lblUserDefined5.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine9And10))) & " : "
+                        lblUserDefined5.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text))) & " : "
                         lblUserDefined5.Visible = True
                         cboUserDefined5.Visible = True
                     End If
 
                     'Modify User Define 6 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine6_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined6.Visible = False
                         cboUserDefined6.Visible = False
@@ -182,13 +182,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined6.Location = New Point(lblUserDefined6.Location.X, nPreviousBottom)
                         cboUserDefined6.Location = New Point(cboUserDefined6.Location.X, nPreviousBottom)
 
-                        lblUserDefined6.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine11And12))) & " : "
+                        lblUserDefined6.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text))) & " : "
                         lblUserDefined6.Visible = True
                         cboUserDefined6.Visible = True
                     End If
 
                     'Modify User Define 7 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine7_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined7.Visible = False
                         cboUserDefined7.Visible = False
@@ -197,13 +197,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined7.Location = New Point(lblUserDefined7.Location.X, nPreviousBottom)
                         cboUserDefined7.Location = New Point(cboUserDefined7.Location.X, nPreviousBottom)
 
-                        lblUserDefined7.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine13And14))) & " : "
+                        lblUserDefined7.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text))) & " : "
                         lblUserDefined7.Visible = True
                         cboUserDefined7.Visible = True
                     End If
 
                     'Modify User Define 8 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine8_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined8.Visible = False
                         cboUserDefined8.Visible = False
@@ -212,13 +212,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined8.Location = New Point(lblUserDefined8.Location.X, nPreviousBottom)
                         cboUserDefined8.Location = New Point(cboUserDefined8.Location.X, nPreviousBottom)
 
-                        lblUserDefined8.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine15And16))) & " : "
+                        lblUserDefined8.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text))) & " : "
                         lblUserDefined8.Visible = True
                         cboUserDefined8.Visible = True
                     End If
 
                     'Modify User Define 9 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine9_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined9.Visible = False
                         cboUserDefined9.Visible = False
@@ -227,13 +227,13 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined9.Location = New Point(lblUserDefined9.Location.X, nPreviousBottom)
                         cboUserDefined9.Location = New Point(cboUserDefined9.Location.X, nPreviousBottom)
 
-                        lblUserDefined9.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine17And18))) & " : "
+                        lblUserDefined9.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text))) & " : "
                         lblUserDefined9.Visible = True
                         cboUserDefined9.Visible = True
                     End If
 
                     'Modify User Define 10 visibility
-                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine10_Visible))
+                    nIsVisible = dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))
                     If nIsVisible = 0 Then
                         lblUserDefined10.Visible = False
                         cboUserDefined10.Visible = False
@@ -242,7 +242,7 @@ Partial Friend Class FrmBackupCo
                         lblUserDefined10.Location = New Point(lblUserDefined10.Location.X, nPreviousBottom)
                         cboUserDefined10.Location = New Point(cboUserDefined10.Location.X, nPreviousBottom)
 
-                        lblUserDefined10.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ColumnNameEnumUserDefine19And20))) & " : "
+                        lblUserDefined10.Text = GetDBStringValue(dtConfiguration.Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text))) & " : "
                         lblUserDefined10.Visible = True
                         cboUserDefined10.Visible = True
                     End If

@@ -65,7 +65,7 @@ Partial Friend Class FrmBackupCo
         ' Rows(0) is read without a Rows.Count check, so the ClientConfiguration table must
         ' already hold a row when this runs. On an empty table the DataRowCollection indexer
         ' throws here.
-        mchPrimary1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Primary1Caption)))
+        mchPrimary1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         mchPrimary1.TextAlign = HorizontalAlignment.Left
         ' The three primary caption columns have no visibility flag and are always shown at 85.
         mchPrimary1.Width = 85 'COL_NAME
@@ -73,14 +73,14 @@ Partial Friend Class FrmBackupCo
 
         Dim mchPrimary2 As ColumnHeader
         mchPrimary2 = New ColumnHeader
-        mchPrimary2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Primary2Caption)))
+        mchPrimary2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         mchPrimary2.TextAlign = HorizontalAlignment.Left
         mchPrimary2.Width = 85 'COL_NAME
         lstvwDocument.Columns.Add(mchPrimary2)
 
         Dim mchPrimary3 As ColumnHeader
         mchPrimary3 = New ColumnHeader
-        mchPrimary3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Primary3Caption)))
+        mchPrimary3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         mchPrimary3.TextAlign = HorizontalAlignment.Left
         mchPrimary3.Width = 85 'COL_NAME
         lstvwDocument.Columns.Add(mchPrimary3)
@@ -135,11 +135,11 @@ Partial Friend Class FrmBackupCo
         ' no row exists, the on-screen label supplies the caption and the column is always shown
         ' at 85. The nine custom columns below follow the same rule with their own caption,
         ' visible flag and label.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom1Caption)))
+            mchCustomMin1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             mchCustomMin1.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom1Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0) Then
                 mchCustomMin1.Width = 0 'COL_CUSTOMMIN1
             Else
                 mchCustomMin1.Width = 85 'COL_CUSTOMMIN1
@@ -155,11 +155,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin2 As ColumnHeader
         mchCustomMin2 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom2Caption)))
+            mchCustomMin2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             mchCustomMin2.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom2Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0) Then
                 mchCustomMin2.Width = 0 'COL_CUTOMMIN2
             Else
                 mchCustomMin2.Width = 85 'COL_CUTOMMIN2
@@ -173,11 +173,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin3 As ColumnHeader
         mchCustomMin3 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
-            mchCustomMin3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom3Caption)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            mchCustomMin3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             mchCustomMin3.TextAlign = HorizontalAlignment.Left
 
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom3Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0) Then
                 mchCustomMin3.Width = 0 'COL_CUTOMMIN3
             Else
                 mchCustomMin3.Width = 85 'COL_CUTOMMIN3
@@ -190,11 +190,11 @@ Partial Friend Class FrmBackupCo
 
         Dim mchCustomMin4 As ColumnHeader
         mchCustomMin4 = New ColumnHeader
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin4.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom4Caption)))
+            mchCustomMin4.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             mchCustomMin4.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom4Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0) Then
                 mchCustomMin4.Width = 0 'COL_CUSTOMMIN4
             Else
                 mchCustomMin4.Width = 85 'COL_CUSTOMMIN4
@@ -208,11 +208,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin5 As ColumnHeader
         mchCustomMin5 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
-            mchCustomMin5.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom5Caption)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            mchCustomMin5.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             mchCustomMin5.TextAlign = HorizontalAlignment.Left
 
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom5Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0) Then
                 mchCustomMin5.Width = 0 'COL_CUTOMMIN5
             Else
                 mchCustomMin5.Width = 85 'COL_CUTOMMIN5
@@ -226,11 +226,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin6 As ColumnHeader
         mchCustomMin6 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin6.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom6Caption)))
+            mchCustomMin6.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             mchCustomMin6.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom6Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0) Then
                 mchCustomMin6.Width = 0 'COL_CUTOMMIN6
             Else
                 mchCustomMin6.Width = 85 'COL_CUTOMMIN6
@@ -245,11 +245,11 @@ Partial Friend Class FrmBackupCo
         mchCustomMin7 = New ColumnHeader
 
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin7.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom7Caption)))
+            mchCustomMin7.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             mchCustomMin7.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom7Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0) Then
                 mchCustomMin7.Width = 0 'COL_CUTOMMIN7
             Else
                 mchCustomMin7.Width = 85 'COL_CUTOMMIN7
@@ -263,14 +263,14 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin8 As ColumnHeader
         mchCustomMin8 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
 
-            mchCustomMin8.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom8Caption)))
+            mchCustomMin8.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             mchCustomMin8.TextAlign = HorizontalAlignment.Left
 
 
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom8Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0) Then
                 mchCustomMin8.Width = 0 'COL_CUTOMMIN8
             Else
                 mchCustomMin8.Width = 85 'COL_CUTOMMIN8
@@ -284,11 +284,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin9 As ColumnHeader
         mchCustomMin9 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom9Caption)))
+            mchCustomMin9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             mchCustomMin9.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom9Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0) Then
                 mchCustomMin9.Width = 0 'COL_CUTOMMIN9
             Else
                 mchCustomMin9.Width = 85 'COL_CUTOMMIN9
@@ -302,11 +302,11 @@ Partial Friend Class FrmBackupCo
         Dim mchCustomMin10 As ColumnHeader
         mchCustomMin10 = New ColumnHeader
 
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows.Count > 0) Then
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
 
-            mchCustomMin10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom10Caption)))
+            mchCustomMin10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             mchCustomMin10.TextAlign = HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Custom10Visible))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0) Then
                 mchCustomMin10.Width = 0 'COL_CUTOMMIN10
             Else
                 mchCustomMin10.Width = 85 'COL_CUTOMMIN10

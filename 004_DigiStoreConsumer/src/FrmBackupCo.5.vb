@@ -94,21 +94,21 @@ Partial Friend Class FrmBackupCo
         ' Rows(0) is read here without a row count check, so an empty client configuration table
         ' throws at this point. The count checks and label fallbacks further down are never
         ' reached in that case.
-        clhdUserDefined1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined1_3)))
+        clhdUserDefined1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
         clhdUserDefined1.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         clhdUserDefined1.Width = 85
         lstvwDocumentToBeBackuped.Columns.Add(clhdUserDefined1)
 
         ' Column user defined 2
         clhdUserDefined2 = New System.Windows.Forms.ColumnHeader
-        clhdUserDefined2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined2_3)))
+        clhdUserDefined2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
         clhdUserDefined2.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         clhdUserDefined2.Width = 85
         lstvwDocumentToBeBackuped.Columns.Add(clhdUserDefined2)
 
         ' Column user defined 3
         clhdUserDefined3 = New System.Windows.Forms.ColumnHeader
-        clhdUserDefined3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined3_3)))
+        clhdUserDefined3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
         clhdUserDefined3.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         clhdUserDefined3.Width = 85
         lstvwDocumentToBeBackuped.Columns.Add(clhdUserDefined3)
@@ -163,11 +163,11 @@ Partial Friend Class FrmBackupCo
         clhdUserDefined1 = New System.Windows.Forms.ColumnHeader
         ' With a configuration row, the caption and visibility come from the Udf1 settings.
         ' Without one, the caption falls back to the form label and the column is always shown.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf1Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined1.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             clhdUserDefined1.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
             ' Only a stored value of 0 hides the column. Any other value shows it at width 85.
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf1VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0) Then
                 clhdUserDefined1.Width = 0
             Else
                 clhdUserDefined1.Width = 85
@@ -184,10 +184,10 @@ Partial Friend Class FrmBackupCo
         clhdUserDefined2 = New System.Windows.Forms.ColumnHeader
         ' Same rule as user-defined 1, using the Udf2 settings and lblUserDefined2 as the fallback
         ' caption.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf2Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined2.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
             clhdUserDefined2.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf2VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0) Then
                 clhdUserDefined2.Width = 0
             Else
                 clhdUserDefined2.Width = 85
@@ -202,10 +202,10 @@ Partial Friend Class FrmBackupCo
         clhdUserDefined3 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf3 settings. The header object is new, separate from the
         ' owner-level column 3 added earlier.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf3Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined3.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
             clhdUserDefined3.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf3VisibleInListView))) = 0) Then ' False
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0) Then ' False
                 clhdUserDefined3.Width = 0
             Else
                 clhdUserDefined3.Width = 85
@@ -219,10 +219,10 @@ Partial Friend Class FrmBackupCo
         ' Column document user defined 4
         clhdUserDefined4 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf4 settings and lblUserDefined4.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined4.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf4Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined4.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
             clhdUserDefined4.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf4VisibleInListView))) = 0) Then ' False
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0) Then ' False
                 clhdUserDefined4.Width = 0
             Else
                 clhdUserDefined4.Width = 85
@@ -236,10 +236,10 @@ Partial Friend Class FrmBackupCo
         ' Column document user defined 5
         clhdUserDefined5 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf5 settings and lblUserDefined5.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined5.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf5Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined5.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
             clhdUserDefined5.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf5VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0) Then
                 clhdUserDefined5.Width = 0
             Else
                 clhdUserDefined5.Width = 85
@@ -253,10 +253,10 @@ Partial Friend Class FrmBackupCo
         ' Column document user defined 6
         clhdUserDefined6 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf6 settings and lblUserDefined6.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined6.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf6Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined6.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
             clhdUserDefined6.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf6VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0) Then
                 clhdUserDefined6.Width = 0
             Else
                 clhdUserDefined6.Width = 85
@@ -270,10 +270,10 @@ Partial Friend Class FrmBackupCo
         ' Column document user defined 7
         clhdUserDefined7 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf7 settings and lblUserDefined7.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined7.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf7Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined7.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
             clhdUserDefined7.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf7VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0) Then
                 clhdUserDefined7.Width = 0
             Else
                 clhdUserDefined7.Width = 85
@@ -287,10 +287,10 @@ Partial Friend Class FrmBackupCo
         ' Column document user defined 8
         clhdUserDefined8 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf8 settings and lblUserDefined8.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined8.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf8Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined8.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
             clhdUserDefined8.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf8VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0) Then
                 clhdUserDefined8.Width = 0
             Else
                 clhdUserDefined8.Width = 85
@@ -304,10 +304,10 @@ Partial Friend Class FrmBackupCo
 
         clhdUserDefined9 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf9 settings and lblUserDefined9.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf9Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined9.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
             clhdUserDefined9.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf9VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0) Then
                 clhdUserDefined9.Width = 0
             Else
                 clhdUserDefined9.Width = 85
@@ -322,10 +322,10 @@ Partial Friend Class FrmBackupCo
         clhdUserDefined10 = New System.Windows.Forms.ColumnHeader
         ' Same rule, using the Udf10 settings and lblUserDefined10. This is the last configurable
         ' column, at index 22.
-        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows.Count > 0) Then
-            clhdUserDefined10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf10Name)))
+        If (mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows.Count > 0) Then
+            clhdUserDefined10.Text = GetDBStringValue(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
             clhdUserDefined10.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigTable)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Udf10VisibleInListView))) = 0) Then
+            If (GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0) Then
                 clhdUserDefined10.Width = 0
             Else
                 clhdUserDefined10.Width = 85

@@ -26,7 +26,7 @@ Partial Friend Class FrmBackupCo
             ' Only rows whose archive flag is 0 are passed on, so the row-array overload sees no
             ' archived rows on this path. This filter reads Tables(0), while the branch below
             ' looks the table up by name.
-            ldr = vdsDigiDocMaster.Tables(0).Select(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.AchiveFlag) & " = 0")
+            ldr = vdsDigiDocMaster.Tables(0).Select(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag) & " = 0")
             DisplayDigiDocumentData(ldr)
         Else
             Dim lint As Integer
@@ -35,7 +35,7 @@ Partial Friend Class FrmBackupCo
             Try
                 Me.lstvwDocument.Items.Clear()
                 ' Here the document table is looked up by its name, not by position.
-                ldt = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable))
+                ldt = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
                 Dim lintTtlRow As Integer = ldt.Rows.Count
 
                 Me.lstvwDocument.BeginUpdate()
@@ -68,7 +68,7 @@ Partial Friend Class FrmBackupCo
                         ' The archive flag must be 0 or 1. Any other value aborts the whole load
                         ' with an exception. A DBNull flag makes CInt throw instead. In both cases
                         ' the Finally block still runs.
-                        Select Case CInt(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.AchiveFlag)))
+                        Select Case CInt(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
                             Case 0 'Unchecked = 0
                                 lblnAdd = True
                             Case 1 'Checked = 1
@@ -84,7 +84,7 @@ Partial Friend Class FrmBackupCo
                         lcolListViewItem = New ListViewItem
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ID)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
                         ' A new ListViewItem already holds one subitem at index 0, its own Text,
                         ' which stays empty here, so ID lands in column 1. Each Insert index must
                         ' equal the current subitem count. Reordering or skipping one of these
@@ -92,103 +92,103 @@ Partial Friend Class FrmBackupCo
                         lcolListViewItem.SubItems.Insert(1, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
                         lcolListViewItem.SubItems.Insert(2, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
                         lcolListViewItem.SubItems.Insert(3, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
                         lcolListViewItem.SubItems.Insert(4, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Revision)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
                         lcolListViewItem.SubItems.Insert(5, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
                         lcolListViewItem.SubItems.Insert(6, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Status)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
                         lcolListViewItem.SubItems.Insert(7, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Id)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
                         lcolListViewItem.SubItems.Insert(8, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Code)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
                         lcolListViewItem.SubItems.Insert(9, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Description)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
                         lcolListViewItem.SubItems.Insert(10, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreationDate)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
                         lcolListViewItem.SubItems.Insert(11, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
                         lcolListViewItem.SubItems.Insert(12, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
                         lcolListViewItem.SubItems.Insert(13, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDateTime)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
                         lcolListViewItem.SubItems.Insert(14, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
                         lcolListViewItem.SubItems.Insert(15, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DeptUnit)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
                         lcolListViewItem.SubItems.Insert(16, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FolderPath)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
                         lcolListViewItem.SubItems.Insert(17, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Media)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
                         lcolListViewItem.SubItems.Insert(18, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Cabinet)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
                         lcolListViewItem.SubItems.Insert(19, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CabinetType)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
                         lcolListViewItem.SubItems.Insert(20, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CurrentBatch)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
                         lcolListViewItem.SubItems.Insert(21, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.BatchPath)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
                         lcolListViewItem.SubItems.Insert(22, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.PublishedBy)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
                         lcolListViewItem.SubItems.Insert(23, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.PublishedDateTime)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
                         lcolListViewItem.SubItems.Insert(24, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CheckedOutBy)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
                         lcolListViewItem.SubItems.Insert(25, lcolListViewSubItem)
 
                         lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CheckedOutDatetime)))
+                        lcolListViewSubItem.Text = GetDBStringValue(ldt.Rows(lintCounter).Item(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
                         lcolListViewItem.SubItems.Insert(26, lcolListViewSubItem)
 
                         Me.lstvwDocument.Items.Add(lcolListViewItem)
@@ -229,7 +229,7 @@ Partial Friend Class FrmBackupCo
                     ' Delete acts on the row inside its DataTable, which belongs to the caller's
                     ' dataset, not on this array. The array keeps its length, and the rows stay in
                     ' it.
-                    If CInt(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.AchiveFlag))) = 1 Then
+                    If CInt(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag))) = 1 Then
                         vdrDigiDocMaster(lintCounter).Delete()
                     End If
                 Next
@@ -254,7 +254,7 @@ Partial Friend Class FrmBackupCo
                 ' report Cancel. On cancel the rows already added remain.
                 If lint > 30 Then
                     Me.lstvwDocument.EndUpdate()
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     Me.lstvwDocument.BeginUpdate()
                     If lfrm.Cancel = True Then
                         Me.lstvwDocument.EndUpdate()
@@ -270,7 +270,7 @@ Partial Friend Class FrmBackupCo
                 If chkShowArchive.Checked = False Then
                     ' Only 0 and 1 are accepted. Any other flag value throws, and a DBNull flag
                     ' fails in CInt.
-                    Select Case CInt(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.AchiveFlag)))
+                    Select Case CInt(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
                         Case 0 'Unchecked = 0
                             lblnAdd = True
                         Case 1 'Checked = 1
@@ -289,110 +289,110 @@ Partial Friend Class FrmBackupCo
                     lcolListViewItem.Checked = True
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ID)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
                     ' Same layout as the other overload: subitem 0 is the empty item text, and
                     ' indexes 1 to 26 must be inserted in this order so each Insert appends at the
                     ' current count.
                     lcolListViewItem.SubItems.Insert(1, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocName)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
                     lcolListViewItem.SubItems.Insert(2, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Description)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
                     lcolListViewItem.SubItems.Insert(3, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Keyword)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
                     lcolListViewItem.SubItems.Insert(4, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Revision)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
                     lcolListViewItem.SubItems.Insert(5, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
                     lcolListViewItem.SubItems.Insert(6, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Status)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
                     lcolListViewItem.SubItems.Insert(7, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Id)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
                     lcolListViewItem.SubItems.Insert(8, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Code)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
                     lcolListViewItem.SubItems.Insert(9, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.M_A_T_Description)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
                     lcolListViewItem.SubItems.Insert(10, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreationDate)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
                     lcolListViewItem.SubItems.Insert(11, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
                     lcolListViewItem.SubItems.Insert(12, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
                     lcolListViewItem.SubItems.Insert(13, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedDateTime)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
                     lcolListViewItem.SubItems.Insert(14, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
                     lcolListViewItem.SubItems.Insert(15, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DeptUnit)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
                     lcolListViewItem.SubItems.Insert(16, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.FolderPath)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
                     lcolListViewItem.SubItems.Insert(17, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Media)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
                     lcolListViewItem.SubItems.Insert(18, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Cabinet)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
                     lcolListViewItem.SubItems.Insert(19, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CabinetType)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
                     lcolListViewItem.SubItems.Insert(20, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CurrentBatch)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
                     lcolListViewItem.SubItems.Insert(21, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.BatchPath)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
                     lcolListViewItem.SubItems.Insert(22, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.PublishedBy)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
                     lcolListViewItem.SubItems.Insert(23, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.PublishedDateTime)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
                     lcolListViewItem.SubItems.Insert(24, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CheckedOutBy)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
                     lcolListViewItem.SubItems.Insert(25, lcolListViewSubItem)
 
                     lcolListViewSubItem = New ListViewItem.ListViewSubItem
-                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CheckedOutDatetime)))
+                    lcolListViewSubItem.Text = GetDBStringValue(vdrDigiDocMaster(lintCounter).Item(lvdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
                     lcolListViewItem.SubItems.Insert(26, lcolListViewSubItem)
 
                     Me.lstvwDocument.Items.Add(lcolListViewItem)

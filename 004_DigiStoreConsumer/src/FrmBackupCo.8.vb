@@ -43,10 +43,10 @@ Partial Friend Class FrmBackupCo
                 ' Single quotes are doubled so the text stays inside the SQL literal, for example
                 ' it's becomes 'it''s'. Every clause ends with a space so the next operator joins
                 ' cleanly.
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.OwnerColumn) & " = '" & Replace(cboOwnerName.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & Replace(cboOwnerName.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 ' Wrapping the value in % on both sides matches it anywhere in the column, so abc
                 ' finds xabcx.
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.OwnerColumn) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 ' FindString is a case-insensitive prefix search. The typed value is added to the
                 ' dropdown history only when no existing item starts with it, so typing ab adds
@@ -65,8 +65,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index1Column) & " = '" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index1Column) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboIndex1.FindString(cboIndex1.Text) = -1 Then
                     cboIndex1.Items.Add(cboIndex1.Text)
@@ -82,8 +82,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index2Column) & " = '" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index2Column) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboIndex2.FindString(cboIndex2.Text) = -1 Then
                     cboIndex2.Items.Add(cboIndex2.Text)
@@ -99,8 +99,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index3Column) & " = '" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Index3Column) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboIndex3.FindString(cboIndex3.Text) = -1 Then
                     cboIndex3.Items.Add(cboIndex3.Text)
@@ -116,8 +116,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentNameColumn) & " = '" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentNameColumn) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then
                     cboDocumentName.Items.Add(cboDocumentName.Text)
@@ -144,28 +144,28 @@ Partial Friend Class FrmBackupCo
                             ' the current culture and throws on unparsable text, which jumps
                             ' straight to Catch. A date with no time part converts to text without
                             ' a time, so the appended time completes the literal.
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= #" & CDate(cboDocumentDateFrom.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateFrom.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             ' SQL Server takes the date as a quoted string and parses it on the
                             ' server, so the client culture's date format has to be one the server
                             ' accepts.
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= '" & CDate(cboDocumentDateFrom.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateFrom.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 ElseIf cboDocumentDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= #" & CDate(cboDocumentDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= '" & CDate(cboDocumentDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDateCoColumn) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 End If
@@ -180,8 +180,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined1Column) & " = '" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined1Column) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then
                     cboUserDefined1.Items.Add(cboUserDefined1.Text)
@@ -197,8 +197,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined2Column) & " = '" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined2Column) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then
                     cboUserDefined2.Items.Add(cboUserDefined2.Text)
@@ -214,8 +214,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined3Column) & " = '" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined3Column) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then
                     cboUserDefined3.Items.Add(cboUserDefined3.Text)
@@ -231,8 +231,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined4Column) & " = '" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined4Column) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then
                     cboUserDefined4.Items.Add(cboUserDefined4.Text)
@@ -248,8 +248,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined5Column) & " = '" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined5Column) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then
                     cboUserDefined5.Items.Add(cboUserDefined5.Text)
@@ -265,8 +265,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined6Column) & " = '" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined6Column) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then
                     cboUserDefined6.Items.Add(cboUserDefined6.Text)
@@ -282,8 +282,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined7Column) & " = '" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined7Column) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then
                     cboUserDefined7.Items.Add(cboUserDefined7.Text)
@@ -299,8 +299,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined8Column) & " = '" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined8Column) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then
                     cboUserDefined8.Items.Add(cboUserDefined8.Text)
@@ -316,8 +316,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined9Column) & " = '" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined9Column) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then
                     cboUserDefined9.Items.Add(cboUserDefined9.Text)
@@ -333,8 +333,8 @@ Partial Friend Class FrmBackupCo
                     strSecondCriteria &= sstrOperator
                 End If
 
-                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined10Column) & " = '" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "' "
-                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.UserDefined10Column) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "%' "
+                strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "' "
+                strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
                 If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then
                     cboUserDefined10.Items.Add(cboUserDefined10.Text)
@@ -355,25 +355,25 @@ Partial Friend Class FrmBackupCo
                 If cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= #" & CDate(cboCreatedDateFrom.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateFrom.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= '" & CDate(cboCreatedDateFrom.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateFrom.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 ElseIf cboCreatedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= #" & CDate(cboCreatedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= '" & CDate(cboCreatedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedDateColumn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 End If
@@ -393,25 +393,25 @@ Partial Friend Class FrmBackupCo
                 If cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= #" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= '" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 ElseIf cboLastModifiedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= #" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= '" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.LastModifiedDateColumn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
                     strSecondCriteria = strFirstCriteria
                 End If
@@ -452,8 +452,8 @@ Partial Friend Class FrmBackupCo
 
                     ' The same id list restricts both filters, so the exact and the partial
                     ' searches stay within the same set of documents.
-                    strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentIdColumn) & " IN (" & strDocumentsId & ") "
-                    strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentIdColumn) & " IN (" & strDocumentsId & ") "
+                    strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentsId & ") "
+                    strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.RecNum) & " IN (" & strDocumentsId & ") "
                 End If
             End If
 

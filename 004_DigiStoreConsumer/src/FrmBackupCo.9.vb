@@ -29,129 +29,129 @@ Partial Friend Class FrmBackupCo
             ' Doubling single quotes keeps the keyword inside the SQL literal, e.g. O'Neil
             ' becomes 'O''Neil'. The exact list compares with =, and the LIKE list wraps the
             ' keyword in % so it matches anywhere in the field.
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IssuerID_By_User_ID) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.OwnerName) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IssuerID_By_User_ID) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.OwnerName) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index1) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel1) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index1) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel1) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index2) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel2) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index2) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel2) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index3) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel3) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Index3) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel3) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.DocumentName) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Name) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.DocumentName) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Name) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined1) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel4) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined1) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel4) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined2) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel5) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined2) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel5) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined3) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel6) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined3) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel6) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined4) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel7) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined4) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel7) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined5) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel8) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined5) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel8) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined6) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel9) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined6) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel9) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined7) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel10) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined7) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel10) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined8) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel11) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined8) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel11) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined9) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel12) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined9) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel12) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined10) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel13) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.UserDefined10) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.IndexLevel13) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             If lstrFirstSearchCriteria <> String.Empty Then lstrFirstSearchCriteria += lstrFirstSearchOperator
             If lstrSecondSearchCriteria <> String.Empty Then lstrSecondSearchCriteria += lstrFirstSearchOperator
 
-            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Keywords) & " = '" _
+            lstrFirstSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Remark) & " = '" _
                  & Replace(cboKeyword.Text, "'", "''") & "' "
-            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Keywords) & " LIKE '%" _
+            lstrSecondSearchCriteria += ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.Remark) & " LIKE '%" _
                 & Replace(cboKeyword.Text, "'", "''") & "%' "
 
             ' Narrowing applies only when the box is ticked and the current list has items.
@@ -182,9 +182,9 @@ Partial Friend Class FrmBackupCo
                     lstrSecondSearchCriteria = lstrSecondSearchCriteria & lstrSecondSearchOperator
                 End If
 
-                lstrFirstSearchCriteria = lstrFirstSearchCriteria & ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.DocumentID) & " IN (" _
+                lstrFirstSearchCriteria = lstrFirstSearchCriteria & ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.RecNum) & " IN (" _
                     & lstrSearchResult & ") "
-                lstrSecondSearchCriteria = lstrSecondSearchCriteria & ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.DocumentID) & " IN (" _
+                lstrSecondSearchCriteria = lstrSecondSearchCriteria & ldsDocument.GetColumnName(ldsDocument.ColumnNameEnum.RecNum) & " IN (" _
                     & lstrSearchResult & ") "
 
             End If
