@@ -27,6 +27,7 @@ Partial Friend Class FrmBackupCo
             Dim strSecondCriteria As String
             Dim strDocumentsId As String
             Dim docIdx As Integer
+            Dim intDateStart As Integer
 
             ' The criteria locals start as Nothing. VB string comparison treats Nothing as equal
             ' to String.Empty, so the first clause gets no leading OR. Concatenating onto Nothing
@@ -134,6 +135,7 @@ Partial Friend Class FrmBackupCo
                 If strSecondCriteria <> String.Empty Then
                     strSecondCriteria &= sstrOperator
                 End If
+                intDateStart = Len(strFirstCriteria)
 
                 ' With only From filled in, the filter covers that single day from 00:00:00
                 ' through 23:59:59, not everything after it.
@@ -151,7 +153,7 @@ Partial Friend Class FrmBackupCo
                             ' accepts.
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateFrom.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboDocumentDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -159,7 +161,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -167,7 +169,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If
             End If
 
@@ -351,6 +353,7 @@ Partial Friend Class FrmBackupCo
                 If strSecondCriteria <> String.Empty Then
                     strSecondCriteria &= sstrOperator
                 End If
+                intDateStart = Len(strFirstCriteria)
 
                 If cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
@@ -359,7 +362,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateFrom.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboCreatedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -367,7 +370,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -375,7 +378,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If
             End If
 
@@ -389,6 +392,7 @@ Partial Friend Class FrmBackupCo
                 If strSecondCriteria <> String.Empty Then
                     strSecondCriteria &= sstrOperator
                 End If
+                intDateStart = Len(strFirstCriteria)
 
                 If cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
@@ -397,7 +401,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboLastModifiedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -405,7 +409,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
@@ -413,7 +417,7 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
                     End Select
-                    strSecondCriteria = strFirstCriteria
+                    strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If
             End If
 

@@ -105,6 +105,26 @@ Partial Friend Class FrmBackupCo
     Friend WithEvents btnModifiedToDate As System.Windows.Forms.Button
     Friend WithEvents gbMain As System.Windows.Forms.GroupBox
 
+    Public Sub New(ByVal vdsDigiUser As DataSets.ClsDigiUserDs)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Load builds the configuration and the lists from this user data set.
+        mdsDigiUser = vdsDigiUser
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
@@ -123,6 +143,16 @@ Partial Friend Class FrmBackupCo
     ''' A Boolean field starts as False, so it reads False until code on this form sets it.
     ''' </summary>
     Private mblnDocumentDeletedAfterBackup As Boolean
+
+    ''' <summary>
+    ''' True after a backup that deleted the documents it backed up; the main window then refreshes
+    ''' its list.
+    ''' </summary>
+    Public ReadOnly Property DocumentDeletedAfterBackup() As Boolean
+        Get
+            Return mblnDocumentDeletedAfterBackup
+        End Get
+    End Property
 
 #End Region
 
