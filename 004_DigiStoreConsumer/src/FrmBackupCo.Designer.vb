@@ -1342,7 +1342,7 @@ Partial Class FrmBackupCo
         'FrmBackupCo
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(1000, 642)
+        Me.ClientSize = New System.Drawing.Size(960, 600)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabControlMain, Me.ToolBarMain})
         Me.MinimizeBox = False
         Me.Name = "FrmBackupCo"
