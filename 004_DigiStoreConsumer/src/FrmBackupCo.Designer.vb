@@ -590,7 +590,7 @@ Partial Class FrmBackupCo
         Me.gbButtonBackup.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnSelectAllBackup, Me.btnUnselectAllBackup, Me.gbOption, Me.gbMain, Me.btnBackup, Me.gbClose})
         Me.gbButtonBackup.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.gbButtonBackup.Name = "gbButtonBackup"
-        Me.gbButtonBackup.Size = New System.Drawing.Size(540, 130)
+        Me.gbButtonBackup.Size = New System.Drawing.Size(540, 176)
         Me.gbButtonBackup.TabIndex = 0
         Me.gbButtonBackup.TabStop = False
         Me.gbButtonBackup.Text = ""
@@ -598,7 +598,7 @@ Partial Class FrmBackupCo
         'gbClose
         '
         Me.gbClose.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnClose})
-        Me.gbClose.Location = New System.Drawing.Point(436, 42)
+        Me.gbClose.Location = New System.Drawing.Point(104, 128)
         Me.gbClose.Name = "gbClose"
         Me.gbClose.Size = New System.Drawing.Size(92, 44)
         Me.gbClose.TabIndex = 0
@@ -615,7 +615,7 @@ Partial Class FrmBackupCo
         '
         'btnBackup
         '
-        Me.btnBackup.Location = New System.Drawing.Point(8, 92)
+        Me.btnBackup.Location = New System.Drawing.Point(8, 138)
         Me.btnBackup.Name = "btnBackup"
         Me.btnBackup.Size = New System.Drawing.Size(90, 28)
         Me.btnBackup.TabIndex = 0
@@ -624,18 +624,18 @@ Partial Class FrmBackupCo
         'gbMain
         '
         Me.gbMain.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblBackupTo, Me.txtBackupTo, Me.btnBrowse})
-        Me.gbMain.Location = New System.Drawing.Point(8, 42)
+        Me.gbMain.Location = New System.Drawing.Point(8, 82)
         Me.gbMain.Name = "gbMain"
-        Me.gbMain.Size = New System.Drawing.Size(420, 44)
+        Me.gbMain.Size = New System.Drawing.Size(330, 44)
         Me.gbMain.TabIndex = 0
         Me.gbMain.TabStop = False
         Me.gbMain.Text = ""
         '
         'btnBrowse
         '
-        Me.btnBrowse.Location = New System.Drawing.Point(336, 14)
+        Me.btnBrowse.Location = New System.Drawing.Point(250, 14)
         Me.btnBrowse.Name = "btnBrowse"
-        Me.btnBrowse.Size = New System.Drawing.Size(75, 24)
+        Me.btnBrowse.Size = New System.Drawing.Size(72, 24)
         Me.btnBrowse.TabIndex = 0
         Me.btnBrowse.Text = "Browse..."
         '
@@ -643,7 +643,7 @@ Partial Class FrmBackupCo
         '
         Me.txtBackupTo.Location = New System.Drawing.Point(80, 16)
         Me.txtBackupTo.Name = "txtBackupTo"
-        Me.txtBackupTo.Size = New System.Drawing.Size(250, 20)
+        Me.txtBackupTo.Size = New System.Drawing.Size(166, 20)
         Me.txtBackupTo.TabIndex = 1
         Me.txtBackupTo.Text = ""
         '
@@ -659,9 +659,9 @@ Partial Class FrmBackupCo
         'gbOption
         '
         Me.gbOption.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkDeleteBackedDocument})
-        Me.gbOption.Location = New System.Drawing.Point(176, 2)
+        Me.gbOption.Location = New System.Drawing.Point(8, 40)
         Me.gbOption.Name = "gbOption"
-        Me.gbOption.Size = New System.Drawing.Size(240, 40)
+        Me.gbOption.Size = New System.Drawing.Size(330, 40)
         Me.gbOption.TabIndex = 0
         Me.gbOption.TabStop = False
         Me.gbOption.Text = "Option"
@@ -670,7 +670,7 @@ Partial Class FrmBackupCo
         '
         Me.chkDeleteBackedDocument.Location = New System.Drawing.Point(8, 14)
         Me.chkDeleteBackedDocument.Name = "chkDeleteBackedDocument"
-        Me.chkDeleteBackedDocument.Size = New System.Drawing.Size(220, 20)
+        Me.chkDeleteBackedDocument.Size = New System.Drawing.Size(300, 20)
         Me.chkDeleteBackedDocument.TabIndex = 0
         Me.chkDeleteBackedDocument.Text = "Delete the documents after backup"
         '
@@ -755,7 +755,7 @@ Partial Class FrmBackupCo
         '
         'Splitter2
         '
-        Me.Splitter2.Location = New System.Drawing.Point(330, 0)
+        Me.Splitter2.Location = New System.Drawing.Point(290, 0)
         Me.Splitter2.Name = "Splitter2"
         Me.Splitter2.Size = New System.Drawing.Size(4, 560)
         Me.Splitter2.TabIndex = 1
@@ -766,7 +766,7 @@ Partial Class FrmBackupCo
         Me.PanelLeft.Controls.AddRange(New System.Windows.Forms.Control() {Me.lstvwDocument, Me.lblLsitOfNormalDoc, Me.PanelLeftButton})
         Me.PanelLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.PanelLeft.Name = "PanelLeft"
-        Me.PanelLeft.Size = New System.Drawing.Size(330, 560)
+        Me.PanelLeft.Size = New System.Drawing.Size(290, 560)
         Me.PanelLeft.TabIndex = 0
         '
         'PanelLeftButton
@@ -1386,6 +1386,8 @@ Partial Class FrmBackupCo
         Me.ResumeLayout(False)
 
     End Sub
+
+
 
 
 #End Region
