@@ -142,6 +142,29 @@ Public Class FrmBackupCoTests
         Assert.Equal(ImageOf(astrGuid(0)), File.ReadAllBytes(Path.Combine(mstrRoot, astrGuid(0) & ".fit")))
     End Sub
 
+    ' J12: Add restores a document that is still in the database as a new one, under a new GUID, with
+    ' a copy of its backed-up image; the one in the database stays as it is.
+    <Fact>
+    Public Sub RestoreOfAnExistingDocumentWithAddKeepsBothUnderANewGuid()
+        Dim astrGuid() As String = OpenDatabaseWithTwoDocuments(ClsDigiUserDs.DataSourceTypeEnum.Access)
+        BackUp(False)
+        File.WriteAllBytes(Path.Combine(mstrRoot, astrGuid(1) & ".fit"), New Byte() {9, 9, 9})
+
+        ListBackupFolder()
+        Control(Of ListView)("lstvwDocumentAvailableBackup").Items.Cast(Of ListViewItem)().Single(Function(item) item.SubItems(7).Text = astrGuid(1)).Selected = True
+        Handler("btnRestore_Click")
+        mcolAnswers.Enqueue("Add")
+        mcolAnswers.Enqueue("OK")
+        Handler("btnRestoreFromBackup_Click")
+
+        Assert.Equal({"FrmRestoreConfirmationCo", "Restore Completed"}, mcolDialogs.ToArray())
+        Dim colAdded As List(Of DataRow) = DocumentRows().Cast(Of DataRow)().Where(Function(r) CStr(r("Name")) = "Document 1").ToList()
+        Assert.Equal(2, colAdded.Count)
+        Dim strNewGuid As String = CStr(colAdded.Single(Function(r) CStr(r("DocGuid")) <> astrGuid(1))("DocGuid"))
+        Assert.Equal(ImageOf(astrGuid(1)), File.ReadAllBytes(Path.Combine(mstrRoot, strNewGuid & ".fit")))
+        Assert.Equal(New Byte() {9, 9, 9}, File.ReadAllBytes(Path.Combine(mstrRoot, astrGuid(1) & ".fit")))
+    End Sub
+
     ' ---- the way a user drives the form ----
 
     ' Show All, select every document, Add, type the folder, (tick delete,) Backup, answer Yes and OK.
