@@ -142,6 +142,26 @@ Public Class FrmBackupCoTests
         Assert.Equal(ImageOf(astrGuid(0)), File.ReadAllBytes(Path.Combine(mstrRoot, astrGuid(0) & ".fit")))
     End Sub
 
+    ' J11's search: the fields are joined with OR, and a text field beside a date range still matches
+    ' part of the text; the keyword search looks through the index fields.
+    <Theory>
+    <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
+    <InlineData(ClsDigiUserDs.DataSourceTypeEnum.Access)>
+    Public Sub SearchByFieldAndByKeywordListTheMatchingDocuments(ByVal venumDataSource As ClsDigiUserDs.DataSourceTypeEnum)
+        OpenDatabaseWithTwoDocuments(venumDataSource)
+        Dim lstvwDocument As ListView = Control(Of ListView)("lstvwDocument")
+
+        Control(Of ComboBox)("cboOwnerName").Text = "wner 1"
+        Control(Of ComboBox)("cboDocumentDateFrom").Text = New Date(2020, 1, 11).ToShortDateString()
+        Handler("btnSearchByField_Click")
+        Assert.Equal({"Document 1"}, lstvwDocument.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(8).Text).ToArray())
+
+        Control(Of ComboBox)("cboKeyword").Text = "ey 0"
+        Handler("btnSerachByKeyword_Click")
+        Assert.Equal({"Document 0"}, lstvwDocument.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(8).Text).ToArray())
+        Assert.Empty(mcolDialogs)
+    End Sub
+
     ' J12: Add restores a document that is still in the database as a new one, under a new GUID, with
     ' a copy of its backed-up image; the one in the database stays as it is.
     <Fact>
