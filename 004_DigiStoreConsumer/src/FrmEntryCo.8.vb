@@ -3,6 +3,7 @@ Option Explicit On
 
 Imports DigiStore.DataSets
 Imports DigiStore.Application
+Imports CalnoRix
 
 Partial Friend Class FrmEntryCo
     Inherits System.Windows.Forms.Form
@@ -30,7 +31,7 @@ Partial Friend Class FrmEntryCo
 
         ' Index Name 1
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-        (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName1)
+        (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1)
         ' An empty list adds nothing and leaves the dropdown empty.
         For lint = 0 To lstrIndexValue.Count - 1
             cboIndexKey1.Items.Add(lstrIndexValue(lint))
@@ -38,70 +39,70 @@ Partial Friend Class FrmEntryCo
 
         ' Index Name 2
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName2)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2)
         For lint = 0 To lstrIndexValue.Count - 1
             cboIndexKey2.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 3
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName3)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel3)
         For lint = 0 To lstrIndexValue.Count - 1
             cboIndexKey3.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 4
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName4)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel4)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined1.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 5
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName5)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel5)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined2.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 6
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName6)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel6)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined3.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 7
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName7)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel7)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined4.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 8
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName8)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel8)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined5.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 9
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName9)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel9)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined6.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 10
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName10)
+            (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel10)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined7.Items.Add(lstrIndexValue(lint))
         Next
 
         ' Index Name 11
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName11)
+       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel11)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined8.Items.Add(lstrIndexValue(lint))
         Next
@@ -109,7 +110,7 @@ Partial Friend Class FrmEntryCo
 
         ' Index Name 12
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName12)
+       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel12)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined9.Items.Add(lstrIndexValue(lint))
         Next
@@ -117,7 +118,7 @@ Partial Friend Class FrmEntryCo
 
         ' Index Name 13
         lstrIndexValue = msgClsIndexValueReference.GetDistinctIndexValue _
-       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexName13)
+       (ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel13)
         For lint = 0 To lstrIndexValue.Count - 1
             cboUserDefined10.Items.Add(lstrIndexValue(lint))
         Next
@@ -273,7 +274,7 @@ Partial Friend Class FrmEntryCo
                         cstrFilename = mstrLocalWorkspaceDirectory & "\" & _
                             CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName _
                             (ClsDocumentDs.TableNameEnum.DigiDoc)).Rows(0).Item(mdsDigiDocMaster.GetColumnName _
-                            (ClsDocumentDs.ColumnNameEnum.DocumentIdentityFileName))) & ".tif"
+                            (ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
 
                         ' Set to last page
                         SetCurrentPage(CShort(mshortTotalPage - 2))
@@ -317,7 +318,7 @@ Partial Friend Class FrmEntryCo
         cstrOriginalFileName = mstrLocalWorkspaceDirectory & "\" & _
                     (CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName _
                     (ClsDocumentDs.TableNameEnum.DigiDoc)).Rows(0).Item(mdsDigiDocMaster.GetColumnName _
-                    (ClsDocumentDs.ColumnNameEnum.DocumentIdentityFileName)))) & ".tif"
+                    (ClsDocumentDs.ColumnNameEnum.DocGuid)))) & ".tif"
 
         'rotate 90 degree left
         Me.ILDocOcxMain.DoRotate(90, mint32ColorMap)
@@ -355,7 +356,7 @@ Partial Friend Class FrmEntryCo
         cstrOriginalFileName = mstrLocalWorkspaceDirectory & "\" & _
             (CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName _
             (ClsDocumentDs.TableNameEnum.DigiDoc)).Rows(0).Item(mdsDigiDocMaster.GetColumnName _
-            (ClsDocumentDs.ColumnNameEnum.DocumentIdentityFileName)))) & ".tif"
+            (ClsDocumentDs.ColumnNameEnum.DocGuid)))) & ".tif"
 
         'rotate 90 degree right
         Me.ILDocOcxMain.DoRotate(-90, mint32ColorMap)
@@ -390,7 +391,7 @@ Partial Friend Class FrmEntryCo
         cstrOriginalFileName = mstrLocalWorkspaceDirectory & "\" & _
             (CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName _
             (ClsDocumentDs.TableNameEnum.DigiDoc)).Rows(0).Item(mdsDigiDocMaster.GetColumnName _
-            (ClsDocumentDs.ColumnNameEnum.DocumentIdentityFileName)))) & ".tif"
+            (ClsDocumentDs.ColumnNameEnum.DocGuid)))) & ".tif"
 
         Me.ILDocOcxMain.DoRotate(180, mint32ColorMap)
         ILDocOcxMain.WriteTif(cstrOriginalFileName, mshortCompress, mshortResolution, False, mshortCurrentPageNumber)

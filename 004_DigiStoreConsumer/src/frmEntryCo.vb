@@ -10,6 +10,7 @@ Option Strict Off
 Imports AxProjectDigiDoc.AxDigiDoc
 Imports System.Drawing.Printing
 Imports DigiStore.DataSets
+Imports CalnoRix
 
 #End Region
 
