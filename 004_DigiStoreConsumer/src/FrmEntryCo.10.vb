@@ -60,19 +60,19 @@ Partial Friend Class FrmEntryCo
 
                 ' Only the first default row is used. Without a row, nothing is changed.
                 If dsDefault.Tables(0).Rows.Count > 0 Then
-                    cboIndexKey2.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.indexkey2)))
-                    cboIndexKey3.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.indexkey3)))
+                    cboIndexKey2.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue2)))
+                    cboIndexKey3.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue3)))
 
-                    cboUserDefined1.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined1)))
-                    cboUserDefined2.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined2)))
-                    cboUserDefined3.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined3)))
-                    cboUserDefined4.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined4)))
-                    cboUserDefined5.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined5)))
-                    cboUserDefined6.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined6)))
-                    cboUserDefined7.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined7)))
-                    cboUserDefined8.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined8)))
-                    cboUserDefined9.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined9)))
-                    cboUserDefined10.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.userdefined10)))
+                    cboUserDefined1.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue4)))
+                    cboUserDefined2.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue5)))
+                    cboUserDefined3.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue6)))
+                    cboUserDefined4.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue7)))
+                    cboUserDefined5.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue8)))
+                    cboUserDefined6.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue9)))
+                    cboUserDefined7.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue10)))
+                    cboUserDefined8.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue11)))
+                    cboUserDefined9.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue12)))
+                    cboUserDefined10.Text = CStr(dsDefault.Tables(0).Rows(0).Item(dsDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue13)))
                 End If
             End If
         Catch ex As Exception
@@ -842,10 +842,10 @@ Handles txtOwnerName.MouseEnter, txtStatus.MouseEnter, _
         Dim strTifBackupFileName As String
 
 
-        strTifFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.document)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.documentname))) & ".tif"
+        strTifFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))) & ".tif"
         strTifFilePath = mstrLocalWorkspaceDirectory & "\" & strTifFileName
 
-        strTifBackupFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.document)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.documentname))) & ".tif.BAK.tif"
+        strTifBackupFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))) & ".tif.BAK.tif"
         strTifBackupFilePath = mstrLocalWorkspaceDirectory & "\" & strTifBackupFileName
 
         ' The original is renamed first so its path is free for the rewrite. File.Move throws if

@@ -43,13 +43,13 @@ Partial Friend Class FrmEntryCo
     ''' </summary>
     Private Sub DeleteLastPage()
         Dim _strFileNameToRetrieve As String = _
-            CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.Document)).Rows(0).Item( _
-                                            mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentVersionFileName))) & ".tif"
+            CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item( _
+                                            mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
         Dim _str3 As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve
         'BACKUP FILE
         Dim _strFileNameToRetrieve2 As String = _
-    CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.Document)).Rows(0).Item( _
-                                    mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentVersionFileName))) & ".tif.BAK.tif"
+    CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item( _
+                                    mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif.BAK.tif"
 
         Dim _str4 As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve2
         System.IO.File.Move(_str3, _str4)
@@ -78,8 +78,8 @@ Partial Friend Class FrmEntryCo
             'Verify the file existance
             Dim _strFilePathName As String = _
         mstrLocalWorkspaceDirectory & "\" & _
-        CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.Document)).Rows(0).Item( _
-                                        mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentVersionFileName))) & ".tif"
+        CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item( _
+                                        mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
             If System.IO.File.Exists(_strFilePathName) = True Then
                 ThumbNail.createThumbNailThreaded(_strFilePathName)
 

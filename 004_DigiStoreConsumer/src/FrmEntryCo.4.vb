@@ -95,7 +95,7 @@ Partial Friend Class FrmEntryCo
     Private ReadOnly Property CurrentFilePath() As String
         Get
             'return the current path of the image
-            Dim mstrFilePath As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.TableNameEnum.DocumentMaster, ClsDocumentDs.ColumnNameEnum.DocImage))) & ".tif"
+            Dim mstrFilePath As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
             Return mstrFilePath
         End Get
     End Property

@@ -28,26 +28,25 @@ Partial Friend Class FrmEntryCo
                     oDocEntryAp = New ClsDocumentEntryAp(mdsDigiUser)
                     mdsDigiDocMaster = oDocEntryAp.GetDigiDocumentMaster(-999)
                     dtDocMaster = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
-                    ' The new row gets a fresh GUID, version 0.0, Locked 0 and Active status, and
+                    ' The new row gets a fresh GUID, version 0.0, and Added status, and
                     ' is only added to the local table here. Nothing in the Add path writes it
                     ' back.
                     drDocMaster = dtDocMaster.NewRow()
                     ' Rows(0) requires the user dataset to hold at least one DigiUser row. An
                     ' empty table throws and closes the form.
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerID)) = mdsDigiUser.Tables(mdsDigiUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser)).Rows(0).Item(mdsDigiUser.GetColumnName(ClsDigiUserDs.ColumnNameEnum.UserID))
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)) = mdsDigiUser.Tables(mdsDigiUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser)).Rows(0).Item(mdsDigiUser.GetColumnName(ClsDigiUserDs.ColumnNameEnum.UserName))
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)) = mdsDigiUser.Tables(mdsDigiUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser)).Rows(0).Item(mdsDigiUser.GetColumnName(ClsDigiUserDs.ColumnNameEnum.RecNum))
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)) = mdsDigiUser.Tables(mdsDigiUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser)).Rows(0).Item(mdsDigiUser.GetColumnName(ClsDigiUserDs.ColumnNameEnum.UserID))
                     strDocGUID = oDocEntryAp.GetDocumentGUID()
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID)) = strDocGUID
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.MajorVersion)) = 0
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.MinorVersion)) = 0
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Locked)) = 0
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Status)) = ClsDocumentDs.DigiDocumentStatusEnum.Active
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusDescription)) = ClsDocumentDs.DigiDocumentStatusEnum.Active.ToString()
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) = strDocGUID
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)) = 0
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)) = 0
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID)) = ClsDocumentDs.DigiDocumentStatusEnum.Added
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName)) = ClsDocumentDs.DigiDocumentStatusEnum.Added.ToString()
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn)) = Now
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = Now
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedBy)) = mdsDigiUser.UserID
-                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedOn)) = Now
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Now
                     dtDocMaster.Rows.Add(drDocMaster)
                     ' The GUID is registered with the summary screen before the form finishes
                     ' loading. It stays registered if a later step fails and the form closes.
@@ -63,41 +62,40 @@ Partial Friend Class FrmEntryCo
                     dtDocMaster = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
                     ' Edit and View require the fetch to return at least one DocumentMaster row.
                     drDocMaster = dtDocMaster.Rows(0)
-                    txtOwnerName.Tag = drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerID))
+                    txtOwnerName.Tag = drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum))
                     txtOwnerName.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
-                    cboIndexKey1.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey1)))
-                    cboIndexKey2.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey2)))
-                    cboIndexKey3.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey3)))
-                    txtDocumentName.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentName)))
+                    cboIndexKey1.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
+                    cboIndexKey2.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
+                    cboIndexKey3.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
+                    txtDocumentName.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
                     txtRemark.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
                     ' Shown as major and minor joined by a dot, e.g. 2 and 1 give "2.1".
-                    txtVersion.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.MajorVersion))) & "." & ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.MinorVersion)))
+                    txtVersion.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor))) & "." & ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
                     ' A null DocumentDate leaves the text box empty rather than failing the
                     ' conversion.
                     If Not IsDBNull(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate))) Then
                         txtDocumentDate.Text = Format(CDate(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate))), "dd-MMM-yyyy")
                     End If
-                    txtStatus.Tag = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Status)))
-                    txtStatus.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusDescription)))
-                    cboUserDefined1.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined1)))
-                    cboUserDefined2.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined2)))
-                    cboUserDefined3.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined3)))
-                    cboUserDefined4.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined4)))
-                    cboUserDefined5.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined5)))
-                    cboUserDefined6.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined6)))
-                    cboUserDefined7.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined7)))
-                    cboUserDefined8.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined8)))
-                    cboUserDefined9.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined9)))
-                    cboUserDefined10.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UserDefined10)))
+                    txtStatus.Tag = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID)))
+                    txtStatus.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName)))
+                    cboUserDefined1.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
+                    cboUserDefined2.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
+                    cboUserDefined3.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
+                    cboUserDefined4.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
+                    cboUserDefined5.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
+                    cboUserDefined6.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
+                    cboUserDefined7.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
+                    cboUserDefined8.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
+                    cboUserDefined9.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
+                    cboUserDefined10.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
                     gbUser.Visible = True
                     txtCreatedBy.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
                     txtCreatedOn.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
-                    txtLastModifiedBy.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedBy)))
-                    txtLastModifiedOn.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastModifiedOn)))
+                    txtLastModifiedBy.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
+                    txtLastModifiedOn.Text = ModCommon.GetDBStringValue(drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
                     ' Tables(0) is taken to be the DocumentMaster table read above. Both Edit and
-                    ' View clear Locked, stamp LastAccessedOn and write the record back at once,
+                    ' View stamp LastAccessedOn and write the record back at once,
                     ' before any image is read.
-                    mdsDigiDocMaster.Tables(0).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Locked)) = 0
                     mdsDigiDocMaster.Tables(0).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn)) = Now
                     oDocEntryAp.UpdateDigiDocumentMaster(mdsDigiDocMaster)
                 Case Else
@@ -121,7 +119,7 @@ Partial Friend Class FrmEntryCo
                     ' workspace copy named after the document GUID.
                     oDocEntryAp2.ImportDocumentToLocalWorkspace(mdsDigiDocMaster, mstrLocalWorkspaceDirectory, True)
                     ' For example, workspace "C:\Work" and GUID "abc" give "C:\Work\abc.tif".
-                    strEditImagePath = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID))) & ".tif"
+                    strEditImagePath = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
                     ILDocOcxMain.ReadImage(strEditImagePath, 0)
                     ' The page fields passed here are the ones the paging methods read afterwards.
                     ' Page numbers are zero-based, and mshortTotalPage is a count.
@@ -137,7 +135,7 @@ Partial Friend Class FrmEntryCo
                     ' before the image is imported.
                     PrepareScreenForView()
                     oDocEntryAp2.ImportDocumentToLocalWorkspace(mdsDigiDocMaster, mstrLocalWorkspaceDirectory, True)
-                    strViewImagePath = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID))) & ".tif"
+                    strViewImagePath = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
                     ILDocOcxMain.ReadImage(strViewImagePath, 0)
                     ILDocOcxMain.GetTifInfo(strViewImagePath, mshortCurrentPageNumber, mint32Width, mint32Height, mshortCompress, mint32ColorMap, mshortTotalPage, mshortResolution)
                     AutoZoomBasedOnSelection()
@@ -149,15 +147,15 @@ Partial Friend Class FrmEntryCo
             ' Only the first ClientConfiguration row is read. A value matching none of the three
             ' options leaves the menu checks as designed.
             Select Case mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfiguration)).Rows(0).Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption))
-                Case ClsClientConfigurationDs.ScannerOptionEnum.SinglePageScan
+                Case ClsClientConfigurationDs.ScannerOptionEnum.SinglePageScanner
                     mnuSinglePage.Checked = True
                     mnuFeederAppend.Checked = False
                     mnuFeederReplace.Checked = False
-                Case ClsClientConfigurationDs.ScannerOptionEnum.FeederAppend
+                Case ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederAppend
                     mnuSinglePage.Checked = False
                     mnuFeederAppend.Checked = True
                     mnuFeederReplace.Checked = False
-                Case ClsClientConfigurationDs.ScannerOptionEnum.FeederReplace
+                Case ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederReplace
                     mnuSinglePage.Checked = False
                     mnuFeederAppend.Checked = False
                     mnuFeederReplace.Checked = True
@@ -213,13 +211,13 @@ Partial Friend Class FrmEntryCo
                 ' either append or replace.
                 If mnuSinglePage.Checked = blnTrue Then
                     ILDocOcxMain.ScanUseADF = False
-                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.igScanSaveInsert
+                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.SinglePage
                 ElseIf mnuFeederAppend.Checked = blnTrue Then
                     ILDocOcxMain.ScanUseADF = True
-                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.igScanSaveAppend
+                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.MultiPageAppend
                 ElseIf mnuFeederReplace.Checked = blnTrue Then
                     ILDocOcxMain.ScanUseADF = True
-                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.igScanSaveReplace
+                    ILDocOcxMain.ScanSaveOpt = ProjectDigiDoc.ScanSaveOption.MultiPageOverWrite
                 End If
             End If
             ' Errors from Scan pass to the outer Catch, which shows them instead of ending the
@@ -291,7 +289,7 @@ Partial Friend Class FrmEntryCo
             Dim strDocImagePath As String
             ' The path is rebuilt from the workspace and GUID each time, so it points at the same
             ' file Load read.
-            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID)) & ".tif"
+            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
             mshortCurrentPageNumber = mshortCurrentPageNumber - 1
             ILDocOcxMain.ReadImage(strDocImagePath, mshortCurrentPageNumber)
 
@@ -324,7 +322,7 @@ Partial Friend Class FrmEntryCo
         ILDocOcxMain.Visible = False
         Try
             Dim strDocImagePath As String
-            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID)) & ".tif"
+            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
             mshortCurrentPageNumber = mshortCurrentPageNumber + 1
             ILDocOcxMain.ReadImage(strDocImagePath, mshortCurrentPageNumber)
             txtCurrentPage.Text = (mshortCurrentPageNumber + 1).ToString
@@ -353,7 +351,7 @@ Partial Friend Class FrmEntryCo
         ILDocOcxMain.Visible = False
         Try
             Dim strDocImagePath As String
-            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID)) & ".tif"
+            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
             ILDocOcxMain.ReadImage(strDocImagePath, 0)
             mshortCurrentPageNumber = 0
             txtCurrentPage.Text = (mshortCurrentPageNumber + 1).ToString
@@ -382,7 +380,7 @@ Partial Friend Class FrmEntryCo
             ' The last index is one less than the count. For example, 5 pages give index 4, shown
             ' as "5".
             shortLastPage = mshortTotalPage - 1
-            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentGUID)) & ".tif"
+            strDocImagePath = mstrLocalWorkspaceDirectory & "\" & mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
             ILDocOcxMain.ReadImage(strDocImagePath, shortLastPage)
             mshortCurrentPageNumber = shortLastPage
             txtCurrentPage.Text = (mshortCurrentPageNumber + 1).ToString

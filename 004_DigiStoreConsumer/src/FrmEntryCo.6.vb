@@ -20,41 +20,41 @@ Partial Friend Class FrmEntryCo
                 ' Disabled so no second save can start while this one runs. The outer Finally
                 ' re-enables the form on every path, including a failed check and an error.
                 Me.Enabled = False
-                robjDataTable = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMasterTable))
+                robjDataTable = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
                 ' The document's master row must be at index 0, and an empty table throws and
                 ' shows the error message.
                 robjDataRow = robjDataTable.Rows(0)
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentNameCol)) = txtDocumentName.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey1NameCol)) = cboIndexKey1.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey2NameCol)) = cboIndexKey2.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexKey3NameCol)) = cboIndexKey3.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentTypeNameCol)) = cboUserDefined1.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CountryNameCol)) = cboUserDefined2.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ExportNameCol)) = cboUserDefined3.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ImportNameCol)) = cboUserDefined4.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.TransitNameCol)) = cboUserDefined5.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.PhaseNameCol)) = cboUserDefined6.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.TypeNameCol)) = cboUserDefined7.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LoanCatNameCol)) = cboUserDefined8.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.SubCatNameCol)) = cboUserDefined9.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OffshoreNameCol)) = cboUserDefined10.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)) = txtDocumentName.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)) = cboIndexKey1.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)) = cboIndexKey2.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)) = cboIndexKey3.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)) = cboUserDefined1.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)) = cboUserDefined2.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)) = cboUserDefined3.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)) = cboUserDefined4.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)) = cboUserDefined5.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)) = cboUserDefined6.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)) = cboUserDefined7.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)) = cboUserDefined8.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)) = cboUserDefined9.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)) = cboUserDefined10.Text
                 ' CDate parses with the current culture, so text it cannot read throws before
                 ' anything is written and the error is shown. The column receives a formatted
                 ' string, not a date value.
                 If txtDocumentDate.Text <> String.Empty Then
-                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDateCol)) = Format(CDate(txtDocumentDate.Text), "dd-MMM-yyyy")
+                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)) = Format(CDate(txtDocumentDate.Text), "dd-MMM-yyyy")
                 Else
-                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDateCol)) = DBNull.Value
+                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)) = DBNull.Value
                 End If
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RemarkNameCol)) = txtRemark.Text
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UpdatedDate)) = Now
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.UpdateUserCol)) = mdsDigiUser.UserID
-                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastUpdate)) = Now
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)) = txtRemark.Text
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Now
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)) = Now
                 ' Creator fields are filled only on Add, so an edit keeps the first creator and
                 ' time.
                 If menumFormAction = FormActionEnum.Add Then
-                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreateUserCol)) = mdsDigiUser.UserID
-                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreateUpdateCol)) = Now
+                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
+                    robjDataRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = Now
                 End If
                 ' The image is packed before the record is written, and the record before the
                 ' import into the local store. A failure at any step skips the rest and leaves
@@ -109,7 +109,7 @@ Partial Friend Class FrmEntryCo
                 rstrDocPath = mstrLocalWorkspaceDirectory
                 ' The scan target is given without an extension, while the file read back below is
                 ' this name plus ".tif".
-                ILDocOcxMain.ScanFileName = rstrDocPath & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMasterTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentImageFilename)))
+                ILDocOcxMain.ScanFileName = rstrDocPath & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
                 rshortBrightness = CType(updownBrigthness.Value, Short)
                 ILDocOcxMain.Brightness = rshortBrightness
                 rshortContrast = CType(updownContrast.Value, Short)
@@ -129,7 +129,7 @@ Partial Friend Class FrmEntryCo
                 ILDocOcxMain.ScanRight = rshortScanRight
                 ILDocOcxMain.ScanBottom = rshortScanBottom
                 Try
-                    Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMasterTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentImageFilename))) & ".tif"
+                    Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
                     Cursor.Current = Cursors.WaitCursor
                     Try
                         ILDocOcxMain.ScanIn()
@@ -215,7 +215,7 @@ Partial Friend Class FrmEntryCo
         ' when the read throws, and that exception is not caught here.
         ILDocOcxMain.Visible = False
         Try
-            Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMasterTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentImageFilename))) & ".tif"
+            Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
             ' Items hold 1-based page numbers, and subtracting 1 gives the zero-based index that
             ' ReadImage and the thumbnails use. Item "3" reads index 2.
             Dim rintSelectedItem As Short = CType(cboPage.Items(cboPage.SelectedIndex), Int16) - 1
@@ -239,7 +239,7 @@ Partial Friend Class FrmEntryCo
     Private Sub SetCurrentPage(ByVal vshortPage As Short)
         ILDocOcxMain.Visible = False
         Try
-            Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMasterTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentImageFilename))) & ".tif"
+            Dim rstrFileName As String = mstrLocalWorkspaceDirectory & "\" & CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
             ILDocOcxMain.ReadImage(rstrFileName, vshortPage)
             mshortCurrentPageNumber = vshortPage
             txtCurrentPage.Text = (mshortCurrentPageNumber + 1).ToString

@@ -28,7 +28,7 @@ Partial Friend Class FrmEntryCo
         ' example, with the owner name at Y=40 and a height of 21, index key 1 lands at 61, key 2
         ' at 82, key 3 at 103 and the document name at 124.
         lngHeight = cboUserDefined1.Height
-        tblConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(tblEntryConfigurations))
+        tblConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(Configuration))
         If tblConfig.Rows.Count > 0 Then
             ' The panel is hidden for the whole relayout so the many location and style changes
             ' below are not shown one by one.
@@ -40,15 +40,15 @@ Partial Friend Class FrmEntryCo
                 cboIndexKey1.Location = New System.Drawing.Point(cboIndexKey1.Location.X, lngY)
                 ' The caption is the configured text followed by " : ". The same suffix is used
                 ' for the custom field captions that are not required.
-                lblIndex1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnVehicleIndexKey1))) & " : "
+                lblIndex1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(Index1Text))) & " : "
                 lngY = lngY + lngHeight
                 lblIndex2.Location = New System.Drawing.Point(lblIndex2.Location.X, lngY)
                 cboIndexKey2.Location = New System.Drawing.Point(cboIndexKey2.Location.X, lngY)
-                lblIndex2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnVehicleIndexKey2))) & " : "
+                lblIndex2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(Index2Text))) & " : "
                 lngY = lngY + lngHeight
                 lblIndex3.Location = New System.Drawing.Point(lblIndex3.Location.X, lngY)
                 cboIndexKey3.Location = New System.Drawing.Point(cboIndexKey3.Location.X, lngY)
-                lblIndex3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnVehicleIndexKey3))) & " : "
+                lblIndex3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(Index3Text))) & " : "
                 lngY = lngY + lngHeight
                 lblDocumentName.Location = New System.Drawing.Point(lblDocumentName.Location.X, lngY)
                 txtDocumentName.Location = New System.Drawing.Point(txtDocumentName.Location.X, lngY)
@@ -78,7 +78,7 @@ Partial Friend Class FrmEntryCo
                 ' CInt here, and in the edit style Select Case below, throws on a DBNull or
                 ' non-numeric cell. That aborts the rest of the layout and jumps to the Finally
                 ' block. Validation is read through GetDBInt32Value instead.
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField1Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef1Visible)))
                 ' A status of 0 hides the field and does not advance Y, so later visible fields
                 ' close up with no gap. For example, if field 1 is hidden, field 2 takes the row
                 ' directly below the document date. Any nonzero status counts as shown. Visible is
@@ -95,28 +95,28 @@ Partial Friend Class FrmEntryCo
                     cboUserDefined1.Location = New System.Drawing.Point(cboUserDefined1.Location.X, lngY)
                     ' A nonzero validation value marks the field as required, shown by the
                     ' asterisk in " :* ". Zero gives the plain " : " caption.
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField1Validation))) = 0 Then
-                        lblUserDefined1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel1))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef1Mandatory))) = 0 Then
+                        lblUserDefined1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef1Text))) & " : "
                     Else
-                        lblUserDefined1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel1))) & " :* "
+                        lblUserDefined1.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef1Text))) & " :* "
                     End If
 
                     ' Edit style None maps to DropDown, List maps to DropDownList (selection only)
                     ' and Editable maps to Simple. Any other value leaves the combo box's current
                     ' style unchanged.
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField1EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef1Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined1.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined1.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined1.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
                 ' Custom fields 2 to 10 follow exactly the same status, placement, required marker
                 ' and edit style rules as field 1, each reading its own numbered columns.
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField2Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef2Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined2.Visible = False
                     cboUserDefined2.Visible = False
@@ -124,24 +124,24 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined2.Location = New System.Drawing.Point(lblUserDefined2.Location.X, lngY)
                     cboUserDefined2.Location = New System.Drawing.Point(cboUserDefined2.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField2Validation))) = 0 Then
-                        lblUserDefined2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel2))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef2Mandatory))) = 0 Then
+                        lblUserDefined2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef2Text))) & " : "
                     Else
-                        lblUserDefined2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel2))) & " :* "
+                        lblUserDefined2.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef2Text))) & " :* "
                     End If
 
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField2EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef2Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined2.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined2.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined2.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField3Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef3Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined3.Visible = False
                     cboUserDefined3.Visible = False
@@ -149,22 +149,22 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined3.Location = New System.Drawing.Point(lblUserDefined3.Location.X, lngY)
                     cboUserDefined3.Location = New System.Drawing.Point(cboUserDefined3.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField3Validation))) = 0 Then
-                        lblUserDefined3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel3))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef3Mandatory))) = 0 Then
+                        lblUserDefined3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef3Text))) & " : "
                     Else
-                        lblUserDefined3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel3))) & " :* "
+                        lblUserDefined3.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef3Text))) & " :* "
                     End If
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField3EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef3Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined3.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined3.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined3.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField4Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef4Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined4.Visible = False
                     cboUserDefined4.Visible = False
@@ -172,22 +172,22 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined4.Location = New System.Drawing.Point(lblUserDefined4.Location.X, lngY)
                     cboUserDefined4.Location = New System.Drawing.Point(cboUserDefined4.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField4Validation))) = 0 Then
-                        lblUserDefined4.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel4))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef4Mandatory))) = 0 Then
+                        lblUserDefined4.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef4Text))) & " : "
                     Else
-                        lblUserDefined4.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel4))) & " :* "
+                        lblUserDefined4.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef4Text))) & " :* "
                     End If
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField4EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef4Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined4.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined4.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined4.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField5Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef5Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined5.Visible = False
                     cboUserDefined5.Visible = False
@@ -195,23 +195,23 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined5.Location = New System.Drawing.Point(lblUserDefined5.Location.X, lngY)
                     cboUserDefined5.Location = New System.Drawing.Point(cboUserDefined5.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField5Validation))) = 0 Then
-                        lblUserDefined5.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel5))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef5Mandatory))) = 0 Then
+                        lblUserDefined5.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef5Text))) & " : "
                     Else
-                        lblUserDefined5.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel5))) & " :* "
+                        lblUserDefined5.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef5Text))) & " :* "
                     End If
 
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField5EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef5Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined5.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined5.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined5.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField6Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef6Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined6.Visible = False
                     cboUserDefined6.Visible = False
@@ -219,22 +219,22 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined6.Location = New System.Drawing.Point(lblUserDefined6.Location.X, lngY)
                     cboUserDefined6.Location = New System.Drawing.Point(cboUserDefined6.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField6Validation))) = 0 Then
-                        lblUserDefined6.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel6))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef6Mandatory))) = 0 Then
+                        lblUserDefined6.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef6Text))) & " : "
                     Else
-                        lblUserDefined6.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel6))) & " :* "
+                        lblUserDefined6.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef6Text))) & " :* "
                     End If
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField6EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef6Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined6.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined6.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined6.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField7Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef7Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined7.Visible = False
                     cboUserDefined7.Visible = False
@@ -242,22 +242,22 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined7.Location = New System.Drawing.Point(lblUserDefined7.Location.X, lngY)
                     cboUserDefined7.Location = New System.Drawing.Point(cboUserDefined7.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField7Validation))) = 0 Then
-                        lblUserDefined7.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel7))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef7Mandatory))) = 0 Then
+                        lblUserDefined7.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef7Text))) & " : "
                     Else
-                        lblUserDefined7.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel7))) & " :* "
+                        lblUserDefined7.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef7Text))) & " :* "
                     End If
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField7EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef7Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined7.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined7.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined7.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField8Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef8Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined8.Visible = False
                     cboUserDefined8.Visible = False
@@ -265,23 +265,23 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined8.Location = New System.Drawing.Point(lblUserDefined8.Location.X, lngY)
                     cboUserDefined8.Location = New System.Drawing.Point(cboUserDefined8.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField8Validation))) = 0 Then
-                        lblUserDefined8.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel8))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef8Mandatory))) = 0 Then
+                        lblUserDefined8.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef8Text))) & " : "
                     Else
-                        lblUserDefined8.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel8))) & " :* "
+                        lblUserDefined8.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef8Text))) & " :* "
                     End If
 
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField8EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef8Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined8.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined8.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined8.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField9Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef9Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined9.Visible = False
                     cboUserDefined9.Visible = False
@@ -289,23 +289,23 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined9.Location = New System.Drawing.Point(lblUserDefined9.Location.X, lngY)
                     cboUserDefined9.Location = New System.Drawing.Point(cboUserDefined9.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField9Validation))) = 0 Then
-                        lblUserDefined9.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel9))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef9Mandatory))) = 0 Then
+                        lblUserDefined9.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef9Text))) & " : "
                     Else
-                        lblUserDefined9.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel9))) & " :* "
+                        lblUserDefined9.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef9Text))) & " :* "
                     End If
 
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField9EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef9Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined9.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined9.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined9.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If
 
-                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField10Status)))
+                blnVisible = CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef10Visible)))
                 If blnVisible = 0 Then
                     lblUserDefined10.Visible = False
                     cboUserDefined10.Visible = False
@@ -313,18 +313,18 @@ Partial Friend Class FrmEntryCo
                     lngY = lngY + lngHeight
                     lblUserDefined10.Location = New System.Drawing.Point(lblUserDefined10.Location.X, lngY)
                     cboUserDefined10.Location = New System.Drawing.Point(cboUserDefined10.Location.X, lngY)
-                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField10Validation))) = 0 Then
-                        lblUserDefined10.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel10))) & " : "
+                    If GetDBInt32Value(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef10Mandatory))) = 0 Then
+                        lblUserDefined10.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef10Text))) & " : "
                     Else
-                        lblUserDefined10.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserLabel10))) & " :* "
+                        lblUserDefined10.Text = ModCommon.GetDBStringValue(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef10Text))) & " :* "
                     End If
 
-                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(cxnDocumentUserField10EditStyle)))
-                        Case clsClientConfig.CIF_EditStyle.None
+                    Select Case CInt(tblConfig.Rows(0).Item(mdsClientConfig.GetColumnName(UserRef10Style)))
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
                             cboUserDefined10.DropDownStyle = ComboBoxStyle.DropDown
-                        Case clsClientConfig.CIF_EditStyle.List
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                             cboUserDefined10.DropDownStyle = ComboBoxStyle.DropDownList
-                        Case clsClientConfig.CIF_EditStyle.Editable
+                        Case DataSets.ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                             cboUserDefined10.DropDownStyle = ComboBoxStyle.Simple
                     End Select
                 End If

@@ -44,62 +44,62 @@ Partial Friend Class FrmEntryCo
             ' Reads the flag from row 0 of the configuration table, so that table must hold at
             ' least one row. Only a value of 1 makes the field mandatory; any other value leaves
             ' it optional.
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined1Mandatory))) = 1 AndAlso cboUserDefined1.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Mandatory))) = 1 AndAlso cboUserDefined1.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined1.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined1
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined2Mandatory))) = 1 AndAlso cboUserDefined2.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Mandatory))) = 1 AndAlso cboUserDefined2.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined2.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined2
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined3Mandatory))) = 1 AndAlso cboUserDefined3.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Mandatory))) = 1 AndAlso cboUserDefined3.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined3.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined3
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined4Mandatory))) = 1 AndAlso cboUserDefined4.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Mandatory))) = 1 AndAlso cboUserDefined4.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined4.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined4
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined5Mandatory))) = 1 AndAlso cboUserDefined5.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Mandatory))) = 1 AndAlso cboUserDefined5.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined5.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined5
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined6Mandatory))) = 1 AndAlso cboUserDefined6.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Mandatory))) = 1 AndAlso cboUserDefined6.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined6.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined6
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined7Mandatory))) = 1 AndAlso cboUserDefined7.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Mandatory))) = 1 AndAlso cboUserDefined7.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined7.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined7
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined8Mandatory))) = 1 AndAlso cboUserDefined8.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Mandatory))) = 1 AndAlso cboUserDefined8.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined8.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined8
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined9Mandatory))) = 1 AndAlso cboUserDefined9.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Mandatory))) = 1 AndAlso cboUserDefined9.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined9.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined9
                 CanSave = False
             End If
-            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfigurationTable)).Rows(0) _
-            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefined10Mandatory))) = 1 AndAlso cboUserDefined10.Text = String.Empty Then
+            If GetDBInt32Value(mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration)).Rows(0) _
+            (mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Mandatory))) = 1 AndAlso cboUserDefined10.Text = String.Empty Then
                 vstrMessage &= vbNewLine & "The " & lblUserDefined10.Text.Replace(":", "").Replace("*", "") & " is mandatory. Please select or enter a value. "
                 If lobjRequiredField Is Nothing Then lobjRequiredField = cboUserDefined10
                 CanSave = False
@@ -236,55 +236,55 @@ Partial Friend Class FrmEntryCo
             Select Case i
                 Case 0
                     lobjControl = cboIndexKey1
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.KeywordSearch1
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1
                 Case 1
                     lobjControl = cboIndexKey2
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.KeywordSearch2
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2
                 Case 2
                     lobjControl = cboIndexKey3
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.KeywordSearch3
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel3
                 Case 3
                     lobjControl = cboUserDefined1
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined1
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel4
                 Case 4
                     lobjControl = cboUserDefined2
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined2
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel5
                 Case 5
                     lobjControl = cboUserDefined3
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined3
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel6
                 Case 6
                     lobjControl = cboUserDefined4
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined4
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel7
                 Case 7
                     lobjControl = cboUserDefined5
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined5
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel8
                 Case 8
                     lobjControl = cboUserDefined6
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined6
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel9
                 Case 9
                     lobjControl = cboUserDefined7
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined7
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel10
                 Case 10
                     lobjControl = cboUserDefined8
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined8
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel11
                 Case 11
                     lobjControl = cboUserDefined9
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined9
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel12
                 Case 12
                     lobjControl = cboUserDefined10
-                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined10
+                    peIndexNameList = ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel13
             End Select
             ' Empty fields are skipped, so no blank reference values are stored.
             If lobjControl.Text <> String.Empty Then
                 If lcoIndexValueReference.CanFindIndexValue(lobjControl.Text, peIndexNameList) = False Then
                     ' Add a new index value row.
                     ldtrIndexVaueReferenceRow = idtIndexValueReference.NewRow
-                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.IndexNameList)) = peIndexNameList
-                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.IndexValue)) = lobjControl.Text
+                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel)) = peIndexNameList
+                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.Name)) = lobjControl.Text
                     ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
                     ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.CreatedOn)) = DateTime.Now
-                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.LastModifiedBy)) = mdsDigiUser.UserID
-                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.LastModifiedOn)) = DateTime.Now
+                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                    ldtrIndexVaueReferenceRow(ldsIndexValueReference.GetColumnName(ClsIndexValueReferenceDs.ColumnNameEnum.ModifiedOn)) = DateTime.Now
                     idtIndexValueReference.Rows.Add(ldtrIndexVaueReferenceRow)
                 End If
             End If
@@ -303,7 +303,7 @@ Partial Friend Class FrmEntryCo
         ' The working image is the document's DocGuid with a .tif extension in the local
         ' workspace. This relies on row 0 of the document table.
         Dim vstrImageModuleName As String = mstrLocalWorkspaceDirectory & "\" & _
-            mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
+            mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
         lfrm = New FrmPrintCo(vstrImageModuleName, mshortCurrentPageNumber, mshortTotalPage)
         ' Lets pending window messages run before the modal dialog opens.
         System.Windows.Forms.Application.DoEvents()
@@ -317,7 +317,7 @@ Partial Friend Class FrmEntryCo
     Private Sub SaveAs()
         Dim lfrmSaveAs As FrmSaveAsCo
         Dim vstrImageModuleName As String = mstrLocalWorkspaceDirectory & "\" & _
-            mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
+            mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
         ' Unlike the print dialog, this dialog also receives this form.
         lfrmSaveAs = New FrmSaveAsCo(vstrImageModuleName, mshortCurrentPageNumber, mshortTotalPage, Me)
         System.Windows.Forms.Application.DoEvents()
@@ -334,7 +334,7 @@ Partial Friend Class FrmEntryCo
             lcoDocumentEntry = New DigiStore.Application.ClsDocumentEntryAp(mdsDigiUser)
             lcoDocumentEntry.ImportDocumentToLocalWorkspace(mdsDigiDocMaster, mstrLocalWorkspaceDirectory, True)
             vstrImageModuleName = mstrLocalWorkspaceDirectory & "\" & _
-                mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
+                mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
             ILDocOcxMain.ReadImage(vstrImageModuleName, vshortPageToShow)
             ' GeneratePageNumber and RefreshThumbnail run after this call, which receives the same
             ' page-count fields, so their order matters.
@@ -353,7 +353,7 @@ Partial Friend Class FrmEntryCo
     Private Sub FrmDigiDocumentEntryCo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         If mcoDigiSummaryScreen IsNot Nothing Then
             Dim ldtrDigiDocumentEntryRow As DataRow
-            ldtrDigiDocumentEntryRow = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)
+            ldtrDigiDocumentEntryRow = mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)
             ' When no update is pending, the summary screen is still notified, with both flags
             ' False.
             If mblnUpdateToMainScreen = True Then
@@ -362,15 +362,15 @@ Partial Friend Class FrmEntryCo
                 Select Case menumFormAction
                     Case FormActionEnum.Add
                         ' Assign DocRecNum field value so that in summary screen will able to call update function.
-                        ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocRecNum)) = New DigiStore.Application.ClsDocumentEntryAp(mdsDigiUser).GetDocRecNumViaDocGuid(ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), True, False, ldtrDigiDocumentEntryRow)
+                        ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)) = New DigiStore.Application.ClsDocumentEntryAp(mdsDigiUser).GetDocRecNumViaDocGuid(ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
+                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), True, False, ldtrDigiDocumentEntryRow)
                     Case FormActionEnum.Edit
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, True, ldtrDigiDocumentEntryRow)
+                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, True, ldtrDigiDocumentEntryRow)
                     Case FormActionEnum.View
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
+                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
                 End Select
             Else
-                mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
+                mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
             End If
         End If
     End Sub
@@ -381,7 +381,7 @@ Partial Friend Class FrmEntryCo
     Private Sub mnuRemoveBolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRemoveBolder.Click
         Dim TempImagePath As String
         TempImagePath = mstrLocalWorkspaceDirectory & "\" & _
-         mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentTable)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
+         mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
 
         ILDocOcxMain.RemoveBorder(1)
         ILDocOcxMain.WriteTif(TempImagePath, mshortCompress, mshortResolution, 1, mshortCurrentPageNumber)
