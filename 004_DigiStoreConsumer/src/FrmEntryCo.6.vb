@@ -64,6 +64,7 @@ Partial Friend Class FrmEntryCo
                     PackTifAs()
                     robjClsDocumentEntry = New ClsDocumentEntryAp(mdsDigiUser)
                     robjClsDocumentEntry.UpdateDigiDocumentMaster(mdsDigiDocMaster)
+                    UpdateIndexValue()
                     'Import to local repository
                     robjClsDocumentEntry.ImportDocumentToLocalRepository(mdsDigiDocMaster, mstrLocalWorkspaceDirectory, True)
                     ' Set only after both the record update and the import have succeeded.

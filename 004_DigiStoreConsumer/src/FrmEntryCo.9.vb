@@ -384,7 +384,10 @@ Partial Friend Class FrmEntryCo
          mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)) & ".tif"
 
         ILDocOcxMain.RemoveBorder(1)
-        ILDocOcxMain.WriteTif(TempImagePath, mshortCompress, mshortResolution, 1, mshortCurrentPageNumber)
+        ILDocOcxMain.WriteTif(TempImagePath, mshortCompress, mshortResolution, False, mshortCurrentPageNumber)
+        ILDocOcxMain.DeletePage(TempImagePath, CShort(mshortCurrentPageNumber + 1))
+        ThumbNail.refreshSinglePage(mshortCurrentPageNumber, TempImagePath)
+        mblnChange = True
 
     End Sub
 #End Region

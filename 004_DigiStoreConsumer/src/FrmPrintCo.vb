@@ -111,11 +111,11 @@ Friend Class FrmPrintCo
                 ElseIf optPages.Checked = True Then ' print page number
                     Dim printHp As ClsPrintingHp
                     printHp = New ClsPrintingHp
-                    ' Each entry in the list is used unchanged as a frame index for
+                    ' The list holds 1-based page numbers; less 1, each is the frame index for
                     ' SelectActiveFrame.
                     arrayPage = printHp.GetPrintPageFromText(txtPages.Text, mint32TotalPage)
                     For int32Page = 0 To arrayPage.Count - 1
-                        mint32PageToPrint = CType(arrayPage(int32Page), Int32)
+                        mint32PageToPrint = CType(arrayPage(int32Page), Int32) - 1
                         mpdPrintDocument.Print()
                     Next int32Page
                 Else
