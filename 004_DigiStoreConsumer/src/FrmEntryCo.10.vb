@@ -842,10 +842,10 @@ Handles txtOwnerName.MouseEnter, txtStatus.MouseEnter, _
         Dim strTifBackupFileName As String
 
 
-        strTifFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))) & ".tif"
+        strTifFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
         strTifFilePath = mstrLocalWorkspaceDirectory & "\" & strTifFileName
 
-        strTifBackupFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name))) & ".tif.BAK.tif"
+        strTifBackupFileName = CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif.BAK.tif"
         strTifBackupFilePath = mstrLocalWorkspaceDirectory & "\" & strTifBackupFileName
 
         ' The original is renamed first so its path is free for the rewrite. File.Move throws if

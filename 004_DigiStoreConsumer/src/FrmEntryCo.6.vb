@@ -74,6 +74,8 @@ Partial Friend Class FrmEntryCo
                 End Try
                 ' Cleared only on a successful save, just before the form closes.
                 mblnChange = False
+                ' Mono ignores Close on a disabled form, so the form is enabled again first.
+                Me.Enabled = True
                 Me.Close()
             Else
                 MessageBox.Show(rstrErrorMessage, "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
