@@ -467,7 +467,7 @@ Partial Friend Class FrmEntryCo
         Me.ToolBarMain.Size = New System.Drawing.Size(1008, 28)
         Me.ToolBarMain.TabIndex = 0
         Me.ToolBarMain.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
-        Me.ToolBarMain.Wrappable = False
+        Me.ToolBarMain.Wrappable = True
         '
         'ToolBarButtonSep1
         '
@@ -661,7 +661,7 @@ Partial Friend Class FrmEntryCo
         Me.gbDocumentInfo.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblOwnerName, Me.txtOwnerName, Me.lblIndex1, Me.cboIndexKey1, Me.lblIndex2, Me.cboIndexKey2, Me.lblIndex3, Me.cboIndexKey3, Me.lblDocumentName, Me.txtDocumentName, Me.lblRemark, Me.txtRemark, Me.lblVersion, Me.txtVersion, Me.lblStatus, Me.txtStatus, Me.lblDocumentDate, Me.txtDocumentDate, Me.lblUserDefined1, Me.cboUserDefined1, Me.lblUserDefined2, Me.cboUserDefined2, Me.lblUserDefined3, Me.cboUserDefined3, Me.lblUserDefined4, Me.cboUserDefined4, Me.lblUserDefined5, Me.cboUserDefined5, Me.lblUserDefined6, Me.cboUserDefined6, Me.lblUserDefined7, Me.cboUserDefined7, Me.lblUserDefined8, Me.cboUserDefined8, Me.lblUserDefined9, Me.cboUserDefined9, Me.lblUserDefined10, Me.cboUserDefined10, Me.btnRemarkSize, Me.txtRemark2, Me.btnGetDocumentDate, Me.gbUser})
         Me.gbDocumentInfo.Location = New System.Drawing.Point(0, 0)
         Me.gbDocumentInfo.Name = "gbDocumentInfo"
-        Me.gbDocumentInfo.Size = New System.Drawing.Size(298, 700)
+        Me.gbDocumentInfo.Size = New System.Drawing.Size(298, 560)
         Me.gbDocumentInfo.TabIndex = 0
         Me.gbDocumentInfo.TabStop = False
         Me.gbDocumentInfo.Text = "Document Information"
@@ -748,7 +748,7 @@ Partial Friend Class FrmEntryCo
         '
         Me.lblRemark.Location = New System.Drawing.Point(8, 124)
         Me.lblRemark.Name = "lblRemark"
-        Me.lblRemark.Size = New System.Drawing.Size(64, 16)
+        Me.lblRemark.Size = New System.Drawing.Size(60, 16)
         Me.lblRemark.TabIndex = 10
         Me.lblRemark.Text = "Remark : "
         '
@@ -764,9 +764,9 @@ Partial Friend Class FrmEntryCo
         '
         'btnRemarkSize
         '
-        Me.btnRemarkSize.Location = New System.Drawing.Point(72, 121)
+        Me.btnRemarkSize.Location = New System.Drawing.Point(68, 121)
         Me.btnRemarkSize.Name = "btnRemarkSize"
-        Me.btnRemarkSize.Size = New System.Drawing.Size(28, 20)
+        Me.btnRemarkSize.Size = New System.Drawing.Size(34, 20)
         Me.btnRemarkSize.TabIndex = 12
         Me.btnRemarkSize.Text = "<->"
         '
@@ -994,7 +994,7 @@ Partial Friend Class FrmEntryCo
         Me.gbUser.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblCreatedBy, Me.txtCreatedBy, Me.lblCreatedOn, Me.txtCreatedOn, Me.lblLastModifiedBy, Me.txtLastModifiedBy, Me.lblLastModifiedOn, Me.txtLastModifiedOn})
         Me.gbUser.Visible = False
         Me.gbUser.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.gbUser.Location = New System.Drawing.Point(0, 608)
+        Me.gbUser.Location = New System.Drawing.Point(0, 468)
         Me.gbUser.Name = "gbUser"
         Me.gbUser.Size = New System.Drawing.Size(298, 92)
         Me.gbUser.TabIndex = 41
