@@ -20,11 +20,12 @@ Public Class PrintTests
             Assert.Equal({Color.Red.ToArgb(), Color.Blue.ToArgb(), Color.Yellow.ToArgb()}, printed.Select(Function(c) c.ToArgb()).ToArray())
             Assert.Empty(watcher.Captions)
 
-            For Each bad As String In {"3-", "4-2", "0", "x"}
+            For Each bad As String In {"3-", "4-2", "0", "x", "2,6"}
                 CType(Part(dialog, "txtPages"), TextBox).Text = bad
                 Click(dialog, "btnPrint")
             Next
-            Assert.Equal({"Print", "Print", "Print", "Print"}, watcher.Captions.ToArray())
+            Assert.Equal({"Print", "Print", "Print", "Print"}, watcher.Captions.Take(4).ToArray())
+            Assert.Equal("Invalid page number: 6. The document has 5 pages.", watcher.Texts.Last())
             Assert.Equal(3, printed.Count)
         End Using
     End Sub

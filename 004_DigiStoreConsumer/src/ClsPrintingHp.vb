@@ -24,14 +24,18 @@ Public Class ClsPrintingHp
 
     ''' <summary>
     ''' The 1-based page numbers that a valid page text lists, in its order, each range spelled out.
-    ''' Numbers above vint32TotalPage are left out. For example "1,3-4" gives 1, 3, 4.
+    ''' For example "1,3-4" gives 1, 3, 4. A page past vint32TotalPage throws an ArgumentException
+    ''' that names it, which the print and save-as forms show.
     ''' </summary>
     Public Function GetPrintPageFromText(ByVal vstrText As String, ByVal vint32TotalPage As Int32) As ArrayList
         Dim lalPages As New ArrayList
         For Each lstrItem As String In vstrText.Split(","c)
             Dim lastrBound() As String = lstrItem.Split("-"c)
             For lint32Page As Int32 = CInt(lastrBound(0)) To CInt(lastrBound(lastrBound.Length - 1))
-                If lint32Page <= vint32TotalPage Then lalPages.Add(lint32Page)
+                If lint32Page > vint32TotalPage Then
+                    Throw New ArgumentException("Invalid page number: " & lint32Page & ". The document has " & vint32TotalPage & " pages.")
+                End If
+                lalPages.Add(lint32Page)
             Next
         Next
         Return lalPages
