@@ -1,7 +1,6 @@
-Imports System.Collections.Generic
-Imports System.Linq
 Imports System.IO
 Imports DigiStore.Application
+Imports DigiStore.Consumer
 Imports DigiStore.DataSets
 
 ' The entry form's jobs as the main window starts them (FrmEntryCo shown with the main form as its
@@ -14,10 +13,11 @@ Public Class EntryTests
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.Access)>
     Public Sub ScannedTwoPagesSaveToARowAndAFitOfTwoPages(ByVal source As ClsDigiUserDs.DataSourceTypeEnum)
-        Using site As New EntryTestSite(source), watcher As New FormWatcher(DialogResult.OK)
+        Dim shown As New List(Of String)
+        Using site As New EntryTestSite(source), driver As FormDriver = Answering(DialogResult.OK, shown)
             Dim recNum As Integer = ScanNewDocument(site, Color.Red, Color.Green)
 
-            Assert.Empty(watcher.Texts)
+            Assert.Empty(shown)
             Dim row As DataRow = site.Documents().Rows(0)
             Assert.Equal("Cabinet A", row("IndexLevel1"))
             Assert.Equal("Invoice 17", row("Name"))
@@ -35,16 +35,17 @@ Public Class EntryTests
     ' Edit: page 1 turned left and the last page deleted, once saved, leave one page, turned.
     <Fact>
     Public Sub ReopenedRotateAndDeletePageSavedLeaveOnePageTurned()
-        Using site As New EntryTestSite(ClsDigiUserDs.DataSourceTypeEnum.SqlServer), watcher As New FormWatcher(DialogResult.Yes)
+        Dim shown As New List(Of String)
+        Using site As New EntryTestSite(ClsDigiUserDs.DataSourceTypeEnum.SqlServer), driver As FormDriver = Answering(DialogResult.Yes, shown)
             Dim recNum As Integer = ScanNewDocument(site, Color.Red, Color.Green)
-            Dim entry As Form = OpenDocument(site, recNum)
-            Assert.Equal("2", CType(Part(entry, "txtTotalPage"), TextBox).Text)
+            Dim entry As FrmEntryCo = OpenDocument(site, recNum)
+            Assert.Equal("2", entry.txtTotalPage.Text)
 
-            Click(entry, "mnuRotatePageLeft")
-            Click(entry, "mnuDeletePage")
-            Assert.Equal({"Delete Page"}, watcher.Captions.ToArray())
-            Assert.Equal("1", CType(Part(entry, "txtTotalPage"), TextBox).Text)
-            Click(entry, "mnuSave")
+            entry.mnuRotatePageLeft.PerformClick()
+            entry.mnuDeletePage.PerformClick()
+            Assert.Equal({"Delete Page: Are you sure you want to delete the page 2 of this document??"}, shown.ToArray())
+            Assert.Equal("1", entry.txtTotalPage.Text)
+            entry.mnuSave.PerformClick()
 
             Assert.False(entry.Visible)
             Dim pages As List(Of Bitmap) = site.Pages(recNum)
@@ -60,29 +61,38 @@ Public Class EntryTests
     ' encoder here writes, is refused with a message and writes nothing.
     <Fact>
     Public Sub SaveAsPngOfPageOneWritesOnePng()
-        Using site As New EntryTestSite(ClsDigiUserDs.DataSourceTypeEnum.SqlServer), watcher As New FormWatcher(DialogResult.OK)
+        Dim shown As New List(Of String)
+        Dim folder As String = TestTiff.TempPath("saveas")
+        Directory.CreateDirectory(folder)
+        Dim format As String = Nothing
+        Dim started As New HashSet(Of Form)
+        Dim saveAs As Action(Of Form) = _
+            Sub(f)
+                Dim dialog As FrmSaveAsCo = TryCast(f, FrmSaveAsCo)
+                If dialog Is Nothing Then Return
+                If started.Add(dialog) Then
+                    dialog.txtDirectory.Text = folder
+                    dialog.txtFileName.Text = "page"
+                    dialog.cboFormat.Text = format
+                    dialog.optCurrentPages.Checked = True
+                    FormDriver.Click(dialog, "btnSave")
+                Else
+                    dialog.Close()
+                End If
+            End Sub
+        Using site As New EntryTestSite(ClsDigiUserDs.DataSourceTypeEnum.SqlServer), driver As FormDriver = Answering(DialogResult.OK, shown, saveAs)
             Dim recNum As Integer = ScanNewDocument(site, Color.Red, Color.Green)
-            Dim entry As Form = OpenDocument(site, recNum)
-            Dim folder As String = TestTiff.TempPath("saveas")
-            Directory.CreateDirectory(folder)
-            For Each format As String In {"PNG", "PCX"}
-                watcher.WhenShown("FrmSaveAsCo", _
-                    Sub(dialog)
-                        CType(Part(dialog, "txtDirectory"), TextBox).Text = folder
-                        CType(Part(dialog, "txtFileName"), TextBox).Text = "page"
-                        CType(Part(dialog, "cboFormat"), ComboBox).Text = format
-                        CType(Part(dialog, "optCurrentPages"), RadioButton).Checked = True
-                        Click(dialog, "btnSave")
-                        dialog.Close()
-                    End Sub)
-                Click(entry, "mnuSaveAs")
+            Dim entry As FrmEntryCo = OpenDocument(site, recNum)
+            For Each format In {"PNG", "PCX"}
+                entry.mnuSaveAs.PerformClick()
             Next
 
             Assert.Equal({"page_pg1.PNG"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).ToArray())
             Using png As New Bitmap(Path.Combine(folder, "page_pg1.PNG"))
                 Assert.Equal(Color.Red.ToArgb(), png.GetPixel(40, 40).ToArgb())
             End Using
-            Assert.Equal(1, watcher.Captions.Count)
+            Assert.Equal(1, shown.Count)
+            Assert.Contains("page_pg1.PCX", shown(0))
             entry.Close()
         End Using
     End Sub
@@ -93,24 +103,24 @@ Public Class EntryTests
     ''' </summary>
     Private Shared Function ScanNewDocument(ByVal site As EntryTestSite, ByVal ParamArray paper() As Color) As Integer
         Environment.SetEnvironmentVariable("DIGIDOC_SCANNER_SOURCE", TestTiff.Make(TestTiff.TempPath("paper.tif"), paper))
-        Dim entry As Form = NewForm("FrmEntryCo", site.User)
-        Invoke(entry, "Show", NewForm("FrmMainSummaryCo", site.User))
-        CType(Part(entry, "cboIndexKey1"), ComboBox).Text = "Cabinet A"
-        CType(Part(entry, "cboIndexKey2"), ComboBox).Text = "Drawer B"
-        CType(Part(entry, "cboIndexKey3"), ComboBox).Text = "Folder C"
-        CType(Part(entry, "txtDocumentName"), TextBox).Text = "Invoice 17"
-        CType(Part(entry, "cboUserDefined1"), ComboBox).Text = "Field value"
-        Click(entry, "mnuScanPageAppend")
-        Assert.Equal(CStr(paper.Length), CType(Part(entry, "txtTotalPage"), TextBox).Text)
-        Click(entry, "mnuSave")
+        Dim entry As New FrmEntryCo(site.User)
+        entry.Show(New FrmMainSummaryCo(site.User))
+        entry.cboIndexKey1.Text = "Cabinet A"
+        entry.cboIndexKey2.Text = "Drawer B"
+        entry.cboIndexKey3.Text = "Folder C"
+        entry.txtDocumentName.Text = "Invoice 17"
+        entry.cboUserDefined1.Text = "Field value"
+        entry.mnuScanPageAppend.PerformClick()
+        Assert.Equal(CStr(paper.Length), entry.txtTotalPage.Text)
+        entry.mnuSave.PerformClick()
         Assert.False(entry.Visible)
         Return CInt(site.Documents().Rows(0)("RecNum"))
     End Function
 
     ''' <summary>The main window's Edit: the entry form on a saved document.</summary>
-    Private Shared Function OpenDocument(ByVal site As EntryTestSite, ByVal recNum As Integer) As Form
-        Dim entry As Form = NewForm("FrmEntryCo", site.User, recNum, False)
-        Invoke(entry, "Show", NewForm("FrmMainSummaryCo", site.User))
+    Private Shared Function OpenDocument(ByVal site As EntryTestSite, ByVal recNum As Integer) As FrmEntryCo
+        Dim entry As New FrmEntryCo(site.User, recNum, False)
+        entry.Show(New FrmMainSummaryCo(site.User))
         Return entry
     End Function
 End Class

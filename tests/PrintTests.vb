@@ -1,6 +1,6 @@
-Imports System.Collections.Generic
-Imports System.Linq
 Imports System.Drawing.Printing
+Imports System.Reflection
+Imports DigiStore.Consumer
 
 ' FrmPrintCo as the entry form opens it, on the working TIFF of a document: the pages it hands to
 ' its PrintDocument are caught by a print controller that draws them on bitmaps.
@@ -11,21 +11,24 @@ Public Class PrintTests
         Dim colours() As Color = {Color.Red, Color.Green, Color.Blue, Color.Yellow, Color.Magenta}
         Dim file As String = TestTiff.Make(TestTiff.TempPath("print.tif"), colours)
         Dim printed As New List(Of Color)
-        Using watcher As New FormWatcher(DialogResult.OK), dialog As Form = NewForm("FrmPrintCo", file, 0, 5)
+        Dim shown As New List(Of String)
+        Using driver As FormDriver = Answering(DialogResult.OK, shown), dialog As New FrmPrintCo(file, 0, 5)
             dialog.Show()
-            CType(Part(dialog, "mpdPrintDocument"), PrintDocument).PrintController = New BitmapPrintController(printed)
-            CType(Part(dialog, "optPages"), RadioButton).Checked = True
-            CType(Part(dialog, "txtPages"), TextBox).Text = "1,3-4"
-            Click(dialog, "btnPrint")
+            Dim document As PrintDocument = CType(GetType(FrmPrintCo).GetField("mpdPrintDocument", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), PrintDocument)
+            document.PrintController = New BitmapPrintController(printed)
+            dialog.optPages.Checked = True
+            dialog.txtPages.Text = "1,3-4"
+            dialog.btnPrint.PerformClick()
             Assert.Equal({Color.Red.ToArgb(), Color.Blue.ToArgb(), Color.Yellow.ToArgb()}, printed.Select(Function(c) c.ToArgb()).ToArray())
-            Assert.Empty(watcher.Captions)
+            Assert.Empty(shown)
 
             For Each bad As String In {"3-", "4-2", "0", "x", "2,6"}
-                CType(Part(dialog, "txtPages"), TextBox).Text = bad
-                Click(dialog, "btnPrint")
+                dialog.txtPages.Text = bad
+                dialog.btnPrint.PerformClick()
             Next
-            Assert.Equal({"Print", "Print", "Print", "Print"}, watcher.Captions.Take(4).ToArray())
-            Assert.Equal("Invalid page number: 6. The document has 5 pages.", watcher.Texts.Last())
+            Assert.Equal(5, shown.Count)
+            Assert.All(shown.Take(4), Sub(s) Assert.StartsWith("Print: ", s))
+            Assert.Equal(": Invalid page number: 6. The document has 5 pages.", shown(4))
             Assert.Equal(3, printed.Count)
         End Using
     End Sub
