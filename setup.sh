@@ -6,7 +6,8 @@
 #    empty: none). The licence keys are KeyManager's own and are not written.
 #  - starts PostgreSQL if it is not running, creates the admin login digiuser (its password is
 #    LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon.vb) and the database with its tables;
-#  - creates the SQLite file <AccessDBPath>/<DatabaseName>.mdb with the same tables.
+#  - creates the SQLite file <AccessDBPath>/<DatabaseName>.mdb with the same tables;
+#  - starts CUPS and makes Debian's cups-pdf queue PDF the default printer.
 # Usage: setup.sh [sql|access]   (or DIGISTORE_DATASOURCE=1|2; with neither, an existing DataSource
 # stays and a new one is 1, SQL Server mode)
 # Settings given by argument or environment overwrite the registry; the others are written only
@@ -74,4 +75,13 @@ var cmd = cn.CreateCommand();
 cmd.CommandText = System.IO.File.ReadAllText(System.Environment.GetEnvironmentVariable("DS_SCHEMA"));
 var n = cmd.ExecuteNonQuery();
 cn.Close();'
+# 4. The printer: CUPS with Debian's cups-pdf queue PDF as the default; each page printed becomes a
+#    PDF in the printing user's ~/PDF.
+if ! lpstat -r 2>/dev/null | grep -q "is running"; then
+    service cups start >/dev/null 2>&1 || /usr/sbin/cupsd
+    for _ in $(seq 30); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 1; done
+fi
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpadmin -d PDF
+
 echo "setup: done (PostgreSQL database $db, $root/$db.mdb)"

@@ -63,8 +63,8 @@ Public Class StartTests
     ' J2: with the key boxes empty, Initial Register changes neither the licence nor the settings.
     <Fact>
     Public Sub InitialRegisterWithEmptyKeyBoxesChangesNothing()
+        SetClientValue("CompanyName", "Registration Test Company")
         Dim objRegistry As New ClsRegistryMgrAp(REG_MAIN_PATH)
-        SetClientValue("CompanyName", objRegistry.Read("CompanyName"))
         Dim strBefore As String = objRegistry.Read("InitialRegKey") & "|" & objRegistry.Read("SerialKey")
 
         Using form As New FrmRegistrationCo(KeyManager.enumRegState.Not_Registered)

@@ -35,6 +35,19 @@ Module ModMain
 
         dsUser.Connection = New ClsConnectionMgrAp(dsUser.DataSource, dsUser.LocalServerName, dsUser.LocalDatabaseName) _
                                 .GetConnection(dsUser.UserID, dsUser.Password)
+
+        ' The entry form reads the user's DigiUser row: a user who has none gets it here.
+        Dim objDigiUserAp As New ClsDigiUserAp(dsUser)
+        objDigiUserAp.GetDigiUser(dsUser.UserID, dsUser)
+        Dim dtUser As DataTable = dsUser.Tables(dsUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser))
+        If dtUser.Rows.Count = 0 Then
+            Dim drUser As DataRow = dtUser.NewRow()
+            drUser(dsUser.GetColumnName(ClsDigiUserDs.ColumnNameEnum.UserID)) = dsUser.UserID
+            dtUser.Rows.Add(drUser)
+            objDigiUserAp.UpdateDigiUser(dsUser)
+            dtUser.Clear()
+            objDigiUserAp.GetDigiUser(dsUser.UserID, dsUser)
+        End If
     End Sub
 
 End Module
