@@ -45,9 +45,19 @@ Public MustInherit Class MainSummaryTests
         End Using
     End Sub
 
+    ' The logged-in user as the start makes it, with the user's DigiUser row.
     Protected Sub Connect()
         User.DataSource = DataSourceType
         User.Connection = New ClsConnectionMgrAp(DataSourceType, "(local)", DATABASE_NAME, 15).GetConnection(ADMIN_NAME, ADMIN_PASSWORD)
+        Dim userAp As New ClsDigiUserAp(User)
+        userAp.GetDigiUser(ADMIN_NAME, User)
+        Dim users As DataTable = User.Tables(User.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser))
+        Dim row As DataRow = users.NewRow()
+        row("UserID") = ADMIN_NAME
+        users.Rows.Add(row)
+        userAp.UpdateDigiUser(User)
+        users.Clear()
+        userAp.GetDigiUser(ADMIN_NAME, User)
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
@@ -270,6 +280,33 @@ Public MustInherit Class MainSummaryTests
         Click(frm.btnShowAll)
 
         Assert.Equal(New String() {"Recent"}, ListedNames())
+    End Sub
+
+    ' View opens the document in the entry form; until that form returns, the document counts as
+    ' open and cannot be deleted.
+    <Fact>
+    Public Sub ViewOpensTheEntryFormAndTheDocumentStaysOpenUntilItReturns()
+        Dim strGuid As String = AddDocument("Scan", "Smith", Now)
+        Dim strWorkspace As String = IO.Path.Combine(Root, "ws")
+        IO.Directory.CreateDirectory(strWorkspace)
+        TestTiff.Make(IO.Path.Combine(strWorkspace, strGuid & ".tif"), Color.Red, Color.Blue)
+        Call New ClsDocumentEntryAp(User).ImportDocumentToLocalRepository(New ClsDocumentEntryAp(User).GetDigiDocumentMasterViaDocGuid(strGuid), strWorkspace)
+        Dim frm As FrmMainSummaryCo = MainForm()
+        Click(frm.btnShowAll)
+        frm.lstvwDocument.Items(0).Selected = True
+
+        Click(frm.btnView)
+        Dim entry As FrmEntryCo = System.Windows.Forms.Application.OpenForms.OfType(Of FrmEntryCo)().Single()
+        Assert.Equal("2", entry.txtTotalPage.Text)
+        Answer("Configuration", "OK")
+        Click(frm.btnDelete)
+        Assert.Equal(New String() {"Configuration"}, Asked.ToArray())
+        Assert.Equal(New String() {"Scan"}, ListedNames())
+
+        entry.Close()
+        Answer("Delete", "Yes")
+        Click(frm.btnDelete)
+        Assert.Empty(ListedNames())
     End Sub
 
     ' FrmEntryCo hands a saved document back; the row that shows it is replaced, not grown.
