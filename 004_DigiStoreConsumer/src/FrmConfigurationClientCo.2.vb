@@ -22,27 +22,27 @@ Partial Class FrmConfigurationClientCo
         objClientConfig = New ClsClientConfigurationAp(mdsDigiUser)
         mdsClientConfig = objClientConfig.GetClientConfiguration()
 
-        ' The items are added in this order, so index 0 is Daily. That is the default chosen when
+        ' The items are added in this order, so index 0 is DISABLED. That is the default chosen when
         ' no configuration row exists.
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.Daily, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Daily), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.DISABLED, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.DISABLED), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.Weekly, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Weekly), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneMonth, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneMonth), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.Duarterly, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Duarterly), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.ThreeMonths, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.ThreeMonths), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.SemiAnnually, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.SemiAnnually), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.Annually, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Annually), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.NineMonths, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.NineMonths), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.Biennially, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Biennially), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
+        objFillCombo = New ClsFillComboHp(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneYear, mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneYear), "", ClsFillComboHp.DisplayStyleEnum.NameOnly)
         cboAutoArchiveFor.Items.Add(objFillCombo)
 
-        dtClientConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfig))
+        dtClientConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
 
         ' Only the first row is read. The form treats the table as holding at most one client
         ' configuration.
@@ -57,11 +57,11 @@ Partial Class FrmConfigurationClientCo
 
             ' Any stored value other than the two ADF modes, including an unknown one, shows as
             ' single-page scanning.
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScanningMode)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)))
 
-                Case ClsClientConfigurationDs.ScanningModeEnum.ADFFeederAppend
+                Case ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederAppend
                     optADFFeederAppend.Checked = True
-                Case ClsClientConfigurationDs.ScanningModeEnum.ADFFeederReplace
+                Case ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederReplace
                     optADFFeederReplace.Checked = True
                 Case Else
                     optSinglePage.Checked = True
@@ -69,42 +69,42 @@ Partial Class FrmConfigurationClientCo
 
             ' A null period, or a value that matches none of the cases, leaves the combo box
             ' unselected. CanSave then refuses to save until a period is picked.
-            If Not IsDBNull(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchive))) Then
+            If Not IsDBNull(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod))) Then
 
-                Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchive)))
+                Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod)))
 
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.Daily
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.DISABLED
                         ' The text matches an item only because the items were built with the same
                         ' GetAutoArchivePeriodName call.
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Daily)
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.Weekly
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Weekly)
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.Duarterly
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Duarterly)
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.SemiAnnually
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.SemiAnnually)
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.Annually
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Annually)
-                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.Biennially
-                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.Biennially)
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.DISABLED)
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.OneMonth
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneMonth)
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.ThreeMonths
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.ThreeMonths)
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths)
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.NineMonths
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.NineMonths)
+                    Case ClsClientConfigurationDs.AutoArchivePeriodEnum.OneYear
+                        cboAutoArchiveFor.Text = mdsClientConfig.GetAutoArchivePeriodName(ClsClientConfigurationDs.AutoArchivePeriodEnum.OneYear)
 
                 End Select
 
             End If
 
-            txtIndex1.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1)))
-            txtIndex2.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2)))
-            txtIndex3.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3)))
+            txtIndex1.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)))
+            txtIndex2.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)))
+            txtIndex3.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)))
 
-            txtUserDefined1.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName1)))
+            txtUserDefined1.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)))
             ' Any nonzero stored value ticks the box, not only 1.
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible1))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible))) = 0 Then
                 chkUserDefinedVisible1.Checked = False
             Else
                 chkUserDefinedVisible1.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory1))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Mandatory))) = 0 Then
                 chkUserDefinedMandatory1.Checked = False
             Else
                 chkUserDefinedMandatory1.Checked = True
@@ -112,218 +112,218 @@ Partial Class FrmConfigurationClientCo
 
             ' Any value other than ListOnly or FreeTextOnly shows as Both. The same rule applies
             ' to fields 2 through 10 below.
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode1)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly1.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly1.Checked = True
                 Case Else
                     optUserDefinedBoth1.Checked = True
             End Select
 
-            txtUserDefined2.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName2)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible2))) = 0 Then
+            txtUserDefined2.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible))) = 0 Then
                 chkUserDefinedVisible2.Checked = False
             Else
                 chkUserDefinedVisible2.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory2))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Mandatory))) = 0 Then
                 chkUserDefinedMandatory2.Checked = False
             Else
                 chkUserDefinedMandatory2.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode2)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly2.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly2.Checked = True
                 Case Else
                     optUserDefinedBoth2.Checked = True
             End Select
 
-            txtUserDefined3.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName3)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible3))) = 0 Then
+            txtUserDefined3.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible))) = 0 Then
                 chkUserDefinedVisible3.Checked = False
             Else
                 chkUserDefinedVisible3.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory3))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Mandatory))) = 0 Then
                 chkUserDefinedMandatory3.Checked = False
             Else
                 chkUserDefinedMandatory3.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode3)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly3.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly3.Checked = True
                 Case Else
                     optUserDefinedBoth3.Checked = True
             End Select
 
-            txtUserDefined4.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName4)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible4))) = 0 Then
+            txtUserDefined4.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible))) = 0 Then
                 chkUserDefinedVisible4.Checked = False
             Else
                 chkUserDefinedVisible4.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory4))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Mandatory))) = 0 Then
                 chkUserDefinedMandatory4.Checked = False
             Else
                 chkUserDefinedMandatory4.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode4)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly4.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly4.Checked = True
                 Case Else
                     optUserDefinedBoth4.Checked = True
             End Select
 
-            txtUserDefined5.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName5)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible5))) = 0 Then
+            txtUserDefined5.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible))) = 0 Then
                 chkUserDefinedVisible5.Checked = False
             Else
                 chkUserDefinedVisible5.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory5))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Mandatory))) = 0 Then
                 chkUserDefinedMandatory5.Checked = False
             Else
                 chkUserDefinedMandatory5.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode5)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly5.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly5.Checked = True
                 Case Else
                     optUserDefinedBoth5.Checked = True
             End Select
 
-            txtUserDefined6.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName6)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible6))) = 0 Then
+            txtUserDefined6.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible))) = 0 Then
                 chkUserDefinedVisible6.Checked = False
             Else
                 chkUserDefinedVisible6.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory6))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Mandatory))) = 0 Then
                 chkUserDefinedMandatory6.Checked = False
             Else
                 chkUserDefinedMandatory6.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode6)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly6.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly6.Checked = True
                 Case Else
                     optUserDefinedBoth6.Checked = True
             End Select
 
-            txtUserDefined7.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName7)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible7))) = 0 Then
+            txtUserDefined7.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible))) = 0 Then
                 chkUserDefinedVisible7.Checked = False
             Else
                 chkUserDefinedVisible7.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory7))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Mandatory))) = 0 Then
                 chkUserDefinedMandatory7.Checked = False
             Else
                 chkUserDefinedMandatory7.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode7)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly7.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly7.Checked = True
                 Case Else
                     optUserDefinedBoth7.Checked = True
             End Select
 
-            txtUserDefined8.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName8)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible8))) = 0 Then
+            txtUserDefined8.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible))) = 0 Then
                 chkUserDefinedVisible8.Checked = False
             Else
                 chkUserDefinedVisible8.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory8))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Mandatory))) = 0 Then
                 chkUserDefinedMandatory8.Checked = False
             Else
                 chkUserDefinedMandatory8.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode8)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly8.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly8.Checked = True
                 Case Else
                     optUserDefinedBoth8.Checked = True
             End Select
 
-            txtUserDefined9.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName9)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible9))) = 0 Then
+            txtUserDefined9.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible))) = 0 Then
                 chkUserDefinedVisible9.Checked = False
             Else
                 chkUserDefinedVisible9.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory9))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Mandatory))) = 0 Then
                 chkUserDefinedMandatory9.Checked = False
             Else
                 chkUserDefinedMandatory9.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode9)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly9.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly9.Checked = True
                 Case Else
                     optUserDefinedBoth9.Checked = True
             End Select
 
-            txtUserDefined10.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedName10)))
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedVisible10))) = 0 Then
+            txtUserDefined10.Text = GetDBStringValue(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)))
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible))) = 0 Then
                 chkUserDefinedVisible10.Checked = False
             Else
                 chkUserDefinedVisible10.Checked = True
             End If
 
-            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedMandatory10))) = 0 Then
+            If GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Mandatory))) = 0 Then
                 chkUserDefinedMandatory10.Checked = False
             Else
                 chkUserDefinedMandatory10.Checked = True
             End If
 
-            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserDefinedInputMode10)))
+            Select Case GetDBInt32Value(drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Style)))
 
-                Case ClsClientConfigurationDs.UserDefinedInputMode.ListOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
                     optUserDefinedListOnly10.Checked = True
-                Case ClsClientConfigurationDs.UserDefinedInputMode.FreeTextOnly
+                Case ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
                     optUserDefinedFreeTextOnly10.Checked = True
                 Case Else
                     optUserDefinedBoth10.Checked = True
@@ -331,7 +331,7 @@ Partial Class FrmConfigurationClientCo
 
         Else
 
-            ' This is reached only when no configuration row exists. It selects Daily, the first
+            ' This is reached only when no configuration row exists. It selects DISABLED, the first
             ' item added above.
             cboAutoArchiveFor.SelectedIndex = 0
 
@@ -416,7 +416,7 @@ Partial Class FrmConfigurationClientCo
             ' as True here, so this branch runs only after validation passed.
             If CanSave() = blnError Then
 
-                dtClientConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.ClientConfig))
+                dtClientConfig = mdsClientConfig.Tables(mdsClientConfig.GetTableName(ClsClientConfigurationDs.TableNameEnum.Configuration))
 
                 If dtClientConfig.Rows.Count = 0 Then
 
@@ -424,7 +424,7 @@ Partial Class FrmConfigurationClientCo
                     ' CreatedBy and CreateDate are set only when the row is first inserted. Later
                     ' saves through the Else branch leave them as they were.
                     drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
-                    drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.CreateDate)) = Date.Now
+                    drClientConfig(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.CreatedOn)) = Date.Now
                     ' The row is filled before Rows.Add, so it enters the table with every field
                     ' already set.
                     UpdateData(drClientConfig)

@@ -19,131 +19,131 @@ Partial Friend Class FrmConfigurationClientCo
             ' neither feeder option is checked, flatbed is stored, even when no button in the
             ' group is checked at all.
             If optADFFeederAppend.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.ContinuousScanFeederAppend
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederAppend
             ElseIf optADFFeederReplace.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.ContinuousScanFeederReplace
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederReplace
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.ContinuousScanFlatbed
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ScannerOption)) = ClsClientConfigurationDs.ScannerOptionEnum.SinglePageScanner
             End If
             ' Requires an item to be selected in cboAutoArchiveFor. With none selected, CType
             ' yields Nothing and reading ID throws NullReferenceException. The stored value is the
             ' item's ID, not its display text.
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.DefaultArchiveForUserID)) = CType(cboAutoArchiveFor.SelectedItem, ClsFillComboHp).ID
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.AutoArchivePeriod)) = CType(cboAutoArchiveFor.SelectedItem, ClsFillComboHp).ID
 
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Name)) = txtIndex1.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Name)) = txtIndex2.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Name)) = txtIndex3.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4Name)) = txtUserDefined1.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index1Text)) = txtIndex1.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text)) = txtIndex2.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text)) = txtIndex3.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text)) = txtUserDefined1.Text
             ' Flags are stored as the integers 0 and 1 rather than as Boolean, so readers of these
             ' columns must compare numerically. A ticked box gives 1 and an unticked one gives 0.
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4Visible)) = IIf(chkUserDefinedVisible1.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4Mandatory)) = IIf(chkUserDefinedMandatory1.Checked = False, 0, 1)
-            ' "List only" stores ComboBox and "free text only" stores TextBox. Anything else,
-            ' including no option checked, stores ComboBoxTextBox. The same three-way fallback
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Visible)) = IIf(chkUserDefinedVisible1.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Mandatory)) = IIf(chkUserDefinedMandatory1.Checked = False, 0, 1)
+            ' "List only" stores ListOnly and "free text only" stores FreeTextOnly. Anything else,
+            ' including no option checked, stores ListAndFreeText. The same three-way fallback
             ' repeats for every user-defined field below, so a new style option needs a branch in
             ' each block.
             If optUserDefinedListOnly1.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly1.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index4DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5Name)) = txtUserDefined2.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5Visible)) = IIf(chkUserDefinedVisible2.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5Mandatory)) = IIf(chkUserDefinedMandatory2.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text)) = txtUserDefined2.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Visible)) = IIf(chkUserDefinedVisible2.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Mandatory)) = IIf(chkUserDefinedMandatory2.Checked = False, 0, 1)
             If optUserDefinedListOnly2.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly2.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index5DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6Name)) = txtUserDefined3.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6Visible)) = IIf(chkUserDefinedVisible3.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6Mandatory)) = IIf(chkUserDefinedMandatory3.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text)) = txtUserDefined3.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Visible)) = IIf(chkUserDefinedVisible3.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Mandatory)) = IIf(chkUserDefinedMandatory3.Checked = False, 0, 1)
             If optUserDefinedListOnly3.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly3.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index6DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7Name)) = txtUserDefined4.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7Visible)) = IIf(chkUserDefinedVisible4.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7Mandatory)) = IIf(chkUserDefinedMandatory4.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text)) = txtUserDefined4.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Visible)) = IIf(chkUserDefinedVisible4.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Mandatory)) = IIf(chkUserDefinedMandatory4.Checked = False, 0, 1)
             If optUserDefinedListOnly4.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly4.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index7DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8Name)) = txtUserDefined5.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8Visible)) = IIf(chkUserDefinedVisible5.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8Mandatory)) = IIf(chkUserDefinedMandatory5.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text)) = txtUserDefined5.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Visible)) = IIf(chkUserDefinedVisible5.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Mandatory)) = IIf(chkUserDefinedMandatory5.Checked = False, 0, 1)
             If optUserDefinedListOnly5.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly5.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index8DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9Name)) = txtUserDefined6.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9Visible)) = IIf(chkUserDefinedVisible6.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9Mandatory)) = IIf(chkUserDefinedMandatory6.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text)) = txtUserDefined6.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Visible)) = IIf(chkUserDefinedVisible6.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Mandatory)) = IIf(chkUserDefinedMandatory6.Checked = False, 0, 1)
             If optUserDefinedListOnly6.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly6.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index9DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10Name)) = txtUserDefined7.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10Visible)) = IIf(chkUserDefinedVisible7.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10Mandatory)) = IIf(chkUserDefinedMandatory7.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text)) = txtUserDefined7.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Visible)) = IIf(chkUserDefinedVisible7.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Mandatory)) = IIf(chkUserDefinedMandatory7.Checked = False, 0, 1)
             If optUserDefinedListOnly7.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly7.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index10DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11Name)) = txtUserDefined8.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11Visible)) = IIf(chkUserDefinedVisible8.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11Mandatory)) = IIf(chkUserDefinedMandatory8.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text)) = txtUserDefined8.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Visible)) = IIf(chkUserDefinedVisible8.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Mandatory)) = IIf(chkUserDefinedMandatory8.Checked = False, 0, 1)
             If optUserDefinedListOnly8.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly8.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index11DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12Name)) = txtUserDefined9.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12Visible)) = IIf(chkUserDefinedVisible9.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12Mandatory)) = IIf(chkUserDefinedMandatory9.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text)) = txtUserDefined9.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Visible)) = IIf(chkUserDefinedVisible9.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Mandatory)) = IIf(chkUserDefinedMandatory9.Checked = False, 0, 1)
             If optUserDefinedListOnly9.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly9.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index12DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13Name)) = txtUserDefined10.Text
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13Visible)) = IIf(chkUserDefinedVisible10.Checked = False, 0, 1)
-            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13Mandatory)) = IIf(chkUserDefinedMandatory10.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text)) = txtUserDefined10.Text
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Visible)) = IIf(chkUserDefinedVisible10.Checked = False, 0, 1)
+            .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Mandatory)) = IIf(chkUserDefinedMandatory10.Checked = False, 0, 1)
             If optUserDefinedListOnly10.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListOnly
             ElseIf optUserDefinedFreeTextOnly10.Checked = True Then
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.TextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Style)) = ClsClientConfigurationDs.DisplayStyleEnum.FreeTextOnly
             Else
-                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index13DisplayStyle)) = ClsClientConfigurationDs.DisplayStyleEnum.ComboBoxTextBox
+                .Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Style)) = ClsClientConfigurationDs.DisplayStyleEnum.ListAndFreeText
             End If
             ' The audit stamp is written on every call, even when no setting changed, so calling
             ' UpdateData always marks the row as revised by the current user. Date.Now is local
             ' machine time, not UTC.
-            vdrClientConfig.Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.RevisedBy)) = mdsDigiUser.UserID
-            vdrClientConfig.Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.RevisedOn)) = Date.Now
+            vdrClientConfig.Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+            vdrClientConfig.Item(mdsClientConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.ModifiedOn)) = Date.Now
 
         End With
     End Sub
@@ -341,20 +341,20 @@ chkUserDefinedVisible2.CheckedChanged
     ''' others open without it.
     ''' </summary>
     Private Sub btnIndexValue1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue1.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index1, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, _
             txtIndex1.Text)
         objIndexValueListCo.SetDefaultButtonVisible()
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue2.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index2, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2, _
           txtIndex2.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
     Private Sub btnIndexValue3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue3.Click
 
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index3, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel3, _
           txtIndex3.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
@@ -366,61 +366,61 @@ chkUserDefinedVisible2.CheckedChanged
     ''' UpdateData, so both places must change together.
     ''' </summary>
     Private Sub btnIndexValue4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue4.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index4, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel4, _
           txtUserDefined1.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
     Private Sub btnIndexValue5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue5.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index5, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel5, _
            txtUserDefined2.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue6.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index6, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel6, _
            txtUserDefined3.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue7.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index7, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel7, _
       txtUserDefined4.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue8.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index8, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel8, _
        txtUserDefined5.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
 
     Private Sub btnIndexValue9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue9.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index9, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel9, _
      txtUserDefined6.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
     Private Sub btnIndexValue10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue10.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index10, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel10, _
      txtUserDefined7.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
 
     Private Sub btnIndexValue11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue11.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index11, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel11, _
              txtUserDefined8.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue12.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index12, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel12, _
                txtUserDefined9.Text)
         objIndexValueListCo.ShowDialog()
     End Sub
 
     Private Sub btnIndexValue13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndexValue13.Click
-        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.Index13, _
+        Dim objIndexValueListCo As New FrmIndexValueListCo(mdsDigiUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel13, _
                 txtUserDefined10.Text)
         objIndexValueListCo.ShowDialog()
     End Sub

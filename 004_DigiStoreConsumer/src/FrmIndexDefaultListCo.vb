@@ -58,21 +58,21 @@ Friend Class FrmIndexDefaultListCo
 				' instead of editing one.
 				If .Count > 0 Then
 					'load default value
-					cboIndexKey2.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.Key2)))
+					cboIndexKey2.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue2)))
 					' Every column must hold a value, because CStr of DBNull raises an exception.
 					' The exception is not caught here; Finally only restores the cursor before it
 					' leaves Load.
-					cboIndexKey3.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.Key3)))
-					cboUserDefined1.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined1)))
-					cboUserDefined2.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined2)))
-					cboUserDefined3.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined3)))
-					cboUserDefined4.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined4)))
-					cboUserDefined5.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined5)))
-					cboUserDefined6.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined6)))
-					cboUserDefined7.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined7)))
-					cboUserDefined8.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined8)))
-					cboUserDefined9.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined9)))
-					cboUserDefined10.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined10)))
+					cboIndexKey3.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue3)))
+					cboUserDefined1.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue4)))
+					cboUserDefined2.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue5)))
+					cboUserDefined3.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue6)))
+					cboUserDefined4.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue7)))
+					cboUserDefined5.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue8)))
+					cboUserDefined6.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue9)))
+					cboUserDefined7.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue10)))
+					cboUserDefined8.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue11)))
+					cboUserDefined9.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue12)))
+					cboUserDefined10.Text = CStr(mdsIndexDefault.Tables(0).Rows(0).Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue13)))
 				End If
 			End With
 			' Writing Text can select a matching item and raise SelectedIndexChanged, which sets
@@ -122,64 +122,64 @@ Friend Class FrmIndexDefaultListCo
 		objIndexValue = New Application.ClsIndexValueReferenceAp(mdsDigiUser)
 
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.Key2)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2)
 		' Items are appended without clearing the list, which is safe because this runs once per
 		' Load. An empty result leaves the box with no items.
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboIndexKey2.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.Key3)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel3)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboIndexKey3.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined1)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel4)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined1.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined2)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel5)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined2.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined3)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel6)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined3.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined4)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel7)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined4.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined5)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel8)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined5.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined6)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel9)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined6.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined7)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel10)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined7.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined8)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel11)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined8.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined9)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel12)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined9.Items.Add(arrDistinct(int32Cnt))
 		Next
 		'insert combo list box value
-		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.UserDefined10)
+		arrDistinct = objIndexValue.GetDistinctIndexValue(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel13)
 		For int32Cnt = 0 To arrDistinct.Count - 1
 			cboUserDefined10.Items.Add(arrDistinct(int32Cnt))
 		Next
@@ -201,20 +201,20 @@ Friend Class FrmIndexDefaultListCo
 		' text.
 		If MyDataTable.Rows.Count > 0 Then
 			'Index Key 2,3
-			lblIndex2.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexKey2Name))) & " : "
-			lblIndex3.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexKey3Name))) & " : "
+			lblIndex2.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index2Text))) & " : "
+			lblIndex3.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.Index3Text))) & " : "
 
 			'Index User Defined field
-			lblUserDefined1.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined1Name))) & " : "
-			lblUserDefined2.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined2Name))) & " : "
-			lblUserDefined3.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined3Name))) & " : "
-			lblUserDefined4.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined4Name))) & " : "
-			lblUserDefined5.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined5Name))) & " : "
-			lblUserDefined6.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined6Name))) & " : "
-			lblUserDefined7.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined7Name))) & " : "
-			lblUserDefined8.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined8Name))) & " : "
-			lblUserDefined9.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined9Name))) & " : "
-			lblUserDefined10.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.IndexUserDefined10Name))) & " : "
+			lblUserDefined1.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef1Text))) & " : "
+			lblUserDefined2.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef2Text))) & " : "
+			lblUserDefined3.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef3Text))) & " : "
+			lblUserDefined4.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef4Text))) & " : "
+			lblUserDefined5.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef5Text))) & " : "
+			lblUserDefined6.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef6Text))) & " : "
+			lblUserDefined7.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef7Text))) & " : "
+			lblUserDefined8.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef8Text))) & " : "
+			lblUserDefined9.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef9Text))) & " : "
+			lblUserDefined10.Text = GetDBStringValue(MyDataTable.Rows(0).Item(dsConfig.GetColumnName(ClsClientConfigurationDs.ColumnNameEnum.UserRef10Text))) & " : "
 		End If
 	End Sub
 
@@ -247,22 +247,22 @@ Friend Class FrmIndexDefaultListCo
 					drwIndexDefault = mdsIndexDefault.Tables(0).NewRow
 					' The record number is written only for a new row. An existing row keeps the
 					' key it was loaded with.
-					drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.ClientConfigurationRecNum)) = mint32RecNum
+					drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexLevelRecNum)) = mint32RecNum
 				End If
 
 				'create data row
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.Key2)) = cboIndexKey2.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.Key3)) = cboIndexKey3.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined1)) = cboUserDefined1.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined2)) = cboUserDefined2.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined3)) = cboUserDefined3.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined4)) = cboUserDefined4.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined5)) = cboUserDefined5.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined6)) = cboUserDefined6.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined7)) = cboUserDefined7.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined8)) = cboUserDefined8.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined9)) = cboUserDefined9.Text
-				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.UserDefined10)) = cboUserDefined10.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue2)) = cboIndexKey2.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue3)) = cboIndexKey3.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue4)) = cboUserDefined1.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue5)) = cboUserDefined2.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue6)) = cboUserDefined3.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue7)) = cboUserDefined4.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue8)) = cboUserDefined5.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue9)) = cboUserDefined6.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue10)) = cboUserDefined7.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue11)) = cboUserDefined8.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue12)) = cboUserDefined9.Text
+				drwIndexDefault.Item(mdsIndexDefault.GetColumnName(ClsIndexDefaultReferenceDs.ColumnNameEnum.IndexDefaultValue13)) = cboUserDefined10.Text
 
 				' The new row has not been added yet, so this check still gives the same answer as
 				' the first one. Moving the Add above the field assignments would make an insert

@@ -65,7 +65,7 @@ Friend Class FrmIndexValueListCo
 
         lcol = New DataGridTextBoxColumn
         lcol.HeaderText = "Index Value"
-        lcol.MappingName = mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValue)
+        lcol.MappingName = mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name)
         lcol.Alignment = HorizontalAlignment.Left
         lcol.NullText = ""
         lcol.Width = 300
@@ -105,15 +105,15 @@ Friend Class FrmIndexValueListCo
                 lrow = ldtblIndexValue.Rows(i)
                 Select Case lrow.RowState
                     Case DataRowState.Added
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValueList)) = menumIndexName
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexLevel)) = menumIndexName
                         lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.CreatedDateTime)) = DateTime.Now
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.UpdatedBy)) = mdsDigiUser.UserID
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.UpdatedDateTime)) = DateTime.Now
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.CreatedOn)) = DateTime.Now
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.ModifiedOn)) = DateTime.Now
 
                     Case DataRowState.Modified
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.UpdatedBy)) = mdsDigiUser.UserID
-                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.UpdatedDateTime)) = DateTime.Now
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.ModifiedBy)) = mdsDigiUser.UserID
+                        lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.ModifiedOn)) = DateTime.Now
                 End Select
                 ' EndEdit commits any pending grid edit on the row before the update.
                 lrow.EndEdit()
@@ -146,7 +146,7 @@ Friend Class FrmIndexValueListCo
                         ' for every deleted index value
                         ' find all associated index default
                         ' delete each associated index defaultts
-                        lintIndexValueId = ldtblIndexValueDeleted.Rows(i).Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValueID))
+                        lintIndexValueId = ldtblIndexValueDeleted.Rows(i).Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.RecNum))
                         ' Linked defaults are removed and saved one index value at a time,
                         ' before the main table update runs.
                         Dim lapIndexDefaultReference = New Application.ClsIndexDefaultReferenceAp(mdsDigiUser)
@@ -255,9 +255,9 @@ Friend Class FrmIndexValueListCo
 
             End If
             Dim lintIndexValueId As Integer
-            lintIndexValueId = lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValueID))
+            lintIndexValueId = lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.RecNum))
             Dim lstrIndexValue As String
-            lstrIndexValue = lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValue))
+            lstrIndexValue = lrow.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name))
             ' get the index value
             Dim lfrmIndexDefaultListCo = New FrmIndexDefaultListCo(mdsDigiUser)
             lfrmIndexDefaultListCo.ShowDialog(lintIndexValueId, lstrIndexValue)
@@ -281,9 +281,9 @@ Friend Class FrmIndexValueListCo
             If vdtIndexValue.Rows(i).RowState = DataRowState.Added Or _
                 vdtIndexValue.Rows(i).RowState = DataRowState.Modified Then
                 ' validation the each index value
-                strIndexvALUE = vdtIndexValue.Rows(i).Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValue))
+                strIndexvALUE = vdtIndexValue.Rows(i).Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name))
                 ' find the name in the list if another value with the same name already exist in the list.
-                copies = vdtIndexValue.Select(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValue) _
+                copies = vdtIndexValue.Select(mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name) _
                             & " = '" & Replace(strIndexvALUE, "'", "''") & "' ")
                 ' The Select also matches the row itself, so more than one match means a
                 ' duplicate. Deleted rows are not matched, so a value deleted and added again
@@ -338,8 +338,8 @@ Friend Class FrmIndexValueListCo
 
             lrowDeleted = e.Row
             If lrowDeleted Is Nothing Then Exit Sub
-            lintIndexValueId = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValueList))
-            lstrIndexValue = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexValue))
+            lintIndexValueId = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexLevel))
+            lstrIndexValue = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name))
 
             Dim lapIndexDefaultReference As New Application.ClsIndexDefaultReferenceAp(mdsDigiUser)
             lblnCanFindDefaultValue = lapIndexDefaultReference.CanFindDefaultValue(lintIndexValueId, lstrIndexValue)
