@@ -420,6 +420,12 @@ Partial Class FrmConfigurationClientCo
 
                 If dtClientConfig.Rows.Count = 0 Then
 
+                    ' The first save compares the chosen root with the registry's too, so that it
+                    ' is written there.
+                    objRegistry = New ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
+                    strOldRoot = objRegistry.Read("AccessDBPath")
+                    strNewRoot = txtDigiRoot.Text
+
                     drClientConfig = dtClientConfig.NewRow
                     ' CreatedBy and CreateDate are set only when the row is first inserted. Later
                     ' saves through the Else branch leave them as they were.
@@ -486,10 +492,8 @@ Partial Class FrmConfigurationClientCo
                 'Check if the Root directory has been changed
                 If StrComp(strOldRoot, strNewRoot, CompareMethod.Text) <> 0 Then
 
-                    ' On the insert path strOldRoot and strNewRoot are never assigned, and StrComp
-                    ' treats two Nothing strings as equal, so the root move runs only after an
-                    ' existing row was updated. The comparison is case-insensitive, so changing
-                    ' only the letter case of the path is not treated as a move.
+                    ' The comparison is case-insensitive, so changing only the letter case of the
+                    ' path is not treated as a move.
                     objRegistry = New ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
 
                     'Check if the DB NAME is not empty -> indicate that the DB is in used and the DB path is accessible.
@@ -575,9 +579,8 @@ Partial Class FrmConfigurationClientCo
 
             End If
 
-            ' This also runs when CanSave failed, so the change flag is cleared whether or not
-            ' anything was saved.
-            mblnChange = False
+            ' The change flag is cleared only when the changes were saved.
+            If blnSuccess = True Then mblnChange = False
 
             ' This is the only place SaveApply is assigned. On the Catch path it keeps its default
             ' of False, which is what stops btnSave_Click from closing the form.

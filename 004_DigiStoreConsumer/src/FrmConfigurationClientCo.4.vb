@@ -137,16 +137,15 @@ Partial Friend Class FrmConfigurationClientCo
     End Sub
 
     ''' <summary>
-    ''' Tag is compared with 1, 2 and 3, and any other tag does nothing. Me.Close raises the Closing
-    ''' event, which still prompts if mblnChange is True after SaveApply.
+    ''' Tag is compared with 1, 2 and 3, and any other tag does nothing. Save closes only after a
+    ''' successful SaveApply.
     ''' </summary>
     Private Sub ToolBarMain_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBarMain.ButtonClick
         Select Case e.Button.Tag
             Case 1  'apply
                 SaveApply()
             Case 2  ' ok
-                SaveApply()
-                Me.Close()
+                If SaveApply() = True Then Me.Close()
             Case 3  'close
                 Me.Close()
         End Select
@@ -224,7 +223,8 @@ Partial Friend Class FrmConfigurationClientCo
             objReturnDialog = MessageBox.Show("The configuration has been changed. " & vbNewLine & "Do you want to save the changes? ", "Close", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
             If objReturnDialog = System.Windows.Forms.DialogResult.Yes Then
-                SaveApply()
+                ' A failed save keeps the form open with the edits.
+                If SaveApply() = False Then e.Cancel = True
             ElseIf objReturnDialog = System.Windows.Forms.DialogResult.No Then
             Else
                 ' Cancel keeps the form open. Dismissing the box with Esc or its close button also

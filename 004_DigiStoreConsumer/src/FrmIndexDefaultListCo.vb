@@ -563,6 +563,8 @@ Friend Class FrmIndexDefaultListCo
 			' Yes saves; a successful Save clears the flag and calls Close again.
 			If enuSave = DialogResult.Yes Then
 				Save()
+				' A failed save leaves the flag set; the form then stays open with the edits.
+				If mblnChange = True Then e.Cancel = True
 			ElseIf enuSave = DialogResult.No Then
 			Else
 				' Cancel, or dismissing the box, keeps the form open with its edits. No falls

@@ -212,7 +212,7 @@ Friend Class FrmIndexValueListCo
 
         Catch ex As Exception
             ' Errors are shown rather than thrown, so callers such as the closing handler
-            ' carry on after a failed save.
+            ' look at what is still unsaved.
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
@@ -327,7 +327,8 @@ Friend Class FrmIndexValueListCo
         Const cblnTrue As Boolean = True
 
         Try
-            If btnDefault.Visible = True Then Exit Sub
+            ' Apply deletes linked defaults only on the form that shows Default (index level 1).
+            If btnDefault.Visible = False Then Exit Sub
             ' RowDeleting is raised for deletes, but the action is checked so other actions do
             ' nothing.
             If e.Action <> DataRowAction.Delete Then Exit Sub
@@ -338,11 +339,11 @@ Friend Class FrmIndexValueListCo
 
             lrowDeleted = e.Row
             If lrowDeleted Is Nothing Then Exit Sub
-            lintIndexValueId = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.IndexLevel))
+            lintIndexValueId = GetDBInt32Value(lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.RecNum)))
             lstrIndexValue = lrowDeleted.Item(mdsIndexValueReference.GetColumnName(ColumnNameEnum.Name))
 
             Dim lapIndexDefaultReference As New Application.ClsIndexDefaultReferenceAp(mdsDigiUser)
-            lblnCanFindDefaultValue = lapIndexDefaultReference.CanFindDefaultValue(lintIndexValueId, lstrIndexValue)
+            lblnCanFindDefaultValue = lapIndexDefaultReference.GetIndexDefaultReference(lintIndexValueId).Tables(0).Rows.Count > 0
 
             If lblnCanFindDefaultValue = cblnTrue Then
                 MessageBox.Show("The default value associated with this index '" & lstrIndexValue & "' will be deleted.", _
@@ -371,6 +372,8 @@ Friend Class FrmIndexValueListCo
                             "Close", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If lDialogResult = Windows.Forms.DialogResult.Yes Then
                 Apply()
+                ' A failed save leaves the changes pending; the form then stays open with them.
+                If Not mdsIndexValueReference.Tables(0).GetChanges() Is Nothing Then e.Cancel = True
             ElseIf lDialogResult = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
