@@ -1,0 +1,381 @@
+Imports System.Collections.Generic
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Npgsql
+Imports DigiStore.Application
+Imports DigiStore.DataSets
+
+' The client configuration jobs (FrmConfigurationClientCo, FrmIndexValueListCo, FrmIndexDefaultListCo,
+' FrmSetPasswordCo), created directly behind the licence on a database of the tests' own, on both
+' back ends: 1 SQL Server mode (PostgreSQL), 2 Access mode (a SQLite .mdb in the root folder). The
+' forms are Friend, so they and their controls are reached by name; buttons are clicked.
+Public Class ConfigurationClientTests
+    Implements IDisposable
+
+    Private Const ADMIN_NAME As String = "digiuser"
+    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
+    ' The program's own spelling of the key, doubled separators included: Mono caches a key's values
+    ' per spelling, so a differently spelt key would not see the program's writes until they are flushed.
+    Private Const CLIENT_KEY As String = "SOFTWARE\\Calderia\\DigitalStorageSystem\\Client"
+    Private Const ANY_MEMBER As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ' A database of each test's own: a dropped one's pooled connections are not reused.
+    Private ReadOnly DATABASE_NAME As String = "digistore_config_test_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly mstrRoot As String = TestTiff.TempPath("config-root")
+    Private ReadOnly mstrNewRoot As String = TestTiff.TempPath("config-newroot")
+    Private ReadOnly mobjOldSettings As New Dictionary(Of String, Object)
+    Private mdsUser As ClsDigiUserDs
+    Private ReadOnly mobjAnswers As New Answerer()
+
+    Public Sub New()
+        Directory.CreateDirectory(mstrRoot)
+        ' The settings these forms read and write are the program's own; they come back afterwards.
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(CLIENT_KEY)
+            For Each name As String In New String() {"AccessDBPath", "AccessKey"}
+                mobjOldSettings(name) = key.GetValue(name)
+            Next
+            key.SetValue("AccessDBPath", mstrRoot)
+            key.SetValue("AccessKey", "")
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mobjAnswers.Dispose()
+        For Each frm As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+            frm.Dispose()
+        Next
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(CLIENT_KEY)
+            For Each name As String In mobjOldSettings.Keys
+                If mobjOldSettings(name) Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, mobjOldSettings(name))
+            Next
+        End Using
+        PostgreSql("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
+        For Each strDir As String In New String() {mstrRoot, mstrNewRoot}
+            If Directory.Exists(strDir) Then Directory.Delete(strDir, True)
+        Next
+    End Sub
+
+    ' J13: two user fields made visible, one of them mandatory, the scanner option and the period
+    ' saved through the form's Save load back the same in a new form.
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub SavedConfigurationLoadsBackTheSame(ByVal source As Integer)
+        OpenDatabase(source)
+        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        ' No configuration yet: the first period (DISABLED) is chosen and the root is asked for.
+        Assert.Equal("DISABLED", Ctl(Of ComboBox)(frm, "cboAutoArchiveFor").Text)
+        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = mstrRoot
+        Ctl(Of TextBox)(frm, "txtIndex1").Text = "Cabinet"
+        Ctl(Of TextBox)(frm, "txtIndex2").Text = "Drawer"
+        Ctl(Of TextBox)(frm, "txtIndex3").Text = "Folder"
+        Ctl(Of TextBox)(frm, "txtUserDefined1").Text = "Client"
+        Ctl(Of TextBox)(frm, "txtUserDefined2").Text = "Project"
+        Ctl(Of CheckBox)(frm, "chkUserDefinedVisible1").Checked = True
+        Ctl(Of CheckBox)(frm, "chkUserDefinedMandatory2").Checked = True
+        Ctl(Of RadioButton)(frm, "optUserDefinedListOnly2").Checked = True
+        Ctl(Of RadioButton)(frm, "optADFFeederReplace").Checked = True
+        Ctl(Of ComboBox)(frm, "cboAutoArchiveFor").SelectedIndex = 3
+        Click(frm, "btnSave")
+        Assert.False(frm.Visible)
+        Assert.Empty(mobjAnswers.Texts)
+
+        Dim again As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        Assert.Equal(mstrRoot, Ctl(Of TextBox)(again, "txtDigiRoot").Text)
+        Assert.Equal("Cabinet", Ctl(Of TextBox)(again, "txtIndex1").Text)
+        Assert.Equal("Folder", Ctl(Of TextBox)(again, "txtIndex3").Text)
+        Assert.Equal("Project", Ctl(Of TextBox)(again, "txtUserDefined2").Text)
+        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedVisible1").Checked)
+        Assert.False(Ctl(Of CheckBox)(again, "chkUserDefinedMandatory1").Checked)
+        ' Mandatory made the field visible too.
+        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedVisible2").Checked)
+        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedMandatory2").Checked)
+        Assert.False(Ctl(Of CheckBox)(again, "chkUserDefinedVisible3").Checked)
+        Assert.True(Ctl(Of RadioButton)(again, "optUserDefinedListOnly2").Checked)
+        Assert.True(Ctl(Of RadioButton)(again, "optUserDefinedBoth1").Checked)
+        Assert.True(Ctl(Of RadioButton)(again, "optADFFeederReplace").Checked)
+        Assert.Equal("Six Months", Ctl(Of ComboBox)(again, "cboAutoArchiveFor").Text)
+
+        ' The stored columns are the ones the other forms read.
+        Dim row As DataRow = New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows(0)
+        Assert.Equal(CInt(ClsClientConfigurationDs.ScannerOptionEnum.ADFFeederReplace), CInt(row("ScannerOption")))
+        Assert.Equal(CInt(ClsClientConfigurationDs.AutoArchivePeriodEnum.SixMonths), CInt(row("AutoArchivePeriod")))
+        Assert.Equal(CInt(ClsClientConfigurationDs.DisplayStyleEnum.ListOnly), CInt(row("UserRef2Style")))
+    End Sub
+
+    ' A save that validation refuses keeps the change flag: closing still asks to save.
+    <Fact>
+    Public Sub RefusedSaveKeepsTheChangesToBeAskedAboutOnClosing()
+        OpenDatabase(1)
+        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = mstrRoot
+        Click(frm, "btnApply")
+        Assert.Equal("Please enter the text name for index 1.", mobjAnswers.Texts.Single())
+
+        ' Asked on closing; No closes without saving.
+        mobjAnswers.Answer = DialogResult.No
+        frm.Close()
+        Assert.Equal(2, mobjAnswers.Texts.Count)
+        Assert.StartsWith("The configuration has been changed.", mobjAnswers.Texts(1))
+        Assert.Equal(0, New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows.Count)
+    End Sub
+
+    ' J13: a new root folder gets the .fit images and the .mdb, and AccessDBPath points at it;
+    ' the first save of a configuration as well as a later one.
+    <Theory>
+    <InlineData(1, True)>
+    <InlineData(1, False)>
+    <InlineData(2, True)>
+    <InlineData(2, False)>
+    Public Sub RootFolderChangeMovesTheImagesAndTheDatabase(ByVal source As Integer, ByVal firstSave As Boolean)
+        OpenDatabase(source)
+        If Not firstSave Then SaveConfiguration(mstrRoot)
+        File.WriteAllText(Path.Combine(mstrRoot, "a1.fit"), "page one")
+        File.WriteAllText(Path.Combine(mstrRoot, "b2.fit"), "page two")
+        Dim newRoot As String = mstrNewRoot
+        Directory.CreateDirectory(newRoot)
+
+        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        If firstSave Then FillCaptions(frm)
+        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = newRoot
+        ' Asked whether to delete the old root: No keeps it.
+        mobjAnswers.Answer = DialogResult.No
+        Click(frm, "btnSave")
+        Assert.False(frm.Visible)
+
+        Assert.Equal(newRoot, Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessDBPath"))
+        Assert.Equal("page one", File.ReadAllText(Path.Combine(newRoot, "a1.fit")))
+        Assert.Equal("page two", File.ReadAllText(Path.Combine(newRoot, "b2.fit")))
+        Assert.True(File.Exists(Path.Combine(mstrRoot, "a1.fit")))
+        If source = 2 Then
+            Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))
+        End If
+        ' The user's connection now reaches the configuration in its new place.
+        Dim row As DataRow = New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows(0)
+        Assert.Equal("Cabinet", row("Index1Text"))
+    End Sub
+
+    ' J14: a value added to index level 1, with defaults for keys 2 and 3 chosen from their lists,
+    ' is what ClsIndexDefaultReferenceAp returns for it.
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub KeyOneValueGetsTheDefaultsChosenForIt(ByVal source As Integer)
+        OpenDatabase(source)
+        SaveConfiguration(mstrRoot)
+        AddValue(2, "Drawer A")
+        AddValue(3, "Folder B")
+        Dim recNum As Integer = AddValue(1, "Cabinet X")
+
+        Dim frmValues As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet")
+        Dim strShown As String = Nothing
+        mobjAnswers.WhenShown("FrmIndexDefaultListCo", Sub(frmDefault)
+                                                           strShown = Ctl(Of Label)(frmDefault, "lblTitle").Text & "|" & Ctl(Of Label)(frmDefault, "lblIndex2").Text
+                                                           Ctl(Of ComboBox)(frmDefault, "cboIndexKey2").SelectedItem = "Drawer A"
+                                                           Ctl(Of ComboBox)(frmDefault, "cboIndexKey3").SelectedItem = "Folder B"
+                                                           Click(frmDefault, "btnSave")
+                                                       End Sub)
+        Invoke(frmValues, "SetDefaultButtonVisible")
+        Click(frmValues, "btnDefault")
+        Assert.Empty(mobjAnswers.Texts)
+        ' The dialog names the value and shows the configured captions.
+        Assert.Equal("Cabinet X|Drawer : ", strShown)
+
+        Dim defaults As ClsIndexDefaultReferenceDs = New ClsIndexDefaultReferenceAp(mdsUser).GetIndexDefaultReference(recNum)
+        Dim row As DataRow = defaults.Tables(0).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("Drawer A", row("IndexDefaultValue2"))
+        Assert.Equal("Folder B", row("IndexDefaultValue3"))
+        Assert.Equal("", row("IndexDefaultValue4"))
+    End Sub
+
+    ' Deleting a key-1 value warns that its defaults go, and Apply deletes them with it; on another
+    ' level's list, where Apply deletes no defaults, nothing is said.
+    <Fact>
+    Public Sub DeletingAKeyOneValueWarnsAndDeletesItsDefaults()
+        OpenDatabase(1)
+        SaveConfiguration(mstrRoot)
+        Dim drawer As Integer = AddValue(2, "Drawer A")
+        Dim cabinet As Integer = AddValue(1, "Cabinet X")
+        Dim defaultAp As New ClsIndexDefaultReferenceAp(mdsUser)
+        Dim defaults As ClsIndexDefaultReferenceDs = defaultAp.GetIndexDefaultReference(cabinet)
+        Dim newRow As DataRow = defaults.Tables(0).NewRow()
+        newRow("IndexLevelRecNum") = cabinet
+        newRow("IndexDefaultValue2") = "Drawer A"
+        defaults.Tables(0).Rows.Add(newRow)
+        defaultAp.UpdateIndexDefaultReference(defaults)
+
+        Dim frmDrawers As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2, "Drawer")
+        RowsOf(frmDrawers).Rows(0).Delete()
+        Assert.Empty(mobjAnswers.Texts)
+        frmDrawers.Dispose()
+
+        Dim frm As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet")
+        Invoke(frm, "SetDefaultButtonVisible")
+        RowsOf(frm).Rows(0).Delete()
+        Assert.Equal("The default value associated with this index 'Cabinet X' will be deleted.", mobjAnswers.Texts.Single())
+        Click(frm, "btnApply")
+        Assert.Equal(0, defaultAp.GetIndexDefaultReference(cabinet).Tables(0).Rows.Count)
+        Assert.Equal(0, New ClsIndexValueReferenceAp(mdsUser).GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1).Tables(0).Rows.Count)
+    End Sub
+
+    ' J13: the password set in FrmSetPasswordCo is the AccessKey that the main window asks for;
+    ' two different entries are refused; an empty one means no password is asked.
+    <Fact>
+    Public Sub SetPasswordWritesTheAccessKey()
+        Dim frm As Form = ShowForm("FrmSetPasswordCo")
+        Ctl(Of TextBox)(frm, "txtNewPassword").Text = "Secret-7"
+        Ctl(Of TextBox)(frm, "txtConfirmPassword").Text = "secret-7"
+        Click(frm, "btnOK")
+        Assert.Equal("The passwords do not match. Please enter the same password twice.", mobjAnswers.Texts.Single())
+        Assert.True(frm.Visible)
+        Assert.Equal("", AccessKey())
+
+        Ctl(Of TextBox)(frm, "txtConfirmPassword").Text = "Secret-7"
+        Click(frm, "btnOK")
+        Assert.False(frm.Visible)
+        Assert.Equal("Secret-7", AccessKey())
+
+        Dim frmEmpty As Form = ShowForm("FrmSetPasswordCo")
+        Click(frmEmpty, "btnOK")
+        Assert.Equal("", AccessKey())
+    End Sub
+
+    ' --- the tests' own database, settings and form driving ---
+
+    Private Sub OpenDatabase(ByVal source As Integer)
+        Dim enumSource As ClsDigiUserDs.DataSourceTypeEnum = CType(source, ClsDigiUserDs.DataSourceTypeEnum)
+        Dim strSchema As String = File.ReadAllText(Path.Combine(RepositoryFolder(), "006_DigiStorePersistentAccess", "sql", _
+            If(source = 1, "schema.postgresql.sql", "schema.sqlite.sql")))
+        If source = 1 Then
+            PostgreSql("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
+            PostgreSql("postgres", "CREATE DATABASE " & DATABASE_NAME)
+            PostgreSql(DATABASE_NAME, strSchema)
+        Else
+            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(mstrRoot, DATABASE_NAME & ".mdb"))
+                cn.Open()
+                Using cmd As Mono.Data.Sqlite.SqliteCommand = cn.CreateCommand()
+                    cmd.CommandText = strSchema
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+        End If
+        ' The logged-in user as the start makes it.
+        mdsUser = New ClsDigiUserDs(ADMIN_NAME, ADMIN_PASSWORD, "Demo", "DigiStore", "(local)", DATABASE_NAME)
+        mdsUser.DataSource = enumSource
+        mdsUser.Connection = New ClsConnectionMgrAp(enumSource, "(local)", DATABASE_NAME).GetConnection(ADMIN_NAME, ADMIN_PASSWORD)
+    End Sub
+
+    ''' <summary>A first configuration with the given root, saved through the form.</summary>
+    Private Sub SaveConfiguration(ByVal strRoot As String)
+        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = strRoot
+        FillCaptions(frm)
+        Click(frm, "btnSave")
+        Assert.False(frm.Visible)
+    End Sub
+
+    Private Sub FillCaptions(ByVal frm As Form)
+        Ctl(Of TextBox)(frm, "txtIndex1").Text = "Cabinet"
+        Ctl(Of TextBox)(frm, "txtIndex2").Text = "Drawer"
+        Ctl(Of TextBox)(frm, "txtIndex3").Text = "Folder"
+    End Sub
+
+    ''' <summary>Adds a value to an index level's list through its form; returns the value's RecNum.</summary>
+    Private Function AddValue(ByVal level As Integer, ByVal strValue As String) As Integer
+        Dim frm As Form = ShowForm("FrmIndexValueListCo", mdsUser, CType(level, ClsIndexValueReferenceDs.IndexNameListEnum), "Level " & level)
+        Dim table As DataTable = RowsOf(frm)
+        Dim row As DataRow = table.NewRow()
+        row("Name") = strValue
+        table.Rows.Add(row)
+        Click(frm, "btnApply")
+        Dim saved As DataTable = RowsOf(frm)
+        Click(frm, "btnClose")
+        Assert.Empty(mobjAnswers.Texts)
+        Return CInt(saved.Select("Name = '" & strValue & "'").Single()("RecNum"))
+    End Function
+
+    Private Shared Function RowsOf(ByVal frm As Form) As DataTable
+        Return CType(Ctl(Of DataGrid)(frm, "dgIndexValueList").DataSource, DataTable)
+    End Function
+
+    Private Shared Function AccessKey() As String
+        Return CStr(Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessKey"))
+    End Function
+
+    Private Shared Function ShowForm(ByVal name As String, ByVal ParamArray args() As Object) As Form
+        Dim t As Type = Assembly.Load("DigiStoreConsumer").GetType("DigiStore.Consumer." & name, True)
+        Dim frm As Form = CType(Activator.CreateInstance(t, ANY_MEMBER, Nothing, args, Nothing), Form)
+        frm.Show()
+        System.Windows.Forms.Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Shared Function Ctl(Of T)(ByVal frm As Object, ByVal name As String) As T
+        Return CType(frm.GetType().GetProperty(name, ANY_MEMBER).GetValue(frm, Nothing), T)
+    End Function
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
+        Ctl(Of Button)(frm, name).PerformClick()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Invoke(ByVal frm As Form, ByVal name As String)
+        frm.GetType().GetMethod(name, ANY_MEMBER).Invoke(frm, Nothing)
+    End Sub
+
+    Private Shared Sub PostgreSql(ByVal database As String, ByVal sql As String)
+        Using cn As New NpgsqlConnection("Host=localhost;Pooling=false;Database=" & database & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
+            cn.Open()
+            Using cmd As New NpgsqlCommand(sql, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Function RepositoryFolder() As String
+        Dim dir As String = Path.GetDirectoryName(GetType(ConfigurationClientTests).Assembly.Location)
+        Do Until Directory.Exists(Path.Combine(dir, "006_DigiStorePersistentAccess"))
+            dir = Path.GetDirectoryName(dir)
+        Loop
+        Return dir
+    End Function
+
+    ''' <summary>
+    ''' Answers each message box the forms show (with Answer, OK by default) and records its text;
+    ''' hands a newly shown dialog of a given type to an action. It polls on a WinForms timer, which
+    ''' ticks inside the dialogs' modal loops.
+    ''' </summary>
+    Private Class Answerer
+        Implements IDisposable
+
+        Public ReadOnly Texts As New List(Of String)
+        Public Answer As DialogResult = DialogResult.OK
+        Private ReadOnly mSeen As New HashSet(Of Form)
+        Private ReadOnly mActions As New Dictionary(Of String, Action(Of Form))
+        Private WithEvents mTimer As New Timer With {.Interval = 50, .Enabled = True}
+
+        Public Sub WhenShown(ByVal formName As String, ByVal action As Action(Of Form))
+            mActions(formName) = action
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+            For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+                If Not f.Visible OrElse mSeen.Contains(f) Then Continue For
+                If f.GetType().Name = "MessageBoxForm" Then
+                    mSeen.Add(f)
+                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", ANY_MEMBER).GetValue(f)))
+                    f.DialogResult = If(f.Text = "Error", DialogResult.OK, Answer)
+                ElseIf mActions.ContainsKey(f.GetType().Name) Then
+                    mSeen.Add(f)
+                    mActions(f.GetType().Name)(f)
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            mTimer.Dispose()
+        End Sub
+    End Class
+End Class
