@@ -389,16 +389,16 @@ Partial Class FrmConfigurationClientCo
         Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label14.Location = New System.Drawing.Point(440, 18)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(168, 16)
+        Me.Label14.Size = New System.Drawing.Size(156, 16)
         Me.Label14.TabIndex = 0
         Me.Label14.Text = "List     Text     Both"
         '
         'Label17
         '
         Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label17.Location = New System.Drawing.Point(600, 18)
+        Me.Label17.Location = New System.Drawing.Point(598, 18)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(36, 16)
+        Me.Label17.Size = New System.Drawing.Size(40, 16)
         Me.Label17.TabIndex = 0
         Me.Label17.Text = "Values"
         '
