@@ -5,12 +5,13 @@ Imports System.Reflection
 Imports Microsoft.Win32
 Imports Npgsql
 Imports DigiStore.Application
+Imports DigiStore.Consumer
 Imports DigiStore.DataSets
 
 ' The client configuration jobs (FrmConfigurationClientCo, FrmIndexValueListCo, FrmIndexDefaultListCo,
 ' FrmSetPasswordCo), created directly behind the licence on a database of the tests' own, on both
-' back ends: 1 SQL Server mode (PostgreSQL), 2 Access mode (a SQLite .mdb in the root folder). The
-' forms are Friend, so they and their controls are reached by name; buttons are clicked.
+' back ends: 1 SQL Server mode (PostgreSQL), 2 Access mode (a SQLite .mdb in the root folder). Buttons
+' are clicked; message boxes are answered.
 Public Class ConfigurationClientTests
     Implements IDisposable
 
@@ -64,39 +65,39 @@ Public Class ConfigurationClientTests
     <InlineData(2)>
     Public Sub SavedConfigurationLoadsBackTheSame(ByVal source As Integer)
         OpenDatabase(source)
-        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        Dim frm As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
         ' No configuration yet: the first period (DISABLED) is chosen and the root is asked for.
-        Assert.Equal("DISABLED", Ctl(Of ComboBox)(frm, "cboAutoArchiveFor").Text)
-        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = mstrRoot
-        Ctl(Of TextBox)(frm, "txtIndex1").Text = "Cabinet"
-        Ctl(Of TextBox)(frm, "txtIndex2").Text = "Drawer"
-        Ctl(Of TextBox)(frm, "txtIndex3").Text = "Folder"
-        Ctl(Of TextBox)(frm, "txtUserDefined1").Text = "Client"
-        Ctl(Of TextBox)(frm, "txtUserDefined2").Text = "Project"
-        Ctl(Of CheckBox)(frm, "chkUserDefinedVisible1").Checked = True
-        Ctl(Of CheckBox)(frm, "chkUserDefinedMandatory2").Checked = True
-        Ctl(Of RadioButton)(frm, "optUserDefinedListOnly2").Checked = True
-        Ctl(Of RadioButton)(frm, "optADFFeederReplace").Checked = True
-        Ctl(Of ComboBox)(frm, "cboAutoArchiveFor").SelectedIndex = 3
-        Click(frm, "btnSave")
+        Assert.Equal("DISABLED", frm.cboAutoArchiveFor.Text)
+        frm.txtDigiRoot.Text = mstrRoot
+        frm.txtIndex1.Text = "Cabinet"
+        frm.txtIndex2.Text = "Drawer"
+        frm.txtIndex3.Text = "Folder"
+        frm.txtUserDefined1.Text = "Client"
+        frm.txtUserDefined2.Text = "Project"
+        frm.chkUserDefinedVisible1.Checked = True
+        frm.chkUserDefinedMandatory2.Checked = True
+        frm.optUserDefinedListOnly2.Checked = True
+        frm.optADFFeederReplace.Checked = True
+        frm.cboAutoArchiveFor.SelectedIndex = 3
+        Click(frm.btnSave)
         Assert.False(frm.Visible)
         Assert.Empty(mobjAnswers.Texts)
 
-        Dim again As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
-        Assert.Equal(mstrRoot, Ctl(Of TextBox)(again, "txtDigiRoot").Text)
-        Assert.Equal("Cabinet", Ctl(Of TextBox)(again, "txtIndex1").Text)
-        Assert.Equal("Folder", Ctl(Of TextBox)(again, "txtIndex3").Text)
-        Assert.Equal("Project", Ctl(Of TextBox)(again, "txtUserDefined2").Text)
-        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedVisible1").Checked)
-        Assert.False(Ctl(Of CheckBox)(again, "chkUserDefinedMandatory1").Checked)
+        Dim again As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
+        Assert.Equal(mstrRoot, again.txtDigiRoot.Text)
+        Assert.Equal("Cabinet", again.txtIndex1.Text)
+        Assert.Equal("Folder", again.txtIndex3.Text)
+        Assert.Equal("Project", again.txtUserDefined2.Text)
+        Assert.True(again.chkUserDefinedVisible1.Checked)
+        Assert.False(again.chkUserDefinedMandatory1.Checked)
         ' Mandatory made the field visible too.
-        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedVisible2").Checked)
-        Assert.True(Ctl(Of CheckBox)(again, "chkUserDefinedMandatory2").Checked)
-        Assert.False(Ctl(Of CheckBox)(again, "chkUserDefinedVisible3").Checked)
-        Assert.True(Ctl(Of RadioButton)(again, "optUserDefinedListOnly2").Checked)
-        Assert.True(Ctl(Of RadioButton)(again, "optUserDefinedBoth1").Checked)
-        Assert.True(Ctl(Of RadioButton)(again, "optADFFeederReplace").Checked)
-        Assert.Equal("Six Months", Ctl(Of ComboBox)(again, "cboAutoArchiveFor").Text)
+        Assert.True(again.chkUserDefinedVisible2.Checked)
+        Assert.True(again.chkUserDefinedMandatory2.Checked)
+        Assert.False(again.chkUserDefinedVisible3.Checked)
+        Assert.True(again.optUserDefinedListOnly2.Checked)
+        Assert.True(again.optUserDefinedBoth1.Checked)
+        Assert.True(again.optADFFeederReplace.Checked)
+        Assert.Equal("Six Months", again.cboAutoArchiveFor.Text)
 
         ' The stored columns are the ones the other forms read.
         Dim row As DataRow = New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows(0)
@@ -109,9 +110,9 @@ Public Class ConfigurationClientTests
     <Fact>
     Public Sub RefusedSaveKeepsTheChangesToBeAskedAboutOnClosing()
         OpenDatabase(1)
-        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
-        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = mstrRoot
-        Click(frm, "btnApply")
+        Dim frm As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
+        frm.txtDigiRoot.Text = mstrRoot
+        Click(frm.btnApply)
         Assert.Equal("Please enter the text name for index 1.", mobjAnswers.Texts.Single())
 
         ' Asked on closing; No closes without saving.
@@ -137,12 +138,12 @@ Public Class ConfigurationClientTests
         Dim newRoot As String = mstrNewRoot
         Directory.CreateDirectory(newRoot)
 
-        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
+        Dim frm As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
         If firstSave Then FillCaptions(frm)
-        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = newRoot
+        frm.txtDigiRoot.Text = newRoot
         ' Asked whether to delete the old root: No keeps it.
         mobjAnswers.Answer = DialogResult.No
-        Click(frm, "btnSave")
+        Click(frm.btnSave)
         Assert.False(frm.Visible)
 
         Assert.Equal(newRoot, Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessDBPath"))
@@ -169,16 +170,16 @@ Public Class ConfigurationClientTests
         AddValue(3, "Folder B")
         Dim recNum As Integer = AddValue(1, "Cabinet X")
 
-        Dim frmValues As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet")
+        Dim frmValues As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet"))
         Dim strShown As String = Nothing
-        mobjAnswers.WhenShown("FrmIndexDefaultListCo", Sub(frmDefault)
-                                                           strShown = Ctl(Of Label)(frmDefault, "lblTitle").Text & "|" & Ctl(Of Label)(frmDefault, "lblIndex2").Text
-                                                           Ctl(Of ComboBox)(frmDefault, "cboIndexKey2").SelectedItem = "Drawer A"
-                                                           Ctl(Of ComboBox)(frmDefault, "cboIndexKey3").SelectedItem = "Folder B"
-                                                           Click(frmDefault, "btnSave")
-                                                       End Sub)
-        Invoke(frmValues, "SetDefaultButtonVisible")
-        Click(frmValues, "btnDefault")
+        mobjAnswers.WhenShown(Sub(frmDefault As FrmIndexDefaultListCo)
+                                  strShown = frmDefault.lblTitle.Text & "|" & frmDefault.lblIndex2.Text
+                                  frmDefault.cboIndexKey2.SelectedItem = "Drawer A"
+                                  frmDefault.cboIndexKey3.SelectedItem = "Folder B"
+                                  Click(frmDefault.btnSave)
+                              End Sub)
+        frmValues.SetDefaultButtonVisible()
+        Click(frmValues.btnDefault)
         Assert.Empty(mobjAnswers.Texts)
         ' The dialog names the value and shows the configured captions.
         Assert.Equal("Cabinet X|Drawer : ", strShown)
@@ -196,7 +197,7 @@ Public Class ConfigurationClientTests
     Public Sub DeletingAKeyOneValueWarnsAndDeletesItsDefaults()
         OpenDatabase(1)
         SaveConfiguration(mstrRoot)
-        Dim drawer As Integer = AddValue(2, "Drawer A")
+        AddValue(2, "Drawer A")
         Dim cabinet As Integer = AddValue(1, "Cabinet X")
         Dim defaultAp As New ClsIndexDefaultReferenceAp(mdsUser)
         Dim defaults As ClsIndexDefaultReferenceDs = defaultAp.GetIndexDefaultReference(cabinet)
@@ -206,16 +207,16 @@ Public Class ConfigurationClientTests
         defaults.Tables(0).Rows.Add(newRow)
         defaultAp.UpdateIndexDefaultReference(defaults)
 
-        Dim frmDrawers As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2, "Drawer")
+        Dim frmDrawers As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2, "Drawer"))
         RowsOf(frmDrawers).Rows(0).Delete()
         Assert.Empty(mobjAnswers.Texts)
         frmDrawers.Dispose()
 
-        Dim frm As Form = ShowForm("FrmIndexValueListCo", mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet")
-        Invoke(frm, "SetDefaultButtonVisible")
+        Dim frm As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet"))
+        frm.SetDefaultButtonVisible()
         RowsOf(frm).Rows(0).Delete()
         Assert.Equal("The default value associated with this index 'Cabinet X' will be deleted.", mobjAnswers.Texts.Single())
-        Click(frm, "btnApply")
+        Click(frm.btnApply)
         Assert.Equal(0, defaultAp.GetIndexDefaultReference(cabinet).Tables(0).Rows.Count)
         Assert.Equal(0, New ClsIndexValueReferenceAp(mdsUser).GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1).Tables(0).Rows.Count)
     End Sub
@@ -224,21 +225,21 @@ Public Class ConfigurationClientTests
     ' two different entries are refused; an empty one means no password is asked.
     <Fact>
     Public Sub SetPasswordWritesTheAccessKey()
-        Dim frm As Form = ShowForm("FrmSetPasswordCo")
-        Ctl(Of TextBox)(frm, "txtNewPassword").Text = "Secret-7"
-        Ctl(Of TextBox)(frm, "txtConfirmPassword").Text = "secret-7"
-        Click(frm, "btnOK")
+        Dim frm As FrmSetPasswordCo = Shown(New FrmSetPasswordCo)
+        frm.txtNewPassword.Text = "Secret-7"
+        frm.txtConfirmPassword.Text = "secret-7"
+        Click(frm.btnOK)
         Assert.Equal("The passwords do not match. Please enter the same password twice.", mobjAnswers.Texts.Single())
         Assert.True(frm.Visible)
         Assert.Equal("", AccessKey())
 
-        Ctl(Of TextBox)(frm, "txtConfirmPassword").Text = "Secret-7"
-        Click(frm, "btnOK")
+        frm.txtConfirmPassword.Text = "Secret-7"
+        Click(frm.btnOK)
         Assert.False(frm.Visible)
         Assert.Equal("Secret-7", AccessKey())
 
-        Dim frmEmpty As Form = ShowForm("FrmSetPasswordCo")
-        Click(frmEmpty, "btnOK")
+        Dim frmEmpty As FrmSetPasswordCo = Shown(New FrmSetPasswordCo)
+        Click(frmEmpty.btnOK)
         Assert.Equal("", AccessKey())
     End Sub
 
@@ -269,60 +270,50 @@ Public Class ConfigurationClientTests
 
     ''' <summary>A first configuration with the given root, saved through the form.</summary>
     Private Sub SaveConfiguration(ByVal strRoot As String)
-        Dim frm As Form = ShowForm("FrmConfigurationClientCo", mdsUser)
-        Ctl(Of TextBox)(frm, "txtDigiRoot").Text = strRoot
+        Dim frm As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
+        frm.txtDigiRoot.Text = strRoot
         FillCaptions(frm)
-        Click(frm, "btnSave")
+        Click(frm.btnSave)
         Assert.False(frm.Visible)
     End Sub
 
-    Private Sub FillCaptions(ByVal frm As Form)
-        Ctl(Of TextBox)(frm, "txtIndex1").Text = "Cabinet"
-        Ctl(Of TextBox)(frm, "txtIndex2").Text = "Drawer"
-        Ctl(Of TextBox)(frm, "txtIndex3").Text = "Folder"
+    Private Sub FillCaptions(ByVal frm As FrmConfigurationClientCo)
+        frm.txtIndex1.Text = "Cabinet"
+        frm.txtIndex2.Text = "Drawer"
+        frm.txtIndex3.Text = "Folder"
     End Sub
 
     ''' <summary>Adds a value to an index level's list through its form; returns the value's RecNum.</summary>
     Private Function AddValue(ByVal level As Integer, ByVal strValue As String) As Integer
-        Dim frm As Form = ShowForm("FrmIndexValueListCo", mdsUser, CType(level, ClsIndexValueReferenceDs.IndexNameListEnum), "Level " & level)
+        Dim frm As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, CType(level, ClsIndexValueReferenceDs.IndexNameListEnum), "Level " & level))
         Dim table As DataTable = RowsOf(frm)
         Dim row As DataRow = table.NewRow()
         row("Name") = strValue
         table.Rows.Add(row)
-        Click(frm, "btnApply")
+        Click(frm.btnApply)
         Dim saved As DataTable = RowsOf(frm)
-        Click(frm, "btnClose")
+        Click(frm.btnClose)
         Assert.Empty(mobjAnswers.Texts)
         Return CInt(saved.Select("Name = '" & strValue & "'").Single()("RecNum"))
     End Function
 
-    Private Shared Function RowsOf(ByVal frm As Form) As DataTable
-        Return CType(Ctl(Of DataGrid)(frm, "dgIndexValueList").DataSource, DataTable)
+    Private Shared Function RowsOf(ByVal frm As FrmIndexValueListCo) As DataTable
+        Return CType(frm.dgIndexValueList.DataSource, DataTable)
     End Function
 
     Private Shared Function AccessKey() As String
         Return CStr(Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessKey"))
     End Function
 
-    Private Shared Function ShowForm(ByVal name As String, ByVal ParamArray args() As Object) As Form
-        Dim t As Type = Assembly.Load("DigiStoreConsumer").GetType("DigiStore.Consumer." & name, True)
-        Dim frm As Form = CType(Activator.CreateInstance(t, ANY_MEMBER, Nothing, args, Nothing), Form)
+    Private Shared Function Shown(Of T As Form)(ByVal frm As T) As T
         frm.Show()
         System.Windows.Forms.Application.DoEvents()
         Return frm
     End Function
 
-    Private Shared Function Ctl(Of T)(ByVal frm As Object, ByVal name As String) As T
-        Return CType(frm.GetType().GetProperty(name, ANY_MEMBER).GetValue(frm, Nothing), T)
-    End Function
-
-    Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
-        Ctl(Of Button)(frm, name).PerformClick()
+    Private Shared Sub Click(ByVal btn As Button)
+        btn.PerformClick()
         System.Windows.Forms.Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Invoke(ByVal frm As Form, ByVal name As String)
-        frm.GetType().GetMethod(name, ANY_MEMBER).Invoke(frm, Nothing)
     End Sub
 
     Private Shared Sub PostgreSql(ByVal database As String, ByVal sql As String)
@@ -353,11 +344,11 @@ Public Class ConfigurationClientTests
         Public ReadOnly Texts As New List(Of String)
         Public Answer As DialogResult = DialogResult.OK
         Private ReadOnly mSeen As New HashSet(Of Form)
-        Private ReadOnly mActions As New Dictionary(Of String, Action(Of Form))
+        Private ReadOnly mActions As New Dictionary(Of Type, Action(Of Form))
         Private WithEvents mTimer As New Timer With {.Interval = 50, .Enabled = True}
 
-        Public Sub WhenShown(ByVal formName As String, ByVal action As Action(Of Form))
-            mActions(formName) = action
+        Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+            mActions(GetType(T)) = Sub(f) action(CType(f, T))
         End Sub
 
         Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
@@ -367,9 +358,9 @@ Public Class ConfigurationClientTests
                     mSeen.Add(f)
                     Texts.Add(CStr(f.GetType().GetField("msgbox_text", ANY_MEMBER).GetValue(f)))
                     f.DialogResult = If(f.Text = "Error", DialogResult.OK, Answer)
-                ElseIf mActions.ContainsKey(f.GetType().Name) Then
+                ElseIf mActions.ContainsKey(f.GetType()) Then
                     mSeen.Add(f)
-                    mActions(f.GetType().Name)(f)
+                    mActions(f.GetType())(f)
                 End If
             Next
         End Sub
