@@ -124,13 +124,13 @@ Public Class ConfigurationClientTests
     End Sub
 
     ' J13: a new root folder gets the .fit images and the .mdb, and AccessDBPath points at it;
-    ' the first save of a configuration as well as a later one.
+    ' the first save of a configuration as well as a later one; the old folder goes if asked.
     <Theory>
-    <InlineData(1, True)>
-    <InlineData(1, False)>
-    <InlineData(2, True)>
-    <InlineData(2, False)>
-    Public Sub RootFolderChangeMovesTheImagesAndTheDatabase(ByVal source As Integer, ByVal firstSave As Boolean)
+    <InlineData(1, True, False)>
+    <InlineData(1, False, True)>
+    <InlineData(2, True, True)>
+    <InlineData(2, False, False)>
+    Public Sub RootFolderChangeMovesTheImagesAndTheDatabase(ByVal source As Integer, ByVal firstSave As Boolean, ByVal deleteOld As Boolean)
         OpenDatabase(source)
         If Not firstSave Then SaveConfiguration(mstrRoot)
         File.WriteAllText(Path.Combine(mstrRoot, "a1.fit"), "page one")
@@ -141,15 +141,15 @@ Public Class ConfigurationClientTests
         Dim frm As FrmConfigurationClientCo = Shown(New FrmConfigurationClientCo(mdsUser))
         If firstSave Then FillCaptions(frm)
         frm.txtDigiRoot.Text = newRoot
-        ' Asked whether to delete the old root: No keeps it.
-        mobjAnswers.Answer = DialogResult.No
+        ' Asked whether to delete the old root.
+        mobjAnswers.Answer = If(deleteOld, DialogResult.Yes, DialogResult.No)
         Click(frm.btnSave)
         Assert.False(frm.Visible)
 
         Assert.Equal(newRoot, Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessDBPath"))
         Assert.Equal("page one", File.ReadAllText(Path.Combine(newRoot, "a1.fit")))
         Assert.Equal("page two", File.ReadAllText(Path.Combine(newRoot, "b2.fit")))
-        Assert.True(File.Exists(Path.Combine(mstrRoot, "a1.fit")))
+        Assert.Equal(Not deleteOld, Directory.Exists(mstrRoot))
         If source = 2 Then
             Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))
         End If
