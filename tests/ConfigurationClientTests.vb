@@ -158,8 +158,8 @@ Public Class ConfigurationClientTests
         Assert.Equal("Cabinet", row("Index1Text"))
     End Sub
 
-    ' J14: a value added to index level 1, with defaults for keys 2 and 3 chosen from their lists,
-    ' is what ClsIndexDefaultReferenceAp returns for it.
+    ' J14: a value added to index level 1 and renamed, with defaults for keys 2 and 3 chosen from
+    ' their lists, is what ClsIndexDefaultReferenceAp returns for it.
     <Theory>
     <InlineData(1)>
     <InlineData(2)>
@@ -171,6 +171,8 @@ Public Class ConfigurationClientTests
         Dim recNum As Integer = AddValue(1, "Cabinet X")
 
         Dim frmValues As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1, "Cabinet"))
+        RowsOf(frmValues).Rows(0)("Name") = "Cabinet Y"
+        Click(frmValues.btnApply)
         Dim strShown As String = Nothing
         mobjAnswers.WhenShown(Sub(frmDefault As FrmIndexDefaultListCo)
                                   strShown = frmDefault.lblTitle.Text & "|" & frmDefault.lblIndex2.Text
@@ -182,13 +184,27 @@ Public Class ConfigurationClientTests
         Click(frmValues.btnDefault)
         Assert.Empty(mobjAnswers.Texts)
         ' The dialog names the value and shows the configured captions.
-        Assert.Equal("Cabinet X|Drawer : ", strShown)
+        Assert.Equal("Cabinet Y|Drawer : ", strShown)
 
         Dim defaults As ClsIndexDefaultReferenceDs = New ClsIndexDefaultReferenceAp(mdsUser).GetIndexDefaultReference(recNum)
         Dim row As DataRow = defaults.Tables(0).Rows.Cast(Of DataRow)().Single()
         Assert.Equal("Drawer A", row("IndexDefaultValue2"))
         Assert.Equal("Folder B", row("IndexDefaultValue3"))
         Assert.Equal("", row("IndexDefaultValue4"))
+    End Sub
+
+    ' A value that the list holds already is refused, and nothing is saved.
+    <Fact>
+    Public Sub DuplicateValueIsRefused()
+        OpenDatabase(1)
+        AddValue(2, "Drawer A")
+        Dim frm As FrmIndexValueListCo = Shown(New FrmIndexValueListCo(mdsUser, ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2, "Drawer"))
+        Dim row As DataRow = RowsOf(frm).NewRow()
+        row("Name") = "Drawer A"
+        RowsOf(frm).Rows.Add(row)
+        Click(frm.btnApply)
+        Assert.StartsWith("The index value Drawer A has existed in the list.", mobjAnswers.Texts.Single())
+        Assert.Equal(1, New ClsIndexValueReferenceAp(mdsUser).GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2).Tables(0).Rows.Count)
     End Sub
 
     ' Deleting a key-1 value warns that its defaults go, and Apply deletes them with it; on another
