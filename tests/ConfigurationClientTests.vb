@@ -12,7 +12,7 @@ Imports DigiStore.DataSets
 ' FrmSetPasswordCo), created directly behind the licence on a database of the tests' own, on both
 ' back ends: 1 SQL Server mode (PostgreSQL), 2 Access mode (a SQLite .mdb in the root folder). Buttons
 ' are clicked; message boxes are answered.
-Public Class ConfigurationClientTests
+Partial Public Class ConfigurationClientTests
     Implements IDisposable
 
     Private Const ADMIN_NAME As String = "digiuser"
