@@ -5,7 +5,8 @@ Imports DigiStore.Consumer
 Partial Public Class ConfigurationClientTests
 
     ' J13: the password set in FrmSetPasswordCo is the one the main window asks for before it
-    ' opens the client configuration: a wrong one is refused, the right one opens it.
+    ' opens the client configuration: a wrong one is refused, the right one opens it; the captions
+    ' saved there are then the main window's list headers.
     <Fact>
     Public Sub ConfigureClientAsksForThePasswordSetInFrmSetPasswordCo()
         OpenDatabase(1)
@@ -16,24 +17,29 @@ Partial Public Class ConfigurationClientTests
         Dim frmMain As FrmMainSummaryCo = Shown(New FrmMainSummaryCo(mdsUser))
 
         Dim strTyped As String = "secret-7"
-        Dim strOpened As String = Nothing
+        Dim blnOpened As Boolean = False
         mobjAnswers.WhenShown(Sub(frmInput As FrmInputDialogCo)
                                   frmInput.txtInput.Text = strTyped
                                   Click(frmInput.btnOK)
                               End Sub)
         mobjAnswers.WhenShown(Sub(frmConfig As FrmConfigurationClientCo)
-                                  strOpened = frmConfig.txtIndex1.Text
-                                  frmConfig.Close()
+                                  blnOpened = True
+                                  FillCaptions(frmConfig)
+                                  frmConfig.txtUserDefined1.Text = "Client"
+                                  frmConfig.chkUserDefinedVisible1.Checked = True
+                                  Click(frmConfig.btnSave)
                               End Sub)
         frmMain.mnuConfigCleint.PerformClick()
         Assert.Equal("Invalid Password. The password is required to enter this screen.", mobjAnswers.Texts.Single())
-        Assert.Null(strOpened)
+        Assert.False(blnOpened)
 
         strTyped = "Secret-7"
         frmMain.mnuConfigCleint.PerformClick()
         Assert.Single(mobjAnswers.Texts)
-        ' It opened on the configuration that the main window made at its first start.
-        Assert.NotNull(strOpened)
+        Assert.True(blnOpened)
+        Assert.Equal("Cabinet", frmMain.lstvwDocument.Columns(4).Text)
+        Assert.Equal("Client", frmMain.lstvwDocument.Columns(13).Text)
+        Assert.NotEqual(0, frmMain.lstvwDocument.Columns(13).Width)
     End Sub
 
 End Class
