@@ -106,7 +106,8 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal(CInt(ClsClientConfigurationDs.DisplayStyleEnum.ListOnly), CInt(row("UserRef2Style")))
     End Sub
 
-    ' A save that validation refuses keeps the change flag: closing still asks to save.
+    ' A save that validation refuses keeps the form open, the toolbar's Save (Tag 2) too, and keeps
+    ' the change flag: closing still asks to save.
     <Fact>
     Public Sub RefusedSaveKeepsTheChangesToBeAskedAboutOnClosing()
         OpenDatabase(1)
@@ -114,12 +115,16 @@ Partial Public Class ConfigurationClientTests
         frm.txtDigiRoot.Text = mstrRoot
         Click(frm.btnApply)
         Assert.Equal("Please enter the text name for index 1.", mobjAnswers.Texts.Single())
+        GetType(FrmConfigurationClientCo).GetMethod("ToolBarMain_ButtonClick", ANY_MEMBER).Invoke(frm, _
+            New Object() {frm.ToolBarMain, New ToolBarButtonClickEventArgs(frm.ToolBarButtonSave)})
+        Assert.Equal(2, mobjAnswers.Texts.Count)
+        Assert.True(frm.Visible)
 
         ' Asked on closing; No closes without saving.
         mobjAnswers.Answer = DialogResult.No
         frm.Close()
-        Assert.Equal(2, mobjAnswers.Texts.Count)
-        Assert.StartsWith("The configuration has been changed.", mobjAnswers.Texts(1))
+        Assert.Equal(3, mobjAnswers.Texts.Count)
+        Assert.StartsWith("The configuration has been changed.", mobjAnswers.Texts(2))
         Assert.Equal(0, New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows.Count)
     End Sub
 
