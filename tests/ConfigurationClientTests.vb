@@ -198,7 +198,8 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal("", row("IndexDefaultValue4"))
     End Sub
 
-    ' A value that the list holds already is refused, and nothing is saved.
+    ' A value that the list holds already is refused, and nothing is saved; saving it on closing
+    ' is refused too, and the list stays open with it.
     <Fact>
     Public Sub DuplicateValueIsRefused()
         OpenDatabase(1)
@@ -209,6 +210,11 @@ Partial Public Class ConfigurationClientTests
         RowsOf(frm).Rows.Add(row)
         Click(frm.btnApply)
         Assert.StartsWith("The index value Drawer A has existed in the list.", mobjAnswers.Texts.Single())
+        mobjAnswers.Answer = DialogResult.Yes
+        frm.Close()
+        Assert.StartsWith("The index value has been changed.", mobjAnswers.Texts(1))
+        Assert.StartsWith("The index value Drawer A has existed in the list.", mobjAnswers.Texts(2))
+        Assert.True(frm.Visible)
         Assert.Equal(1, New ClsIndexValueReferenceAp(mdsUser).GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel2).Tables(0).Rows.Count)
     End Sub
 
