@@ -10,7 +10,7 @@ Imports DigiStore.DataSets
 Public Class StartTests
     Implements IDisposable
 
-    Private Const CLIENT_KEY As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
+    Private Const CLIENT_KEY As String = REG_MAIN_PATH ' the program's own spelling: Mono caches keys by it
     Private Const ADMIN_NAME As String = "digiuser"
     Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in ModCommon
     Private Const DATABASE_NAME As String = "digistore_login_test"
@@ -37,10 +37,12 @@ Public Class StartTests
     ' its Close ends the program before the login or the main window.
     <Fact>
     Public Sub TheStartOnAFreshRegistryAsksForRegistrationAndItsCloseEndsTheProgram()
-        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(CLIENT_KEY & "\RKey", True)
-            If key IsNot Nothing Then key.Flush()
+        Using software As RegistryKey = Registry.LocalMachine.OpenSubKey("Software", True)
+            Using key As RegistryKey = software.OpenSubKey(REG_MAIN_PATH_2, True)
+                If key IsNot Nothing Then key.Flush()
+            End Using
+            software.DeleteSubKeyTree(REG_MAIN_PATH_2, False)
         End Using
-        Registry.LocalMachine.DeleteSubKeyTree(CLIENT_KEY & "\RKey", False)
 
         Dim blnInitialEnabled, blnFinalEnabled, blnContinueVisible As Boolean
         Using driver As New FormDriver(Sub(f)
