@@ -48,6 +48,9 @@ Module ModMain
             dtUser.Clear()
             objDigiUserAp.GetDigiUser(dsUser.UserID, dsUser)
         End If
+
+        ' FrmMainSummaryCo's Show is modal.
+        Call New FrmMainSummaryCo(dsUser).Show()
     End Sub
 
 End Module
