@@ -129,6 +129,39 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' J3: an unknown user is offered a new login, made through SQL-DMO once the password is entered
+    ' again; the new login is then a database user that connects.
+    <Fact>
+    Public Sub AnUnknownUserGetsANewLoginOnceThePasswordIsEnteredAgain()
+        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
+              "CREATE DATABASE " & DATABASE_NAME)
+        Try
+            SetClientValue("DataSource", "1")
+            Dim dsUser As New ClsDigiUserDs(String.Empty, String.Empty, "Demo", "DigiStore", "(local)", DATABASE_NAME)
+            Dim blnLoggedIn As Boolean
+            Using driver As New FormDriver(Sub(f)
+                                               If FormDriver.IsMessageBox(f) Then
+                                                   f.DialogResult = DialogResult.Yes
+                                               ElseIf TypeOf f Is FrmInputDialogCo Then
+                                                   FormDriver.Find(Of TextBox)(f, "txtInput").Text = "New-1"
+                                                   FormDriver.Click(f, "btnOK")
+                                               ElseIf TypeOf f Is FrmUserLoginCo AndAlso FormDriver.Find(Of TextBox)(f, "txtUserID").Text = "" Then
+                                                   FormDriver.Find(Of TextBox)(f, "txtUserID").Text = LOGIN_NAME
+                                                   FormDriver.Find(Of TextBox)(f, "txtPassword").Text = "New-1"
+                                                   FormDriver.Click(f, "btnOK")
+                                               End If
+                                           End Sub)
+                blnLoggedIn = New FrmUserLoginCo().ShowDialog(dsUser)
+            End Using
+            Assert.True(blnLoggedIn)
+            Assert.True(New ClsSqldmoMgrAp("(local)", ADMIN_NAME, ADMIN_PASSWORD).CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
+            Assert.True(New ClsConnectionMgrAp(ClsDigiUserDs.DataSourceTypeEnum.SqlServer, "(local)", DATABASE_NAME).CanConnectToDatabase(LOGIN_NAME, "New-1"))
+        Finally
+            NpgsqlConnection.ClearAllPools()
+            Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
+        End Try
+    End Sub
+
     Private Shared Sub Admin(ByVal ParamArray varrSql() As String)
         Using cn As New NpgsqlConnection("Host=localhost;Database=postgres;Pooling=false;Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
             cn.Open()
