@@ -1,6 +1,5 @@
 Imports System.Collections.Generic
 Imports System.IO
-Imports Npgsql
 Imports Stubs.OleDb
 Imports DigiStore.DataSets
 
@@ -11,8 +10,6 @@ Imports DigiStore.DataSets
 Public Class ArchiveFormTests
     Implements IDisposable
 
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const DATABASE_NAME As String = "digistore_archive_test"
 
     Private ReadOnly mstrFolder As String = Path.Combine(Path.GetTempPath(), "digistore_archive_" & Guid.NewGuid().ToString("N"))
@@ -24,29 +21,18 @@ Public Class ArchiveFormTests
     ' Four documents: three current, one archived.
     Private Sub OpenForm(ByVal vstrBackEnd As String)
         Dim cn As OleDbConnection
-        Dim strSchema As String
         mstrBackEnd = vstrBackEnd
         If vstrBackEnd = "sql" Then
-            DropDatabase()
-            Using pg As New NpgsqlConnection(AdminConnectionString("postgres"))
-                pg.Open()
-                Using cmd As New NpgsqlCommand("CREATE DATABASE " & DATABASE_NAME, pg)
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            CreatePostgreSql(DATABASE_NAME)
             cn = New OleDbConnection("Provider=SQLOLEDB;Data Source=(local);Initial Catalog=" & DATABASE_NAME & ";User Id=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD & ";Connect Timeout=15;")
-            strSchema = "schema.postgresql.sql"
         Else
-            ' Jet opens only an existing .mdb; an empty file is an empty SQLite database.
             Directory.CreateDirectory(mstrFolder)
-            File.WriteAllBytes(Path.Combine(mstrFolder, DATABASE_NAME & ".mdb"), New Byte() {})
+            CreateSqlite(Path.Combine(mstrFolder, DATABASE_NAME & ".mdb"))
             cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(mstrFolder, DATABASE_NAME & ".mdb") & ";")
-            strSchema = "schema.sqlite.sql"
         End If
 
         cn.Open()
         Try
-            Execute(cn, File.ReadAllText(Path.Combine(RepositoryRoot(), "006_DigiStorePersistentAccess", "sql", strSchema)))
             Dim strUserRefs As String = ""
             For i As Integer = 1 To 10
                 strUserRefs &= ", UserRef" & i & "Text, UserRef" & i & "Visible"
@@ -74,10 +60,7 @@ Public Class ArchiveFormTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If mfrm IsNot Nothing Then mfrm.Dispose()
-        If mstrBackEnd = "sql" Then
-            NpgsqlConnection.ClearAllPools()
-            DropDatabase()
-        End If
+        If mstrBackEnd = "sql" Then DropPostgreSql(DATABASE_NAME)
         If Directory.Exists(mstrFolder) Then Directory.Delete(mstrFolder, True)
     End Sub
 
@@ -172,32 +155,23 @@ Public Class ArchiveFormTests
         Next
     End Sub
 
-    ' Clicks the button; while its handler waits in a message box, a timer presses Yes or OK and
+    ' Clicks the button; while its handler waits in a message box, the form driver presses Yes or OK and
     ' notes the box's caption.
     Private Sub Click(ByVal vstrButton As String)
-        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tmr.Tick, AddressOf AnswerMessageBox
-        tmr.Start()
-        Try
+        Using driver As New FormDriver(AddressOf AnswerMessageBox)
             Find(Of Button)(vstrButton).PerformClick()
             System.Windows.Forms.Application.DoEvents()
-        Finally
-            tmr.Stop()
-            tmr.Dispose()
-        End Try
+        End Using
     End Sub
 
-    Private Sub AnswerMessageBox(ByVal sender As Object, ByVal e As EventArgs)
-        For Each frm As Form In System.Windows.Forms.Application.OpenForms
-            If frm.GetType().Name = "MessageBoxForm" Then
-                For Each ctl As Control In frm.Controls
-                    Dim strText As String = ctl.Text.Replace("&", "")
-                    If TypeOf ctl Is Button AndAlso (strText = "Yes" OrElse strText = "OK") Then
-                        mcolAnswered.Add(frm.Text)
-                        CType(ctl, Button).PerformClick()
-                        Exit Sub
-                    End If
-                Next
+    Private Sub AnswerMessageBox(ByVal frm As Form)
+        If Not FormDriver.IsMessageBox(frm) Then Return
+        For Each ctl As Control In frm.Controls
+            Dim strText As String = ctl.Text.Replace("&", "")
+            If TypeOf ctl Is Button AndAlso (strText = "Yes" OrElse strText = "OK") Then
+                mcolAnswered.Add(frm.Text)
+                CType(ctl, Button).PerformClick()
+                Exit Sub
             End If
         Next
     End Sub
@@ -226,27 +200,6 @@ Public Class ArchiveFormTests
         Next
         cmd.ExecuteNonQuery()
     End Sub
-
-    Private Shared Function AdminConnectionString(ByVal vstrDatabase As String) As String
-        Return "Host=localhost;Pooling=false;Database=" & vstrDatabase & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD
-    End Function
-
-    Private Shared Sub DropDatabase()
-        Using pg As New NpgsqlConnection(AdminConnectionString("postgres"))
-            pg.Open()
-            Using cmd As New NpgsqlCommand("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", pg)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Shared Function RepositoryRoot() As String
-        Dim strDir As String = Path.GetDirectoryName(GetType(ArchiveFormTests).Assembly.Location)
-        Do Until File.Exists(Path.Combine(strDir, "DigiStore.sln"))
-            strDir = Path.GetDirectoryName(strDir)
-        Loop
-        Return strDir
-    End Function
 
 #End Region
 

@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.Linq
 Imports System.Reflection
 Imports Microsoft.Win32
-Imports Npgsql
 Imports DigiStore.Application
 Imports DigiStore.Consumer
 Imports DigiStore.DataSets
@@ -15,8 +14,6 @@ Imports DigiStore.DataSets
 Partial Public Class ConfigurationClientTests
     Implements IDisposable
 
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     ' The program's own spelling of the key, doubled separators included: Mono caches a key's values
     ' per spelling, so a differently spelt key would not see the program's writes until they are flushed.
     Private Const CLIENT_KEY As String = "SOFTWARE\\Calderia\\DigitalStorageSystem\\Client"
@@ -52,7 +49,7 @@ Partial Public Class ConfigurationClientTests
                 If mobjOldSettings(name) Is Nothing Then key.DeleteValue(name, False) Else key.SetValue(name, mobjOldSettings(name))
             Next
         End Using
-        PostgreSql("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
+        DropPostgreSql(DATABASE_NAME)
         For Each strDir As String In New String() {mstrRoot, mstrNewRoot}
             If Directory.Exists(strDir) Then Directory.Delete(strDir, True)
         Next
@@ -274,20 +271,10 @@ Partial Public Class ConfigurationClientTests
 
     Private Sub OpenDatabase(ByVal source As Integer)
         Dim enumSource As ClsDigiUserDs.DataSourceTypeEnum = CType(source, ClsDigiUserDs.DataSourceTypeEnum)
-        Dim strSchema As String = File.ReadAllText(Path.Combine(RepositoryFolder(), "006_DigiStorePersistentAccess", "sql", _
-            If(source = 1, "schema.postgresql.sql", "schema.sqlite.sql")))
         If source = 1 Then
-            PostgreSql("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
-            PostgreSql("postgres", "CREATE DATABASE " & DATABASE_NAME)
-            PostgreSql(DATABASE_NAME, strSchema)
+            CreatePostgreSql(DATABASE_NAME)
         Else
-            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(mstrRoot, DATABASE_NAME & ".mdb"))
-                cn.Open()
-                Using cmd As Mono.Data.Sqlite.SqliteCommand = cn.CreateCommand()
-                    cmd.CommandText = strSchema
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            CreateSqlite(Path.Combine(mstrRoot, DATABASE_NAME & ".mdb"))
         End If
         ' The logged-in user as the start makes it.
         mdsUser = New ClsDigiUserDs(ADMIN_NAME, ADMIN_PASSWORD, "Demo", "DigiStore", "(local)", DATABASE_NAME)
@@ -343,27 +330,9 @@ Partial Public Class ConfigurationClientTests
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    Private Shared Sub PostgreSql(ByVal database As String, ByVal sql As String)
-        Using cn As New NpgsqlConnection("Host=localhost;Pooling=false;Database=" & database & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            Using cmd As New NpgsqlCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Shared Function RepositoryFolder() As String
-        Dim dir As String = Path.GetDirectoryName(GetType(ConfigurationClientTests).Assembly.Location)
-        Do Until Directory.Exists(Path.Combine(dir, "006_DigiStorePersistentAccess"))
-            dir = Path.GetDirectoryName(dir)
-        Loop
-        Return dir
-    End Function
-
     ''' <summary>
     ''' Answers each message box the forms show (with Answer, OK by default) and records its text;
-    ''' hands a newly shown dialog of a given type to an action. It polls on a WinForms timer, which
-    ''' ticks inside the dialogs' modal loops.
+    ''' hands a newly shown dialog of a given type to an action, through a FormDriver.
     ''' </summary>
     Private Class Answerer
         Implements IDisposable
@@ -372,28 +341,30 @@ Partial Public Class ConfigurationClientTests
         Public Answer As DialogResult = DialogResult.OK
         Private ReadOnly mSeen As New HashSet(Of Form)
         Private ReadOnly mActions As New Dictionary(Of Type, Action(Of Form))
-        Private WithEvents mTimer As New Timer With {.Interval = 50, .Enabled = True}
+        Private ReadOnly mDriver As FormDriver
+
+        Public Sub New()
+            mDriver = New FormDriver(AddressOf Handle)
+        End Sub
 
         Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
             mActions(GetType(T)) = Sub(f) action(CType(f, T))
         End Sub
 
-        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-            For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-                If Not f.Visible OrElse mSeen.Contains(f) Then Continue For
-                If f.GetType().Name = "MessageBoxForm" Then
-                    mSeen.Add(f)
-                    Texts.Add(CStr(f.GetType().GetField("msgbox_text", ANY_MEMBER).GetValue(f)))
-                    f.DialogResult = If(f.Text = "Error", DialogResult.OK, Answer)
-                ElseIf mActions.ContainsKey(f.GetType()) Then
-                    mSeen.Add(f)
-                    mActions(f.GetType())(f)
-                End If
-            Next
+        Private Sub Handle(ByVal f As Form)
+            If mSeen.Contains(f) Then Return
+            If FormDriver.IsMessageBox(f) Then
+                mSeen.Add(f)
+                Texts.Add(MessageText(f))
+                f.DialogResult = If(f.Text = "Error", DialogResult.OK, Answer)
+            ElseIf mActions.ContainsKey(f.GetType()) Then
+                mSeen.Add(f)
+                mActions(f.GetType())(f)
+            End If
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            mTimer.Dispose()
+            mDriver.Dispose()
         End Sub
     End Class
 End Class

@@ -1,5 +1,4 @@
 Imports Microsoft.Win32
-Imports Npgsql
 Imports DigiStore.Application
 Imports DigiStore.DataSets
 
@@ -11,8 +10,6 @@ Public MustInherit Class DataLayerTests
     Implements IDisposable
 
     Protected Const DATABASE_NAME As String = "digistore_oledb_test"
-    Protected Const ADMIN_NAME As String = "digiuser"
-    Protected Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const CLIENT_KEY As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
 
     Protected ReadOnly Root As String
@@ -47,14 +44,6 @@ Public MustInherit Class DataLayerTests
         End Using
         IO.Directory.Delete(Root, True)
     End Sub
-
-    Protected Shared Function SchemaFile(ByVal vstrName As String) As String
-        Dim dir As New IO.DirectoryInfo(IO.Path.GetDirectoryName(GetType(DataLayerTests).Assembly.Location))
-        Do Until IO.Directory.Exists(IO.Path.Combine(dir.FullName, "006_DigiStorePersistentAccess"))
-            dir = dir.Parent
-        Loop
-        Return IO.Path.Combine(dir.FullName, "006_DigiStorePersistentAccess", "sql", vstrName)
-    End Function
 
     ' A document row as FrmEntryCo adds it, written through UpdateDigiDocumentMaster; returns its GUID.
     Private Function AddDocument(ByVal vstrName As String, ByVal vdtmCreatedOn As Date, ByVal vdtmLastAccessed As Date) As String
@@ -329,29 +318,17 @@ Public Class PostgreSqlDataLayerTests
     End Function
 
     Protected Overrides Sub CreateDatabase()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "postgres")
-        Admin("CREATE DATABASE " & DATABASE_NAME, "postgres")
-        Admin(IO.File.ReadAllText(SchemaFile("schema.postgresql.sql")), DATABASE_NAME)
+        CreatePostgreSql(DATABASE_NAME)
     End Sub
 
     Public Overrides Sub Dispose()
         MyBase.Dispose()
-        NpgsqlConnection.ClearAllPools()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "postgres")
+        DropPostgreSql(DATABASE_NAME)
     End Sub
 
     <Fact>
     Public Sub CanConnectToDatabaseIsFalseForAWrongPassword()
         Assert.False(New ClsConnectionMgrAp(DataSourceType, "(local)", DATABASE_NAME, 15).CanConnectToDatabase(ADMIN_NAME, "wrong"))
-    End Sub
-
-    Private Shared Sub Admin(ByVal vstrSql As String, ByVal vstrDatabase As String)
-        Using cn As New NpgsqlConnection("Host=localhost;Pooling=false;Database=" & vstrDatabase & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            Using cmd As New NpgsqlCommand(vstrSql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
     End Sub
 End Class
 
@@ -370,11 +347,6 @@ Public Class SqliteDataLayerTests
     End Function
 
     Protected Overrides Sub CreateDatabase()
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(Root, DATABASE_NAME & ".mdb"))
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(IO.File.ReadAllText(SchemaFile("schema.sqlite.sql")), cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        CreateSqlite(IO.Path.Combine(Root, DATABASE_NAME & ".mdb"))
     End Sub
 End Class

@@ -1,7 +1,6 @@
 Imports System.Collections.Generic
 Imports System.IO
 Imports Microsoft.Win32
-Imports Npgsql
 Imports DigiStore.Application
 Imports DigiStore.DataSets
 
@@ -15,8 +14,6 @@ Public Class EntryTestSite
     Implements IDisposable
 
     Public Const DATABASE_NAME As String = "digistore_entry_test"
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const CLIENT_KEY As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
 
     Public ReadOnly Root As String
@@ -30,21 +27,10 @@ Public Class EntryTestSite
             mOldRoot = key.GetValue("AccessDBPath")
             key.SetValue("AccessDBPath", Root)
         End Using
-        Dim schema As String = File.ReadAllText(Path.Combine(RepositoryFolder(), "006_DigiStorePersistentAccess", "sql", _
-            If(source = ClsDigiUserDs.DataSourceTypeEnum.SqlServer, "schema.postgresql.sql", "schema.sqlite.sql")))
         If source = ClsDigiUserDs.DataSourceTypeEnum.SqlServer Then
-            PostgreSql("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
-            PostgreSql("postgres", "CREATE DATABASE " & DATABASE_NAME)
-            PostgreSql(DATABASE_NAME, schema)
-            NpgsqlConnection.ClearAllPools()
+            CreatePostgreSql(DATABASE_NAME)
         Else
-            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Root, DATABASE_NAME & ".mdb"))
-                cn.Open()
-                Using cmd As Mono.Data.Sqlite.SqliteCommand = cn.CreateCommand()
-                    cmd.CommandText = schema
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            CreateSqlite(Path.Combine(Root, DATABASE_NAME & ".mdb"))
         End If
 
         ' The logged-in user as the start makes it, with the user's DigiUser row.
@@ -109,23 +95,6 @@ Public Class EntryTestSite
             Next
         End Using
         Return result
-    End Function
-
-    Private Shared Sub PostgreSql(ByVal database As String, ByVal sql As String)
-        Using cn As New NpgsqlConnection("Host=localhost;Pooling=false;Database=" & database & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            Using cmd As New NpgsqlCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Shared Function RepositoryFolder() As String
-        Dim dir As String = Path.GetDirectoryName(GetType(EntryTestSite).Assembly.Location)
-        Do Until Directory.Exists(Path.Combine(dir, "006_DigiStorePersistentAccess"))
-            dir = Path.GetDirectoryName(dir)
-        Loop
-        Return dir
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -17,8 +17,6 @@ Public Class FrmBackupCoTests
     Implements IDisposable
 
     Private Const DATABASE_NAME As String = "digistore_backup_test"
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const REG_CLIENT As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
     Private Const FLAGS As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -30,7 +28,6 @@ Public Class FrmBackupCoTests
     Private mfrm As Form
     Private ReadOnly mcolAnswers As New Queue(Of String)
     Private ReadOnly mcolDialogs As New List(Of String)
-    Private WithEvents mtmrAnswer As New Timer With {.Interval = 50}
 
     Public Sub New()
         Directory.CreateDirectory(mstrRoot)
@@ -42,12 +39,11 @@ Public Class FrmBackupCoTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        mtmrAnswer.Stop()
         If mfrm IsNot Nothing Then mfrm.Dispose()
         Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(REG_CLIENT)
             If mobjOldRoot Is Nothing Then key.DeleteValue("AccessDBPath", False) Else key.SetValue("AccessDBPath", mobjOldRoot)
         End Using
-        If mdsDigiUser IsNot Nothing AndAlso mdsDigiUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer Then DropDatabase()
+        If mdsDigiUser IsNot Nothing AndAlso mdsDigiUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer Then DropPostgreSql(DATABASE_NAME)
         Directory.Delete(mstrFolder, True)
     End Sub
 
@@ -213,12 +209,9 @@ Public Class FrmBackupCoTests
 
     Private Sub Handler(ByVal vstrName As String, Optional ByVal vobjSender As Object = Nothing)
         Dim method As MethodInfo = mfrm.GetType().GetMethod(vstrName, FLAGS)
-        mtmrAnswer.Start()
-        Try
+        Using driver As New FormDriver(AddressOf Answer)
             method.Invoke(mfrm, If(method.GetParameters().Length = 0, New Object() {}, New Object() {vobjSender, EventArgs.Empty}))
-        Finally
-            mtmrAnswer.Stop()
-        End Try
+        End Using
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
@@ -232,27 +225,22 @@ Public Class FrmBackupCoTests
 
     ' Answers the modal dialogs as they open: a message box by its button text, the restore
     ' confirmation by its button. Each dialog's caption (or the confirmation's type name) is kept.
-    Private Sub mtmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mtmrAnswer.Tick
-        For Each frm As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToArray()
-            If frm Is mfrm OrElse Not frm.Visible OrElse Not frm.Modal Then Continue For
-            ' A dialog nobody expected is noted and closed, so that the test fails on what it saw.
-            Dim strAnswer As String = If(mcolAnswers.Count = 0, Nothing, mcolAnswers.Dequeue())
-            If strAnswer Is Nothing Then
-                mcolDialogs.Add("unexpected: " & frm.Text)
-                frm.Close()
-                Exit For
-            End If
-            If frm.GetType().Name = "FrmRestoreConfirmationCo" Then
-                mcolDialogs.Add(frm.GetType().Name)
-                CType(frm.GetType().GetProperty("btn" & strAnswer, FLAGS).GetValue(frm, Nothing), Button).PerformClick()
-            Else
-                mcolDialogs.Add(frm.Text)
-                Dim colButtons As New List(Of Button)
-                CollectButtons(frm, colButtons)
-                colButtons.First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
-            End If
-            Exit For
-        Next
+    Private Sub Answer(ByVal frm As Form)
+        If frm Is mfrm OrElse Not frm.Modal Then Return
+        ' A dialog nobody expected is noted and closed, so that the test fails on what it saw.
+        Dim strAnswer As String = If(mcolAnswers.Count = 0, Nothing, mcolAnswers.Dequeue())
+        If strAnswer Is Nothing Then
+            mcolDialogs.Add("unexpected: " & frm.Text)
+            frm.Close()
+        ElseIf frm.GetType().Name = "FrmRestoreConfirmationCo" Then
+            mcolDialogs.Add(frm.GetType().Name)
+            CType(frm.GetType().GetProperty("btn" & strAnswer, FLAGS).GetValue(frm, Nothing), Button).PerformClick()
+        Else
+            mcolDialogs.Add(frm.Text)
+            Dim colButtons As New List(Of Button)
+            CollectButtons(frm, colButtons)
+            colButtons.First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
+        End If
     End Sub
 
     Private Shared Sub CollectButtons(ByVal vctl As System.Windows.Forms.Control, ByVal vcolButtons As List(Of Button))
@@ -270,14 +258,11 @@ Public Class FrmBackupCoTests
         mdsDigiUser = New ClsDigiUserDs(ADMIN_NAME, ADMIN_PASSWORD, "Demo", "DigiStore", "(local)", DATABASE_NAME)
         mdsDigiUser.DataSource = venumDataSource
         If venumDataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer Then
-            DropDatabase()
-            Execute(New ClsConnectionMgrAp(venumDataSource, "(local)", "postgres").GetConnection(ADMIN_NAME, ADMIN_PASSWORD), "CREATE DATABASE " & DATABASE_NAME)
+            CreatePostgreSql(DATABASE_NAME)
         Else
-            File.WriteAllBytes(Path.Combine(mstrRoot, DATABASE_NAME & ".mdb"), New Byte() {}) ' an empty SQLite file
+            CreateSqlite(Path.Combine(mstrRoot, DATABASE_NAME & ".mdb"))
         End If
         mdsDigiUser.Connection = New ClsConnectionMgrAp(venumDataSource, "(local)", DATABASE_NAME).GetConnection(ADMIN_NAME, ADMIN_PASSWORD)
-        Dim strSchema As String = If(venumDataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer, "schema.postgresql.sql", "schema.sqlite.sql")
-        Execute(mdsDigiUser.Connection, File.ReadAllText(Path.Combine(RepositoryFolder(), "006_DigiStorePersistentAccess", "sql", strSchema)))
         Execute(mdsDigiUser.Connection, "INSERT INTO Configuration (ScannerOption, AutoArchivePeriod, Index1Text, Index2Text, Index3Text, " & _
             String.Join(", ", Enumerable.Range(1, 10).Select(Function(n) "UserRef" & n & "Text, UserRef" & n & "Visible")) & ") VALUES (1, 0, 'Key 1', 'Key 2', 'Key 3', " & _
             String.Join(", ", Enumerable.Range(1, 10).Select(Function(n) "'Field " & n & "', " & (n Mod 2))) & ")")
@@ -331,17 +316,4 @@ Public Class FrmBackupCoTests
         End Try
     End Sub
 
-    Private Shared Sub DropDatabase()
-        Execute(New ClsConnectionMgrAp(ClsDigiUserDs.DataSourceTypeEnum.SqlServer, "(local)", "postgres").GetConnection(ADMIN_NAME, ADMIN_PASSWORD), _
-            "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)")
-        Npgsql.NpgsqlConnection.ClearAllPools() ' their connections are gone with the database
-    End Sub
-
-    Private Shared Function RepositoryFolder() As String
-        Dim strFolder As String = Path.GetDirectoryName(GetType(FrmBackupCoTests).Assembly.Location)
-        Do Until Directory.Exists(Path.Combine(strFolder, "006_DigiStorePersistentAccess"))
-            strFolder = Path.GetDirectoryName(strFolder)
-        Loop
-        Return strFolder
-    End Function
 End Class

@@ -1,6 +1,5 @@
 Imports System.Linq
 Imports Microsoft.Win32
-Imports Npgsql
 Imports DigiStore.Application
 Imports DigiStore.Consumer
 Imports DigiStore.DataSets
@@ -14,8 +13,6 @@ Public MustInherit Class MainSummaryTests
     Implements IDisposable
 
     Protected Const DATABASE_NAME As String = "digistore_mainform_test"
-    Protected Const ADMIN_NAME As String = "digiuser"
-    Protected Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const CLIENT_KEY As String = "SOFTWARE\Calderia\DigitalStorageSystem\Client"
 
     Protected ReadOnly Root As String
@@ -75,14 +72,6 @@ Public MustInherit Class MainSummaryTests
         End Using
         IO.Directory.Delete(Root, True)
     End Sub
-
-    Protected Shared Function SchemaFile(ByVal vstrName As String) As String
-        Dim dir As New IO.DirectoryInfo(IO.Path.GetDirectoryName(GetType(MainSummaryTests).Assembly.Location))
-        Do Until IO.Directory.Exists(IO.Path.Combine(dir.FullName, "006_DigiStorePersistentAccess"))
-            dir = dir.Parent
-        Loop
-        Return IO.Path.Combine(dir.FullName, "006_DigiStorePersistentAccess", "sql", vstrName)
-    End Function
 
     ' A document row as FrmEntryCo adds it; returns its GUID.
     Protected Function AddDocument(ByVal vstrName As String, ByVal vstrOwner As String, ByVal vdtmDocumentDate As Date, _
@@ -371,25 +360,13 @@ Public Class PostgreSqlMainSummaryTests
 
     Public Sub New()
         MyBase.New()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "postgres")
-        Admin("CREATE DATABASE " & DATABASE_NAME, "postgres")
-        Admin(IO.File.ReadAllText(SchemaFile("schema.postgresql.sql")), DATABASE_NAME)
+        CreatePostgreSql(DATABASE_NAME)
         Connect()
     End Sub
 
     Public Overrides Sub Dispose()
         MyBase.Dispose()
-        NpgsqlConnection.ClearAllPools()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "postgres")
-    End Sub
-
-    Private Shared Sub Admin(ByVal vstrSql As String, ByVal vstrDatabase As String)
-        Using cn As New NpgsqlConnection("Host=localhost;Pooling=false;Database=" & vstrDatabase & ";Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            Using cmd As New NpgsqlCommand(vstrSql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        DropPostgreSql(DATABASE_NAME)
     End Sub
 End Class
 
@@ -405,12 +382,7 @@ Public Class SqliteMainSummaryTests
 
     Public Sub New()
         MyBase.New()
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(Root, DATABASE_NAME & ".mdb"))
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(IO.File.ReadAllText(SchemaFile("schema.sqlite.sql")), cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        CreateSqlite(IO.Path.Combine(Root, DATABASE_NAME & ".mdb"))
         Connect()
     End Sub
 End Class

@@ -1,5 +1,4 @@
 Imports System.Linq
-Imports Npgsql
 Imports DigiStore.Application
 Imports DigiStore.DataSets
 
@@ -10,8 +9,6 @@ Public Class SqldmoMgrApTests
     Implements IDisposable
 
     Private Const SERVER_NAME As String = "(local)"
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in 004's ModCommon
     Private Const DATABASE_NAME As String = "digistore_sqldmo_test"
     Private Const LOGIN_NAME As String = "digistore_sqldmo_login"
 
@@ -57,15 +54,6 @@ Public Class SqldmoMgrApTests
     End Sub
 
     Private Shared Sub DropOwnNames()
-        Using cn As New NpgsqlConnection("Host=localhost;Database=postgres;Pooling=false;Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            For Each strSql As String In New String() { _
-                    "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", _
-                    "DROP ROLE IF EXISTS " & LOGIN_NAME}
-                Using cmd As New NpgsqlCommand(strSql, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
+        Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
     End Sub
 End Class

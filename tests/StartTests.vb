@@ -11,8 +11,6 @@ Public Class StartTests
     Implements IDisposable
 
     Private Const CLIENT_KEY As String = REG_MAIN_PATH ' the program's own spelling: Mono caches keys by it
-    Private Const ADMIN_NAME As String = "digiuser"
-    Private Const ADMIN_PASSWORD As String = "<local-db-admin-password>" ' LOCAL_DATABASE_ADMIN_PASSWORD in ModCommon
     Private Const DATABASE_NAME As String = "digistore_login_test"
     Private Const LOGIN_NAME As String = "digistore_login_user"
 
@@ -98,7 +96,7 @@ Public Class StartTests
     ' lets the user in with the right one and makes the user a database user.
     <Fact>
     Public Sub LoginRefusesAWrongPasswordThenLetsTheUserIn()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
+        Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
               "CREATE DATABASE " & DATABASE_NAME, "CREATE ROLE " & LOGIN_NAME & " LOGIN PASSWORD 'Right-1'")
         Try
             SetClientValue("DataSource", "1")
@@ -125,7 +123,7 @@ Public Class StartTests
             Assert.True(New ClsSqldmoMgrAp("(local)", ADMIN_NAME, ADMIN_PASSWORD).CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
         Finally
             NpgsqlConnection.ClearAllPools()
-            Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
+            Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
         End Try
     End Sub
 
@@ -133,7 +131,7 @@ Public Class StartTests
     ' again; the new login is then a database user that connects.
     <Fact>
     Public Sub AnUnknownUserGetsANewLoginOnceThePasswordIsEnteredAgain()
-        Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
+        Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
               "CREATE DATABASE " & DATABASE_NAME)
         Try
             SetClientValue("DataSource", "1")
@@ -158,18 +156,7 @@ Public Class StartTests
             Assert.True(New ClsConnectionMgrAp(ClsDigiUserDs.DataSourceTypeEnum.SqlServer, "(local)", DATABASE_NAME).CanConnectToDatabase(LOGIN_NAME, "New-1"))
         Finally
             NpgsqlConnection.ClearAllPools()
-            Admin("DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
+            Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME)
         End Try
-    End Sub
-
-    Private Shared Sub Admin(ByVal ParamArray varrSql() As String)
-        Using cn As New NpgsqlConnection("Host=localhost;Database=postgres;Pooling=false;Username=" & ADMIN_NAME & ";Password=" & ADMIN_PASSWORD)
-            cn.Open()
-            For Each strSql As String In varrSql
-                Using cmd As New NpgsqlCommand(strSql, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
     End Sub
 End Class
