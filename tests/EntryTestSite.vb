@@ -37,14 +37,7 @@ Public Class EntryTestSite
         User = New ClsDigiUserDs(ADMIN_NAME, ADMIN_PASSWORD, "Demo", "DigiStore", "(local)", DATABASE_NAME)
         User.DataSource = source
         User.Connection = New ClsConnectionMgrAp(source, "(local)", DATABASE_NAME).GetConnection(ADMIN_NAME, ADMIN_PASSWORD)
-        Dim userAp As New ClsDigiUserAp(User)
-        userAp.GetDigiUser(User.UserID, User)
-        Dim users As DataTable = User.Tables(User.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser))
-        Dim userRow As DataRow = users.NewRow()
-        userRow(User.GetColumnName(ClsDigiUserDs.ColumnNameEnum.UserID)) = User.UserID
-        users.Rows.Add(userRow)
-        userAp.UpdateDigiUser(User)
-        userAp.GetDigiUser(User.UserID, User)
+        DigiStore.Consumer.ModMain.GetDigiUserRow(User)
 
         ' The client configuration: feeder append, three index captions, user fields 1 and 2 shown.
         Dim configAp As New ClsClientConfigurationAp(User)

@@ -46,15 +46,7 @@ Public MustInherit Class MainSummaryTests
     Protected Sub Connect()
         User.DataSource = DataSourceType
         User.Connection = New ClsConnectionMgrAp(DataSourceType, "(local)", DATABASE_NAME, 15).GetConnection(ADMIN_NAME, ADMIN_PASSWORD)
-        Dim userAp As New ClsDigiUserAp(User)
-        userAp.GetDigiUser(ADMIN_NAME, User)
-        Dim users As DataTable = User.Tables(User.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser))
-        Dim row As DataRow = users.NewRow()
-        row("UserID") = ADMIN_NAME
-        users.Rows.Add(row)
-        userAp.UpdateDigiUser(User)
-        users.Clear()
-        userAp.GetDigiUser(ADMIN_NAME, User)
+        ModMain.GetDigiUserRow(User)
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose

@@ -36,7 +36,16 @@ Module ModMain
         dsUser.Connection = New ClsConnectionMgrAp(dsUser.DataSource, dsUser.LocalServerName, dsUser.LocalDatabaseName) _
                                 .GetConnection(dsUser.UserID, dsUser.Password)
 
-        ' The entry form reads the user's DigiUser row: a user who has none gets it here.
+        GetDigiUserRow(dsUser)
+
+        ' FrmMainSummaryCo's Show is modal.
+        Call New FrmMainSummaryCo(dsUser).Show()
+    End Sub
+
+    ''' <summary>
+    ''' Fetches the user's DigiUser row, which the entry form reads: a user who has none gets it here.
+    ''' </summary>
+    Friend Sub GetDigiUserRow(ByVal dsUser As ClsDigiUserDs)
         Dim objDigiUserAp As New ClsDigiUserAp(dsUser)
         objDigiUserAp.GetDigiUser(dsUser.UserID, dsUser)
         Dim dtUser As DataTable = dsUser.Tables(dsUser.GetTableName(ClsDigiUserDs.TableNameEnum.DigiUser))
@@ -48,9 +57,6 @@ Module ModMain
             dtUser.Clear()
             objDigiUserAp.GetDigiUser(dsUser.UserID, dsUser)
         End If
-
-        ' FrmMainSummaryCo's Show is modal.
-        Call New FrmMainSummaryCo(dsUser).Show()
     End Sub
 
 End Module
