@@ -22,10 +22,6 @@ Public Class OleDbCommand
         "M/d/yyyy", "M/d/yyyy H:m", "M/d/yyyy H:m:s", "M/d/yyyy h:m tt", "M/d/yyyy h:m:s tt", _
         "yyyy-M-d", "yyyy-M-d H:m:s", "yyyy/M/d", "yyyy/M/d H:m:s"}
 
-    Public Sub New()
-        MyBase.New()
-    End Sub
-
     Public Sub New(ByVal cmdText As String)
         MyBase.New()
         CommandText = cmdText
@@ -35,13 +31,6 @@ Public Class OleDbCommand
         MyBase.New()
         CommandText = cmdText
         mConnection = connection
-    End Sub
-
-    Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
-        MyBase.New()
-        CommandText = cmdText
-        mConnection = connection
-        mTransaction = transaction
     End Sub
 
     Public Overrides Property CommandText() As String
@@ -130,12 +119,8 @@ Public Class OleDbCommand
         End Get
     End Property
 
-    Public Shadows Function CreateParameter() As OleDbParameter
-        Return New OleDbParameter()
-    End Function
-
     Protected Overrides Function CreateDbParameter() As DbParameter
-        Return CreateParameter()
+        Return New OleDbParameter()
     End Function
 
     Public Overrides Sub Cancel()
@@ -162,14 +147,6 @@ Public Class OleDbCommand
                 Throw OleDbException.FromBackend(exp)
             End Try
         End Using
-    End Function
-
-    Public Shadows Function ExecuteReader() As DbDataReader
-        Return ExecuteDbDataReader(CommandBehavior.Default)
-    End Function
-
-    Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As DbDataReader
-        Return ExecuteDbDataReader(behavior)
     End Function
 
     Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader

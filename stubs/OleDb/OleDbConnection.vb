@@ -153,14 +153,6 @@ Public Class OleDbConnection
         If mInner IsNot Nothing Then mInner.Close()
     End Sub
 
-    Public Shadows Function BeginTransaction() As OleDbTransaction
-        Return CType(BeginDbTransaction(IsolationLevel.Unspecified), OleDbTransaction)
-    End Function
-
-    Public Shadows Function BeginTransaction(ByVal isolationLevel As IsolationLevel) As OleDbTransaction
-        Return CType(BeginDbTransaction(isolationLevel), OleDbTransaction)
-    End Function
-
     Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
         Try
             Return New OleDbTransaction(Me, Inner.BeginTransaction(isolationLevel))
@@ -169,12 +161,8 @@ Public Class OleDbConnection
         End Try
     End Function
 
-    Public Shadows Function CreateCommand() As OleDbCommand
-        Return New OleDbCommand("", Me)
-    End Function
-
     Protected Overrides Function CreateDbCommand() As DbCommand
-        Return CreateCommand()
+        Return New OleDbCommand("", Me)
     End Function
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -7,19 +7,9 @@ Public Class OleDbDataAdapter
         MyBase.New()
     End Sub
 
-    Public Sub New(ByVal selectCommand As OleDbCommand)
-        MyBase.New()
-        Me.SelectCommand = selectCommand
-    End Sub
-
     Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
         MyBase.New()
         Me.SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
-    End Sub
-
-    Public Sub New(ByVal selectCommandText As String, ByVal selectConnectionString As String)
-        MyBase.New()
-        Me.SelectCommand = New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString))
     End Sub
 
     Public Shadows Property SelectCommand() As OleDbCommand

@@ -175,24 +175,6 @@ Public Class OleDbParameterCollection
         Next
     End Sub
 
-    Default Public Shadows Property Item(ByVal index As Integer) As OleDbParameter
-        Get
-            Return mItems(index)
-        End Get
-        Set(ByVal Value As OleDbParameter)
-            mItems(index) = Value
-        End Set
-    End Property
-
-    Default Public Shadows Property Item(ByVal parameterName As String) As OleDbParameter
-        Get
-            Return mItems(IndexOfName(parameterName))
-        End Get
-        Set(ByVal Value As OleDbParameter)
-            mItems(IndexOfName(parameterName)) = Value
-        End Set
-    End Property
-
     Private Function IndexOfName(ByVal parameterName As String) As Integer
         Dim intIndex As Integer = IndexOf(parameterName)
         If intIndex < 0 Then Throw New IndexOutOfRangeException("No parameter named '" & parameterName & "'.")
