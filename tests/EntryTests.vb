@@ -21,6 +21,8 @@ Public Class EntryTests
             Dim row As DataRow = site.Documents().Rows(0)
             Assert.Equal("Cabinet A", row("IndexLevel1"))
             Assert.Equal("Invoice 17", row("Name"))
+            ' Not archived, as the main window's, archive and backup lists read the flag.
+            Assert.Equal(0, CInt(row("ArchiveFlag")))
             Assert.Equal("Field value", row("IndexLevel4"))
             Assert.True(File.Exists(Path.Combine(site.Root, CStr(row("DocGuid")) & ".fit")))
             Dim pages As List(Of Bitmap) = site.Pages(recNum)

@@ -42,6 +42,7 @@ Partial Friend Class FrmEntryCo
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)) = 0
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusID)) = ClsDocumentDs.DigiDocumentStatusEnum.Added
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.StatusName)) = ClsDocumentDs.DigiDocumentStatusEnum.Added.ToString()
+                    drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)) = 0
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.LastAccessedOn)) = Now
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)) = mdsDigiUser.UserID
                     drDocMaster.Item(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)) = Now
