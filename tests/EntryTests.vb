@@ -59,8 +59,9 @@ Public Class EntryTests
         End Using
     End Sub
 
-    ' Save As from the entry form: PNG of the current page writes that page alone; PCX, which no
-    ' encoder here writes, is refused with a message and writes nothing.
+    ' Save As from the entry form: PNG of the current page writes that page alone and the dialog
+    ' closes by itself; PCX, which no encoder here writes, is refused with a message, writes nothing
+    ' and leaves the dialog open.
     <Fact>
     Public Sub SaveAsPngOfPageOneWritesOnePng()
         Dim shown As New List(Of String)
@@ -68,6 +69,7 @@ Public Class EntryTests
         Directory.CreateDirectory(folder)
         Dim format As String = Nothing
         Dim started As New HashSet(Of Form)
+        Dim leftOpen As New HashSet(Of String)
         Dim saveAs As Action(Of Form) = _
             Sub(f)
                 Dim dialog As FrmSaveAsCo = TryCast(f, FrmSaveAsCo)
@@ -78,7 +80,8 @@ Public Class EntryTests
                     dialog.cboFormat.Text = format
                     dialog.optCurrentPages.Checked = True
                     FormDriver.Click(dialog, "btnSave")
-                Else
+                ElseIf dialog.Enabled Then
+                    leftOpen.Add(format)
                     dialog.Close()
                 End If
             End Sub
@@ -95,6 +98,7 @@ Public Class EntryTests
             End Using
             Assert.Equal(1, shown.Count)
             Assert.Contains("page_pg1.PCX", shown(0))
+            Assert.Equal({"PCX"}, leftOpen.ToArray())
             entry.Close()
         End Using
     End Sub

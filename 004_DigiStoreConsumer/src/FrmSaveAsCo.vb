@@ -160,7 +160,8 @@ Friend Class FrmSaveAsCo
             End If
 
             ' The dialog closes only when every selected page was saved. Each Return above
-            ' leaves it open.
+            ' leaves it open. Mono ignores Close on a disabled form, so the form is enabled again first.
+            Me.Enabled = True
             Me.Close()
 
         Catch ex As Exception
