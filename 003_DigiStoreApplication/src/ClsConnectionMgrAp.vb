@@ -60,6 +60,10 @@ Public Class ClsConnectionMgrAp
 
 #Region " Instance Methods "
 
+    Private Shared Function QuoteValue(ByVal vstrValue As String) As String
+        Return """" & ("" & vstrValue).Replace("""", """""") & """"
+    End Function
+
     Public Function GetConnectionString() As String
 
         Dim objRegistryMgr As ClsRegistryMgrAp
@@ -138,8 +142,8 @@ Public Class ClsConnectionMgrAp
                              DataSource & _
                              ";" & "Initial Catalog=" & _
                              InitialCatalog & _
-                             ";" & "User Id=" & vstrUserID _
-                             & ";" & "Password=" & vstrPassword & _
+                             ";" & "User Id=" & QuoteValue(vstrUserID) _
+                             & ";" & "Password=" & QuoteValue(vstrPassword) & _
                              ";Connect Timeout=" & ConnectionTimeout.ToString & _
                              ";"
 

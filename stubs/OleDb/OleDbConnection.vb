@@ -57,15 +57,11 @@ Public Class OleDbConnection
 
     Private Shared Function ParseKeys(ByVal vstrText As String) As Dictionary(Of String, String)
         Dim keys As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        For Each strPart As String In vstrText.Split(";"c)
-            Dim intEq As Integer = strPart.IndexOf("="c)
-            If intEq <= 0 Then Continue For
-            Dim strValue As String = strPart.Substring(intEq + 1).Trim()
-            If strValue.Length >= 2 AndAlso (strValue.StartsWith("""") AndAlso strValue.EndsWith("""") OrElse _
-                                             strValue.StartsWith("'") AndAlso strValue.EndsWith("'")) Then
-                strValue = strValue.Substring(1, strValue.Length - 2)
-            End If
-            keys(strPart.Substring(0, intEq).Trim()) = strValue
+        ' As OLE DB reads it: a quoted value may hold ";" and doubled quotes.
+        Dim builder As New DbConnectionStringBuilder()
+        builder.ConnectionString = vstrText
+        For Each strKey As String In builder.Keys
+            keys(strKey) = CStr(builder(strKey))
         Next
         Return keys
     End Function
