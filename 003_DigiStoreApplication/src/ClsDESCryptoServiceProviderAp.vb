@@ -30,7 +30,13 @@ Public Class ClsDESCryptoServiceProviderAp
 
     Public Sub EncryptData(ByVal vstrPlainTextFileName As String, ByVal vstrCipherTextFileName As String)
         Dim fsPlainTextFile As New FileStream(vstrPlainTextFileName, FileMode.Open, FileAccess.Read)
-        Dim fsCipherTextFile As New FileStream(vstrCipherTextFileName, FileMode.Create, FileAccess.Write)
+        Dim fsCipherTextFile As FileStream
+        Try
+            fsCipherTextFile = New FileStream(vstrCipherTextFileName, FileMode.Create, FileAccess.Write)
+        Catch
+            fsPlainTextFile.Close()
+            Throw
+        End Try
 
         Try
             'Start with an empty file.
@@ -79,7 +85,13 @@ Public Class ClsDESCryptoServiceProviderAp
 
     Public Sub DecryptData(ByVal vstrCipherTextFileName As String, ByVal vstrPlainTextFileName As String)
         Dim fsCipherTextFile As New FileStream(vstrCipherTextFileName, FileMode.Open, FileAccess.Read)
-        Dim fsPlainTextFile As New FileStream(vstrPlainTextFileName, FileMode.Create, FileAccess.Write)
+        Dim fsPlainTextFile As FileStream
+        Try
+            fsPlainTextFile = New FileStream(vstrPlainTextFileName, FileMode.Create, FileAccess.Write)
+        Catch
+            fsCipherTextFile.Close()
+            Throw
+        End Try
 
         Try
             'Start with an empty file.
