@@ -34,7 +34,7 @@ Public Class ClsDigiUserAp
                         msqlConnection, msqlTransaction)
 
         ' Make the call to the fetch method.
-        objDigiUserPa.Fecth(mdsDigiUser.UserID, mdsDigiUser)
+        objDigiUserPa.Fecth(vstrUserID, vdsDigiUser)
 
     End Sub
 
