@@ -234,10 +234,10 @@ Partial Friend Class FrmArchiveCo
                 End If
             End If
 
-            ' FindString matches items that begin with the text and ignores case. A keyword is
-            ' therefore added only if no earlier entry starts with it, and each new keyword is
+            ' Items.Contains compares whole entries and respects case. A keyword is therefore
+            ' added only if the same text is not already listed, and each new keyword is
             ' remembered for later searches.
-            If cboKeyword.FindString(cboKeyword.Text) = -1 Then
+            If Not cboKeyword.Items.Contains(cboKeyword.Text) Then
                 cboKeyword.Items.Add(cboKeyword.Text)
             End If
 
