@@ -468,6 +468,7 @@ Partial Friend Class FrmBackupCo
             If Not IsDate(lcoDateCombo.Text) Then
                 MessageBox.Show("Invalid date format.", "Date", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 lcoDateCombo.Focus()
+                e.Cancel = True
             Else
                 ' Valid text is rewritten in short date form, so a typed time part is dropped. For
                 ' example, a date with "14:30" added keeps only the date.
