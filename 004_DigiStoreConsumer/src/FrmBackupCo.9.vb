@@ -312,7 +312,7 @@ Partial Friend Class FrmBackupCo
             btnBrowse.Focus()
             CanBackup = False
 
-        ElseIf System.IO.Directory.GetFiles(txtBackupTo.Text).Length > 0 Then
+        ElseIf System.IO.Directory.Exists(txtBackupTo.Text) AndAlso System.IO.Directory.GetFiles(txtBackupTo.Text).Length > 0 Then
             If MessageBox.Show("There are some files found in the directory """ & txtBackupTo.Text & """. These files would be overwritten." & vbCrLf _
                   & "Are you sure you want to continue?", "Continue Backup?", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.No Then
                 btnBrowse.Focus()
