@@ -125,8 +125,9 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal(0, New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows.Count)
     End Sub
 
-    ' J13: a new root folder gets the .fit images and the .mdb, and AccessDBPath points at it;
-    ' the first save of a configuration as well as a later one; the old folder goes if asked.
+    ' J13: a new root folder gets the .fit images (".FIT" too) and the .mdb, and AccessDBPath
+    ' points at it; the first save of a configuration as well as a later one; the old folder goes
+    ' if asked.
     <Theory>
     <InlineData(1, True, False)>
     <InlineData(1, False, True)>
@@ -137,6 +138,7 @@ Partial Public Class ConfigurationClientTests
         If Not firstSave Then SaveConfiguration(mstrRoot)
         File.WriteAllText(Path.Combine(mstrRoot, "a1.fit"), "page one")
         File.WriteAllText(Path.Combine(mstrRoot, "b2.fit"), "page two")
+        File.WriteAllText(Path.Combine(mstrRoot, "C3.FIT"), "page three")
         Dim newRoot As String = mstrNewRoot
         Directory.CreateDirectory(newRoot)
 
@@ -151,6 +153,7 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal(newRoot, Registry.LocalMachine.OpenSubKey(CLIENT_KEY).GetValue("AccessDBPath"))
         Assert.Equal("page one", File.ReadAllText(Path.Combine(newRoot, "a1.fit")))
         Assert.Equal("page two", File.ReadAllText(Path.Combine(newRoot, "b2.fit")))
+        Assert.Equal("page three", File.ReadAllText(Path.Combine(newRoot, "C3.FIT")))
         Assert.Equal(Not deleteOld, Directory.Exists(mstrRoot))
         If source = 2 Then
             Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))

@@ -365,13 +365,13 @@ Partial Friend Class FrmConfigurationClientCo
                         lngIndex = 0
                     End If
                     objFileInfo = New FileInfo(arrFiles(lngFileCount))
-                    ' The extension comparison is case-sensitive under the default binary string
-                    ' comparison, so a file ending in ".FIT" or ".MDB" is skipped.
-                    If objFileInfo.Extension = ".fit" Then  'document archived
+                    ' The extension comparison ignores case, so a file ending in ".FIT" or ".MDB"
+                    ' is copied as well.
+                    If String.Equals(objFileInfo.Extension, ".fit", StringComparison.OrdinalIgnoreCase) Then  'document archived
                         strFileName = objFileInfo.Name
                         'copy to new path
                         File.Copy(arrFiles(lngFileCount), vstrNewRootDirectory & "\" & strFileName, True)
-                    ElseIf objFileInfo.Extension = ".mdb" Then
+                    ElseIf String.Equals(objFileInfo.Extension, ".mdb", StringComparison.OrdinalIgnoreCase) Then
                         strFileName = objFileInfo.Name
                         'copy to new path
                         File.Copy(arrFiles(lngFileCount), vstrNewRootDirectory & "\" & strFileName, True)
