@@ -27,6 +27,10 @@ Partial Friend Class FrmEntryCo
                 Exit Sub
             End If
 
+            If cboIndexKey1.SelectedIndex < 0 Then
+                Exit Sub
+            End If
+
             Dim Answer As Integer
 
             ' In edit mode the user must confirm before existing values are overwritten. In any
@@ -467,6 +471,7 @@ Handles txtOwnerName.MouseEnter, txtStatus.MouseEnter, _
         Dim dtTime As Object
 
         dtTime = objFrmDateTime.ShowDialog()
+        objFrmDateTime.Dispose()
 
         If dtTime Is Nothing = True Then
             Exit Sub
@@ -485,6 +490,7 @@ Handles txtOwnerName.MouseEnter, txtStatus.MouseEnter, _
 
         If IsDate(txtDocumentDate.Text) = False Then
             MessageBox.Show("Invalid date format.", "Date", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            e.Cancel = True
             ' The bad text is refocused and fully selected so the user can type over it.
             With txtDocumentDate
                 .Focus()
