@@ -183,9 +183,9 @@ Partial Friend Class FrmEntryCo
         MyBase.Show()
     End Sub
     Public Overloads Sub ShowDialog(ByVal vcoDigiSummaryScreen As FrmMainSummaryCo)
-        ' Same order as Show: the summary screen is stored before MyBase.Show triggers Load.
+        ' Same order as Show: the summary screen is stored before MyBase.ShowDialog triggers Load.
         mcoDigiSummaryScreen = vcoDigiSummaryScreen
-        MyBase.Show()
+        MyBase.ShowDialog()
     End Sub
 #End Region
 #Region "Select Scanner"
