@@ -308,6 +308,7 @@ Partial Friend Class FrmEntryCo
         ' Lets pending window messages run before the modal dialog opens.
         System.Windows.Forms.Application.DoEvents()
         lfrm.ShowDialog()
+        lfrm.Dispose()
     End Sub
 
     Private Sub mnuSaveAs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSaveAs.Click
@@ -322,6 +323,7 @@ Partial Friend Class FrmEntryCo
         lfrmSaveAs = New FrmSaveAsCo(vstrImageModuleName, mshortCurrentPageNumber, mshortTotalPage, Me)
         System.Windows.Forms.Application.DoEvents()
         lfrmSaveAs.ShowDialog()
+        lfrmSaveAs.Dispose()
     End Sub
     ''' <summary>
     ''' Reloads the document into the local workspace and redisplays it at the given page. Errors
