@@ -158,8 +158,12 @@ Friend Class FrmInputDialogCo
 	End Sub
 
 	Private Sub txtInput_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInput.MouseEnter
-		' The tooltip shows the whole entry, which may be wider than the box.
-		ToolTipMain.SetToolTip(txtInput, txtInput.Text)
+		' The tooltip shows the whole entry, which may be wider than the box. A masked entry gets none.
+		If txtInput.PasswordChar = ControlChars.NullChar Then
+			ToolTipMain.SetToolTip(txtInput, txtInput.Text)
+		Else
+			ToolTipMain.SetToolTip(txtInput, String.Empty)
+		End If
 	End Sub
 
 End Class
