@@ -133,6 +133,8 @@ Partial Friend Class FrmMainSummaryCo
                 MessageBox.Show("Please select a document to edit.", "Configuration", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.lstvwDocument.Focus()
             End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
         End Try
 
