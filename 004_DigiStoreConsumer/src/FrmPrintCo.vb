@@ -153,7 +153,11 @@ Friend Class FrmPrintCo
         Dim imgCurrent As Image
         ' The file is reopened and decoded for every printed page.
         imgCurrent = SetActiveFrameInImage(mstrFileName, mint32PageToPrint)
-        ev.Graphics.DrawImage(imgCurrent, 0, 0)
+        Try
+            ev.Graphics.DrawImage(imgCurrent, 0, 0)
+        Finally
+            imgCurrent.Dispose()
+        End Try
     End Sub
 
     Public Function SetActiveFrameInImage(ByVal vstrtFileName As String, ByVal vint32ActiveFrameIndex As Int32) As Drawing.Image
@@ -163,7 +167,7 @@ Friend Class FrmPrintCo
         Dim myFileStream As System.IO.Stream
         myFileStream = myStreamReader.BaseStream
         Try
-            imgMulti = Drawing.Image.FromStream(myFileStream)
+            imgMulti = Drawing.Image.FromStream(New System.IO.MemoryStream(New System.IO.BinaryReader(myFileStream).ReadBytes(CInt(myFileStream.Length))))
             ' Only the first frame dimension is used. An index outside its frame count throws, and
             ' btnPrint_Click shows that error through Print().
             Dim FrameDim As New System.Drawing.Imaging.FrameDimension(imgMulti.FrameDimensionsList(0))
