@@ -13,6 +13,7 @@ Friend Class FrmSaveAsCo
     ''' When either save method clears this, btnSave_Click stops after the current page.
     ''' </summary>
     Private mblnContinueSave As Boolean
+    Private mblnOverWriteAllYes As Boolean
 
     Public Sub New(ByVal vstrFileName As String, ByVal vint32CurrentPage As Int32, _
     ByVal vint32TotalPage As Int32, ByVal vcoEntry As FrmEntryCo)
@@ -57,6 +58,7 @@ Friend Class FrmSaveAsCo
                 ' This is reset on every click so that a No from an earlier run does not stop
                 ' this one.
                 mblnContinueSave = True
+                mblnOverWriteAllYes = False
                 If Me.optAllPages.Checked = True Then
                     For i As Int32 = 0 To Me.mint32TotalPage - 1
                         ' The index is narrowed to Short, so it must not exceed 32767.
@@ -310,10 +312,9 @@ Friend Class FrmSaveAsCo
     End Sub
 
     Private Sub SaveTifAs()
-        ' This Static flag lives as long as this form instance, so it carries over between
-        ' Save clicks. Once the first page is written, or the user agrees to replace the file,
-        ' every later page goes into the same .tif without asking again.
-        Static lblnOverWriteAllYes As Boolean = False
+        ' This flag is cleared at the start of every Save click. Once the first page is
+        ' written, or the user agrees to replace the file, every later page goes into the
+        ' same .tif without asking again.
 
         ' TIF output has no page suffix, so every page of a run targets one file. For example,
         ' C:\Out and "scan" give C:\Out\scan.tif.
@@ -322,14 +323,14 @@ Friend Class FrmSaveAsCo
 
         Dim li32 As Int32
         If System.IO.File.Exists(lstrNewFile) = True Then
-            If lblnOverWriteAllYes = False Then
+            If mblnOverWriteAllYes = False Then
                 lstrMessage = "The " & lstrNewFile & " already exists. Are you sure you want to replace it?"
                 If MessageBox.Show(lstrMessage, "File Exists", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                     System.IO.File.Delete(lstrNewFile)
                     For li32 = 0 To 1000
                     Next
                     mcoEntry.SaveTifAs(mstrFileName, lstrNewFile, mshortPageToSaveAs)
-                    lblnOverWriteAllYes = True
+                    mblnOverWriteAllYes = True
 
                 Else
                     ' Answering No stops the run in the same way as for single-page formats.
@@ -341,7 +342,7 @@ Friend Class FrmSaveAsCo
             End If
         Else
             mcoEntry.SaveTifAs(mstrFileName, lstrNewFile, mshortPageToSaveAs)
-            lblnOverWriteAllYes = True
+            mblnOverWriteAllYes = True
         End If
     End Sub
 
