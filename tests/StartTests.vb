@@ -92,8 +92,9 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J3: the login form refuses a wrong password (the offer of a new login is declined), then
-    ' lets the user in with the right one and makes the user a database user.
+    ' J3: the login form refuses a wrong password (the offer of a new login is declined, or taken
+    ' with the same wrong password for the existing login), then lets the user in with the right
+    ' one and makes the user a database user.
     <Fact>
     Public Sub LoginRefusesAWrongPasswordThenLetsTheUserIn()
         Admin("postgres", "DROP DATABASE IF EXISTS " & DATABASE_NAME & " WITH (FORCE)", "DROP ROLE IF EXISTS " & LOGIN_NAME, _
@@ -104,22 +105,29 @@ Public Class StartTests
             Dim intTries As Integer
             Dim blnRefused As Boolean
             Dim blnLoggedIn As Boolean
+            Dim blnExistsTold As Boolean
             Using driver As New FormDriver(Sub(f)
                                                If FormDriver.IsMessageBox(f) Then
-                                                   blnRefused = f.Text = "Cannot Connect"
-                                                   f.DialogResult = DialogResult.No
+                                                   blnRefused = blnRefused OrElse f.Text = "Cannot Connect"
+                                                   blnExistsTold = blnExistsTold OrElse f.Text = "User"
+                                                   f.DialogResult = If(intTries = 2, DialogResult.Yes, DialogResult.No)
+                                               ElseIf TypeOf f Is FrmInputDialogCo Then
+                                                   FormDriver.Find(Of TextBox)(f, "txtInput").Text = "Wrong-1"
+                                                   FormDriver.Click(f, "btnOK")
                                                ElseIf TypeOf f Is FrmUserLoginCo Then
                                                    intTries += 1
                                                    FormDriver.Find(Of TextBox)(f, "txtUserID").Text = LOGIN_NAME
-                                                   FormDriver.Find(Of TextBox)(f, "txtPassword").Text = If(intTries = 1, "Wrong-1", "Right-1")
+                                                   FormDriver.Find(Of TextBox)(f, "txtPassword").Text = If(intTries < 3, "Wrong-1", "Right-1")
                                                    FormDriver.Click(f, "btnOK")
                                                End If
                                            End Sub)
                 blnLoggedIn = New FrmUserLoginCo().ShowDialog(dsUser)
             End Using
             Assert.True(blnRefused)
+            Assert.True(blnExistsTold)
             Assert.True(blnLoggedIn)
             Assert.Equal(LOGIN_NAME, dsUser.UserID)
+            Assert.Equal("Right-1", dsUser.Password)
             Assert.True(New ClsSqldmoMgrAp("(local)", ADMIN_NAME, ADMIN_PASSWORD).CanFindDatabaseUser(DATABASE_NAME, LOGIN_NAME))
         Finally
             NpgsqlConnection.ClearAllPools()

@@ -162,6 +162,8 @@ Friend Class FrmUserLoginCo
 
             Loop
 
+            dlgPasswordInput.Dispose()
+
             If blnVerified = CONST_SUCCESS Then
               Try
                 Me.Text = SCREEN_TITLE & " - Creating New User..."
@@ -170,6 +172,10 @@ Friend Class FrmUserLoginCo
                                                     LOCAL_DATABASE_ADMIN_PASSWORD)
                 If objSqldmoMgrAp.CanFindServerLogin(mdsUser.UserID) = False Then
                   objSqldmoMgrAp.CreateServerLogin(mdsUser.UserID, mdsUser.Password, "db_owner")
+                ElseIf New ClsSqldmoMgrAp(mdsUser.LocalServerName, mdsUser.UserID, mdsUser.Password).CanConnectToServer() = False Then
+                  MessageBox.Show("This user ID already exists. Please enter the correct password.", "User", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                  txtPassword.Focus()
+                  Exit Sub
                 End If
 
                 If objSqldmoMgrAp.CanFindDatabaseUser(mdsUser.LocalDatabaseName, mdsUser.UserID) = False Then
@@ -238,7 +244,7 @@ Friend Class FrmUserLoginCo
   End Sub
 
   Private Sub txtPassword_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPassword.MouseEnter
-    ToolTipMain.SetToolTip(txtPassword, txtPassword.Text)
+    ToolTipMain.SetToolTip(txtPassword, String.Empty)
   End Sub
 
 #End Region
