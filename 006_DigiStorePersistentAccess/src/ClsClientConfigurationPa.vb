@@ -100,6 +100,7 @@ Public Class ClsClientConfigurationPa
             " = (SELECT MAX(" + dsClientConfiguration.GetColumnName(ColumnNameEnum.CLIENTCONFIGURATIONID) + _
             ") FROM " + dsClientConfiguration.GetTableName(TableNameEnum.MAINTABLE) + ")"
          sqlAdapter = New OleDbDataAdapter(strSQLCommand, msqlConnection)
+         sqlAdapter.SelectCommand.Transaction = msqlTransaction
 
          ' FillSchema runs first so that the table gets the source's column types and primary
          ' key before any rows arrive. Fill then merges rows by that key instead of appending
