@@ -476,21 +476,26 @@ Public Class ClsIndexDefaultReferencePa
             " = ? "
 
         Dim cmdRecordCount As OleDbCommand
-        cmdRecordCount = New OleDbCommand(vstrSQLStatement, msqlConnection)
+        cmdRecordCount = New OleDbCommand(vstrSQLStatement, msqlConnection, msqlTransaction)
         ' A Nothing name is bound as an empty string, so the parameter always carries a value.
         ' The match is then made against empty strings.
         cmdRecordCount.Parameters.Add("@IndexName", OleDbType.VarChar).Value = _
             If(vstrIndexName, String.Empty)
 
         Dim vint32Count As Integer
-        ' Open throws if the connection is already open, so this method needs the shared
-        ' connection to be closed on entry. The Finally returns it to closed even when the
-        ' query fails.
-        msqlConnection.Open()
+        ' A closed shared connection is opened here, and the Finally returns it to closed even
+        ' when the query fails. An already open connection is used as it is and left open.
+        Dim blnOpenedHere As Boolean = False
+        If msqlConnection.State = System.Data.ConnectionState.Closed Then
+            msqlConnection.Open()
+            blnOpenedHere = True
+        End If
         Try
             vint32Count = CType(cmdRecordCount.ExecuteScalar(), Integer)
         Finally
-            msqlConnection.Close()
+            If blnOpenedHere Then
+                msqlConnection.Close()
+            End If
         End Try
 
         If vint32Count > 0 Then

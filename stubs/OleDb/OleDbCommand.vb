@@ -33,6 +33,11 @@ Public Class OleDbCommand
         mConnection = connection
     End Sub
 
+    Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+        Me.New(cmdText, connection)
+        mTransaction = transaction
+    End Sub
+
     Public Overrides Property CommandText() As String
         Get
             Return mstrCommandText
