@@ -91,9 +91,14 @@ Partial Public Class zenretixThumbNail
             ' Thumbnails are square and 10 px narrower than the button. With the designer size of
             ' 104x168 the button is 56 and the thumbnail 46.
             theImage = imgTemp.GetThumbnailImage(pageSize.X - 10, pageSize.X - 10, AddressOf ThumbNailAbort, Nothing)
-            Dim theButton As Button = findButton("ThumbNail" & i)
-            theButton.Image = theImage
+            ' A control whose window is not made yet belongs to no thread, so the image is set here.
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New SetThumbImageHandler(AddressOf setThumbImage), Thread.CurrentThread, "ThumbNail" & i, theImage)
+            Else
+                setThumbImage(Thread.CurrentThread, "ThumbNail" & i, theImage)
+            End If
         Next
+        imgTemp.Dispose()
         imgStream.Close()
         theImage = Nothing
         imgTemp = Nothing
@@ -103,6 +108,32 @@ Partial Public Class zenretixThumbNail
         RunningThread = False
     End Sub
     Private RunningThread As Boolean
+
+    Private Delegate Sub SetThumbImageHandler(ByVal worker As Thread, ByVal btnName As String, ByVal thumbImage As Image)
+
+    Private Sub setThumbImage(ByVal worker As Thread, ByVal btnName As String, ByVal thumbImage As Image)
+        Dim theButton As Button = Nothing
+        If worker Is theImageThread Then theButton = findButton(btnName)
+        If theButton Is Nothing Then
+            thumbImage.Dispose()
+        Else
+            theButton.Image = thumbImage
+        End If
+    End Sub
+
+    Private Sub clearButtons()
+        Dim oldControls(Me.btnPanel.Controls.Count - 1) As Control
+        Me.btnPanel.Controls.CopyTo(oldControls, 0)
+        Me.btnPanel.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            If TypeOf oldControl Is Button Then
+                If Not CType(oldControl, Button).Image Is Nothing Then
+                    CType(oldControl, Button).Image.Dispose()
+                End If
+                oldControl.Dispose()
+            End If
+        Next
+    End Sub
     ''' <summary>
     ''' Stops any earlier loader first, so two threads never write to the same panel.
     ''' </summary>
@@ -121,10 +152,16 @@ Partial Public Class zenretixThumbNail
         End If
         ' Buttons are created without images, so every page shows at once and the thread only sets
         ' the images.
-        Me.btnPanel.Controls.Clear()
+        clearButtons()
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Image.FromStream(imgBase)
+        Dim imgTemp As Image = Nothing
+        Try
+            imgTemp = Image.FromStream(imgBase)
+        Catch
+            imgStream.Close()
+            Throw
+        End Try
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         totalPage = imgTemp.GetFrameCount(dimension)
         Dim i As Integer
@@ -139,6 +176,7 @@ Partial Public Class zenretixThumbNail
         Next
         ' The stream is closed only after the loop, because the image reads its frames from the
         ' open stream.
+        imgTemp.Dispose()
         imgStream.Close()
 
         ' The last page starts out selected. With zero pages this is -1, and highlight finds no
@@ -161,10 +199,18 @@ Partial Public Class zenretixThumbNail
     End Function
 
     Public Function createThumbNail(ByVal fileName As String) As Boolean
-        Me.btnPanel.Controls.Clear()
+        abortCreateThumbNailThreaded()
+        theImageThread = Nothing
+        clearButtons()
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Image.FromStream(imgBase)
+        Dim imgTemp As Image = Nothing
+        Try
+            imgTemp = Image.FromStream(imgBase)
+        Catch
+            imgStream.Close()
+            Throw
+        End Try
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         totalPage = imgTemp.GetFrameCount(dimension)
         Dim i As Integer
@@ -178,6 +224,7 @@ Partial Public Class zenretixThumbNail
             ThumbTip.SetToolTip(theButton, (i + 1).ToString())
             Me.btnPanel.Controls.Add(theButton)
         Next
+        imgTemp.Dispose()
         imgStream.Close()
 
         currentPage = totalPage - 1
@@ -192,7 +239,13 @@ Partial Public Class zenretixThumbNail
         Dim btnName As String = "ThumbNail" & PageNum
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Image.FromStream(imgBase)
+        Dim imgTemp As Image = Nothing
+        Try
+            imgTemp = Image.FromStream(imgBase)
+        Catch
+            imgStream.Close()
+            Throw
+        End Try
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         ' totalPage is reset from the file. A PageNum at or beyond it returns False and leaves the
         ' button untouched.
@@ -217,6 +270,7 @@ Partial Public Class zenretixThumbNail
         Else
             returnCode = False
         End If
+        imgTemp.Dispose()
         imgStream.Close()
         highlight(currentPage)
         theImage = Nothing
