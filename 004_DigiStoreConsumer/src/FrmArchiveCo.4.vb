@@ -38,7 +38,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " = '" & Replace(cboOwnerName.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''") & "%' "
-                If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then cboOwnerName.Items.Add(cboOwnerName.Text)
+                If Not cboOwnerName.Items.Contains(cboOwnerName.Text) Then cboOwnerName.Items.Add(cboOwnerName.Text)
             End If
 
             If cboIndex1.Text <> String.Empty Then
@@ -47,7 +47,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboIndex1.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''") & "%' "
-                If cboIndex1.FindString(cboIndex1.Text) = -1 Then cboIndex1.Items.Add(cboIndex1.Text)
+                If Not cboIndex1.Items.Contains(cboIndex1.Text) Then cboIndex1.Items.Add(cboIndex1.Text)
             End If
 
             If cboIndex2.Text <> String.Empty Then
@@ -56,7 +56,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboIndex2.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''") & "%' "
-                If cboIndex2.FindString(cboIndex2.Text) = -1 Then cboIndex2.Items.Add(cboIndex2.Text)
+                If Not cboIndex2.Items.Contains(cboIndex2.Text) Then cboIndex2.Items.Add(cboIndex2.Text)
             End If
 
             If cboIndex3.Text <> String.Empty Then
@@ -65,7 +65,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboIndex3.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''") & "%' "
-                If cboIndex3.FindString(cboIndex3.Text) = -1 Then cboIndex3.Items.Add(cboIndex3.Text)
+                If Not cboIndex3.Items.Contains(cboIndex3.Text) Then cboIndex3.Items.Add(cboIndex3.Text)
             End If
 
             If cboDocumentName.Text <> String.Empty Then
@@ -74,7 +74,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboDocumentName.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''") & "%' "
-                If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then cboDocumentName.Items.Add(cboDocumentName.Text)
+                If Not cboDocumentName.Items.Contains(cboDocumentName.Text) Then cboDocumentName.Items.Add(cboDocumentName.Text)
             End If
 
             If cboDocumentDateFrom.Text <> String.Empty Or cboDocumentDateTo.Text <> String.Empty Then
@@ -117,7 +117,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboUserDefined1.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''") & "%' "
-                If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then cboUserDefined1.Items.Add(cboUserDefined1.Text)
+                If Not cboUserDefined1.Items.Contains(cboUserDefined1.Text) Then cboUserDefined1.Items.Add(cboUserDefined1.Text)
             End If
 
             If cboUserDefined2.Text <> String.Empty Then
@@ -126,7 +126,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboUserDefined2.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''") & "%' "
-                If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then cboUserDefined2.Items.Add(cboUserDefined2.Text)
+                If Not cboUserDefined2.Items.Contains(cboUserDefined2.Text) Then cboUserDefined2.Items.Add(cboUserDefined2.Text)
             End If
 
             If cboUserDefined3.Text <> String.Empty Then
@@ -135,7 +135,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboUserDefined3.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''") & "%' "
-                If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then cboUserDefined3.Items.Add(cboUserDefined3.Text)
+                If Not cboUserDefined3.Items.Contains(cboUserDefined3.Text) Then cboUserDefined3.Items.Add(cboUserDefined3.Text)
             End If
 
             If cboUserDefined4.Text <> String.Empty Then
@@ -144,7 +144,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboUserDefined4.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''") & "%' "
-                If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then cboUserDefined4.Items.Add(cboUserDefined4.Text)
+                If Not cboUserDefined4.Items.Contains(cboUserDefined4.Text) Then cboUserDefined4.Items.Add(cboUserDefined4.Text)
             End If
 
             If cboUserDefined5.Text <> String.Empty Then
@@ -153,7 +153,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboUserDefined5.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''") & "%' "
-                If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then cboUserDefined5.Items.Add(cboUserDefined5.Text)
+                If Not cboUserDefined5.Items.Contains(cboUserDefined5.Text) Then cboUserDefined5.Items.Add(cboUserDefined5.Text)
             End If
 
             If cboUserDefined6.Text <> String.Empty Then
@@ -162,7 +162,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboUserDefined6.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''") & "%' "
-                If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then cboUserDefined6.Items.Add(cboUserDefined6.Text)
+                If Not cboUserDefined6.Items.Contains(cboUserDefined6.Text) Then cboUserDefined6.Items.Add(cboUserDefined6.Text)
             End If
 
             If cboUserDefined7.Text <> String.Empty Then
@@ -171,7 +171,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboUserDefined7.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''") & "%' "
-                If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then cboUserDefined7.Items.Add(cboUserDefined7.Text)
+                If Not cboUserDefined7.Items.Contains(cboUserDefined7.Text) Then cboUserDefined7.Items.Add(cboUserDefined7.Text)
             End If
 
             If cboUserDefined8.Text <> String.Empty Then
@@ -180,7 +180,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboUserDefined8.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''") & "%' "
-                If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then cboUserDefined8.Items.Add(cboUserDefined8.Text)
+                If Not cboUserDefined8.Items.Contains(cboUserDefined8.Text) Then cboUserDefined8.Items.Add(cboUserDefined8.Text)
             End If
 
             If cboUserDefined9.Text <> String.Empty Then
@@ -189,7 +189,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboUserDefined9.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''") & "%' "
-                If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then cboUserDefined9.Items.Add(cboUserDefined9.Text)
+                If Not cboUserDefined9.Items.Contains(cboUserDefined9.Text) Then cboUserDefined9.Items.Add(cboUserDefined9.Text)
             End If
 
             If cboUserDefined10.Text <> String.Empty Then
@@ -198,7 +198,7 @@ Partial Friend Class FrmArchiveCo
 
                 strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboUserDefined10.Text, "'", "''") & "' "
                 strSecondCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''") & "%' "
-                If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then cboUserDefined10.Items.Add(cboUserDefined10.Text)
+                If Not cboUserDefined10.Items.Contains(cboUserDefined10.Text) Then cboUserDefined10.Items.Add(cboUserDefined10.Text)
             End If
 
             If cboCreatedDateFrom.Text <> String.Empty Or cboCreatedDateTo.Text <> String.Empty Then

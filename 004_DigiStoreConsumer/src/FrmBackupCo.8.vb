@@ -49,10 +49,9 @@ Partial Friend Class FrmBackupCo
                 ' finds xabcx.
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & Replace(cboOwnerName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                ' FindString is a case-insensitive prefix search. The typed value is added to the
-                ' dropdown history only when no existing item starts with it, so typing ab adds
-                ' nothing if abc is already listed.
-                If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then
+                ' The typed value is added to the dropdown history only when the same text is not
+                ' listed yet, so typing ab adds it even if abc is already listed.
+                If Not cboOwnerName.Items.Contains(cboOwnerName.Text) Then
                     cboOwnerName.Items.Add(cboOwnerName.Text)
                 End If
             End If
@@ -69,7 +68,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " = '" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & Replace(cboIndex1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboIndex1.FindString(cboIndex1.Text) = -1 Then
+                If Not cboIndex1.Items.Contains(cboIndex1.Text) Then
                     cboIndex1.Items.Add(cboIndex1.Text)
                 End If
             End If
@@ -86,7 +85,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " = '" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & Replace(cboIndex2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboIndex2.FindString(cboIndex2.Text) = -1 Then
+                If Not cboIndex2.Items.Contains(cboIndex2.Text) Then
                     cboIndex2.Items.Add(cboIndex2.Text)
                 End If
             End If
@@ -103,7 +102,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " = '" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & Replace(cboIndex3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboIndex3.FindString(cboIndex3.Text) = -1 Then
+                If Not cboIndex3.Items.Contains(cboIndex3.Text) Then
                     cboIndex3.Items.Add(cboIndex3.Text)
                 End If
             End If
@@ -120,7 +119,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Name) & " = '" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & Replace(cboDocumentName.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then
+                If Not cboDocumentName.Items.Contains(cboDocumentName.Text) Then
                     cboDocumentName.Items.Add(cboDocumentName.Text)
                 End If
             End If
@@ -185,7 +184,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " = '" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & Replace(cboUserDefined1.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then
+                If Not cboUserDefined1.Items.Contains(cboUserDefined1.Text) Then
                     cboUserDefined1.Items.Add(cboUserDefined1.Text)
                 End If
             End If
@@ -202,7 +201,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " = '" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & Replace(cboUserDefined2.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then
+                If Not cboUserDefined2.Items.Contains(cboUserDefined2.Text) Then
                     cboUserDefined2.Items.Add(cboUserDefined2.Text)
                 End If
             End If
@@ -219,7 +218,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " = '" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & Replace(cboUserDefined3.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then
+                If Not cboUserDefined3.Items.Contains(cboUserDefined3.Text) Then
                     cboUserDefined3.Items.Add(cboUserDefined3.Text)
                 End If
             End If
@@ -236,7 +235,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " = '" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & Replace(cboUserDefined4.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then
+                If Not cboUserDefined4.Items.Contains(cboUserDefined4.Text) Then
                     cboUserDefined4.Items.Add(cboUserDefined4.Text)
                 End If
             End If
@@ -253,7 +252,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " = '" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & Replace(cboUserDefined5.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then
+                If Not cboUserDefined5.Items.Contains(cboUserDefined5.Text) Then
                     cboUserDefined5.Items.Add(cboUserDefined5.Text)
                 End If
             End If
@@ -270,7 +269,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " = '" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & Replace(cboUserDefined6.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then
+                If Not cboUserDefined6.Items.Contains(cboUserDefined6.Text) Then
                     cboUserDefined6.Items.Add(cboUserDefined6.Text)
                 End If
             End If
@@ -287,7 +286,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " = '" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & Replace(cboUserDefined7.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then
+                If Not cboUserDefined7.Items.Contains(cboUserDefined7.Text) Then
                     cboUserDefined7.Items.Add(cboUserDefined7.Text)
                 End If
             End If
@@ -304,7 +303,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " = '" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & Replace(cboUserDefined8.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then
+                If Not cboUserDefined8.Items.Contains(cboUserDefined8.Text) Then
                     cboUserDefined8.Items.Add(cboUserDefined8.Text)
                 End If
             End If
@@ -321,7 +320,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " = '" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & Replace(cboUserDefined9.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then
+                If Not cboUserDefined9.Items.Contains(cboUserDefined9.Text) Then
                     cboUserDefined9.Items.Add(cboUserDefined9.Text)
                 End If
             End If
@@ -338,7 +337,7 @@ Partial Friend Class FrmBackupCo
                 strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " = '" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "' "
                 strSecondCriteria = strSecondCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & Replace(cboUserDefined10.Text, "'", "''", , , CompareMethod.Binary) & "%' "
 
-                If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then
+                If Not cboUserDefined10.Items.Contains(cboUserDefined10.Text) Then
                     cboUserDefined10.Items.Add(cboUserDefined10.Text)
                 End If
             End If

@@ -189,9 +189,8 @@ Partial Friend Class FrmBackupCo
 
             End If
 
-            ' FindString is a case-insensitive prefix match, so the keyword is not added when
-            ' an existing entry already starts with it.
-            If cboKeyword.FindString(cboKeyword.Text) = -1 Then
+            ' The keyword is added only when the same text is not listed yet.
+            If Not cboKeyword.Items.Contains(cboKeyword.Text) Then
                 cboKeyword.Items.Add(cboKeyword.Text)
             End If
 

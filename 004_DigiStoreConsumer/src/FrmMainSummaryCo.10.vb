@@ -234,10 +234,9 @@ Partial Friend Class FrmMainSummaryCo
 
             End If
 
-            ' FindString matches by prefix and ignores case. The keyword is added to the
-            ' drop-down only when no existing item begins with it, so "abc" is not added if
-            ' "abcd" is already listed.
-            If cboKeyword.FindString(cboKeyword.Text) = -1 Then
+            ' The keyword is added to the drop-down only when the same text is not listed yet,
+            ' so "abc" is added even if "abcd" is already listed.
+            If Not cboKeyword.Items.Contains(cboKeyword.Text) Then
                 cboKeyword.Items.Add(cboKeyword.Text)
             End If
 

@@ -44,7 +44,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName) & " LIKE '%" & _
                     Replace(Me.cboOwnerName.Text, "'", "''") & "%' "
                 'history lists for Owner Name
-                If cboOwnerName.FindString(cboOwnerName.Text) = -1 Then
+                If Not cboOwnerName.Items.Contains(cboOwnerName.Text) Then
                     cboOwnerName.Items.Add(cboOwnerName.Text)
                 End If
             End If
@@ -62,7 +62,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1) & " LIKE '%" & _
                     Replace(Me.cboIndex1.Text, "'", "''") & "%' "
                 'history lists for Index 1
-                If cboIndex1.FindString(cboIndex1.Text) = -1 Then
+                If Not cboIndex1.Items.Contains(cboIndex1.Text) Then
                     cboIndex1.Items.Add(cboIndex1.Text)
                 End If
             End If
@@ -80,7 +80,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2) & " LIKE '%" & _
                     Replace(Me.cboIndex2.Text, "'", "''") & "%' "
                 'history lists for Index 2
-                If cboIndex2.FindString(cboIndex2.Text) = -1 Then
+                If Not cboIndex2.Items.Contains(cboIndex2.Text) Then
                     cboIndex2.Items.Add(cboIndex2.Text)
                 End If
             End If
@@ -98,7 +98,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3) & " LIKE '%" & _
                     Replace(Me.cboIndex3.Text, "'", "''") & "%' "
                 'history lists for Index 3
-                If cboIndex3.FindString(cboIndex3.Text) = -1 Then
+                If Not cboIndex3.Items.Contains(cboIndex3.Text) Then
                     cboIndex3.Items.Add(cboIndex3.Text)
                 End If
             End If
@@ -116,7 +116,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name) & " LIKE '%" & _
                     Replace(Me.cboDocumentName.Text, "'", "''") & "%' "
                 'history lists for Document Name
-                If cboDocumentName.FindString(cboDocumentName.Text) = -1 Then
+                If Not cboDocumentName.Items.Contains(cboDocumentName.Text) Then
                     cboDocumentName.Items.Add(cboDocumentName.Text)
                 End If
             End If
@@ -184,7 +184,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4) & " LIKE '%" & _
                     Replace(Me.cboUserDefined1.Text, "'", "''") & "%' "
                 'history lists for User Defined 1
-                If cboUserDefined1.FindString(cboUserDefined1.Text) = -1 Then
+                If Not cboUserDefined1.Items.Contains(cboUserDefined1.Text) Then
                     cboUserDefined1.Items.Add(cboUserDefined1.Text)
                 End If
             End If
@@ -202,7 +202,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5) & " LIKE '%" & _
                     Replace(Me.cboUserDefined2.Text, "'", "''") & "%' "
                 'history lists for User Defined 2
-                If cboUserDefined2.FindString(cboUserDefined2.Text) = -1 Then
+                If Not cboUserDefined2.Items.Contains(cboUserDefined2.Text) Then
                     cboUserDefined2.Items.Add(cboUserDefined2.Text)
                 End If
             End If
@@ -220,7 +220,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6) & " LIKE '%" & _
                     Replace(Me.cboUserDefined3.Text, "'", "''") & "%' "
                 'history lists for User Defined 3
-                If cboUserDefined3.FindString(cboUserDefined3.Text) = -1 Then
+                If Not cboUserDefined3.Items.Contains(cboUserDefined3.Text) Then
                     cboUserDefined3.Items.Add(cboUserDefined3.Text)
                 End If
             End If
@@ -238,7 +238,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7) & " LIKE '%" & _
                     Replace(Me.cboUserDefined4.Text, "'", "''") & "%' "
                 'history lists for User Defined 4
-                If cboUserDefined4.FindString(cboUserDefined4.Text) = -1 Then
+                If Not cboUserDefined4.Items.Contains(cboUserDefined4.Text) Then
                     cboUserDefined4.Items.Add(cboUserDefined4.Text)
                 End If
             End If
@@ -256,7 +256,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8) & " LIKE '%" & _
                     Replace(Me.cboUserDefined5.Text, "'", "''") & "%' "
                 'history lists for User Defined 5
-                If cboUserDefined5.FindString(cboUserDefined5.Text) = -1 Then
+                If Not cboUserDefined5.Items.Contains(cboUserDefined5.Text) Then
                     cboUserDefined5.Items.Add(cboUserDefined5.Text)
                 End If
             End If
@@ -274,7 +274,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9) & " LIKE '%" & _
                     Replace(Me.cboUserDefined6.Text, "'", "''") & "%' "
                 'history lists for User Defined 6
-                If cboUserDefined6.FindString(cboUserDefined6.Text) = -1 Then
+                If Not cboUserDefined6.Items.Contains(cboUserDefined6.Text) Then
                     cboUserDefined6.Items.Add(cboUserDefined6.Text)
                 End If
             End If
@@ -292,7 +292,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10) & " LIKE '%" & _
                     Replace(Me.cboUserDefined7.Text, "'", "''") & "%' "
                 'history lists for User Defined 7
-                If cboUserDefined7.FindString(cboUserDefined7.Text) = -1 Then
+                If Not cboUserDefined7.Items.Contains(cboUserDefined7.Text) Then
                     cboUserDefined7.Items.Add(cboUserDefined7.Text)
                 End If
             End If
@@ -310,7 +310,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11) & " LIKE '%" & _
                     Replace(Me.cboUserDefined8.Text, "'", "''") & "%' "
                 'history lists for User Defined 8
-                If cboUserDefined8.FindString(cboUserDefined8.Text) = -1 Then
+                If Not cboUserDefined8.Items.Contains(cboUserDefined8.Text) Then
                     cboUserDefined8.Items.Add(cboUserDefined8.Text)
                 End If
             End If
@@ -328,7 +328,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12) & " LIKE '%" & _
                     Replace(Me.cboUserDefined9.Text, "'", "''") & "%' "
                 'history lists for User Defined 9
-                If cboUserDefined9.FindString(cboUserDefined9.Text) = -1 Then
+                If Not cboUserDefined9.Items.Contains(cboUserDefined9.Text) Then
                     cboUserDefined9.Items.Add(cboUserDefined9.Text)
                 End If
             End If
@@ -346,7 +346,7 @@ Partial Friend Class FrmMainSummaryCo
                 mstrSecondSearchCriteria = mstrSecondSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13) & " LIKE '%" & _
                     Replace(Me.cboUserDefined10.Text, "'", "''") & "%' "
                 'history lists for User Defined 10
-                If cboUserDefined10.FindString(cboUserDefined10.Text) = -1 Then
+                If Not cboUserDefined10.Items.Contains(cboUserDefined10.Text) Then
                     cboUserDefined10.Items.Add(cboUserDefined10.Text)
                 End If
             End If
