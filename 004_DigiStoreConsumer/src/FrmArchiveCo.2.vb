@@ -105,10 +105,10 @@ Partial Friend Class FrmArchiveCo
             ' IsDate and CDate use the current culture, so which typed text counts as a date
             ' depends on the machine's regional settings.
             If Not IsDate(vcboText.Text) Then
-                ' A failed check only warns and refocuses; the invalid text is left in the
-                ' box.
+                ' A failed check warns and keeps the focus in the box until the date is valid.
                 MessageBox.Show("Invalid date format.", "Date", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 vcboText.Focus()
+                e.Cancel = True
             Else
                 ' Normalises any accepted date to a two-digit day, a three-letter month and a
                 ' four-digit year.

@@ -284,9 +284,9 @@ Partial Friend Class FrmMainSummaryCo
             ' IsDate and CDate parse using the current culture's date settings.
             If Not IsDate(lcboDate.Text) Then
                 System.Windows.Forms.MessageBox.Show("Invalid date format.", "Date", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                ' Invalid text is left as typed and focus is requested back. e.Cancel is not set
-                ' here.
+                ' Invalid text is left as typed, and the focus stays in the box until it is valid.
                 lcboDate.Focus()
+                e.Cancel = True
             Else
                 ' Valid input is rewritten in the same form the date buttons produce.
                 lcboDate.Text = Format(CDate(lcboDate.Text), "dd-MMM-yyyy")
