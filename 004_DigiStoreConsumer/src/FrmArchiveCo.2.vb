@@ -63,6 +63,7 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
+        frm.Dispose()
         If Not dtResult Is Nothing Then
             cboCreatedDateFrom.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -72,6 +73,7 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
+        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboCreatedDateTo.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -81,6 +83,7 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
+        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboLastModifiedDateFrom.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -90,6 +93,7 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
+        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboLastModifiedDateTo.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
