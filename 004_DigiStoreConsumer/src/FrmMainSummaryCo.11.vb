@@ -421,6 +421,7 @@ Partial Friend Class FrmMainSummaryCo
                                     lblnDeleteOk = False
                                 End If
                             End If
+                            lfrmInputDialog.Dispose()
                         End If
 
                         If lblnDeleteOk = mconOk Then

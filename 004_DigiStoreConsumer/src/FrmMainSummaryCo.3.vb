@@ -176,6 +176,7 @@ Partial Friend Class FrmMainSummaryCo
                             blnRegistrySuccess = False
                         End If
                     End If
+                    objFrmInputDialog.Dispose()
                 End If
 
                 If blnRegistrySuccess = CONST_Success Then
