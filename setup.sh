@@ -23,9 +23,9 @@ case "$mode" in
     2|access|Access) ds=2 ;;
     *) echo "usage: $0 [sql|access]" >&2; exit 2 ;;
 esac
-sql_dir=006_DigiStorePersistentAccess/sql
+sql_dir=DigiStorePersistentAccess/sql
 admin=digiuser
-admin_pw=$(sed -n 's/.*LOCAL_DATABASE_ADMIN_PASSWORD As String = "\(.*\)".*/\1/p' 004_DigiStoreConsumer/src/ModCommon.vb)
+admin_pw=$(sed -n 's/.*LOCAL_DATABASE_ADMIN_PASSWORD As String = "\(.*\)".*/\1/p' DigiStoreConsumer/src/ModCommon.vb)
 [ -n "$admin_pw" ] || { echo "setup: LOCAL_DATABASE_ADMIN_PASSWORD not found" >&2; exit 1; }
 
 # 1. Registry. Values given now are written; defaults only where the value is missing.

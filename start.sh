@@ -5,7 +5,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
-exe=004_DigiStoreConsumer/src/bin/Debug/net48/DigiStoreConsumer.exe
+exe=DigiStoreConsumer/src/bin/Debug/net48/DigiStoreConsumer.exe
 bash ./install.sh
 dotnet build DigiStore.sln -nologo -v q
 bash ./setup.sh "$@"

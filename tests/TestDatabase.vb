@@ -23,10 +23,10 @@ Public Module TestDatabase
 
     Public Function SchemaFile(ByVal vstrName As String) As String
         Dim strDir As String = IO.Path.GetDirectoryName(GetType(TestDatabase).Assembly.Location)
-        Do Until IO.Directory.Exists(IO.Path.Combine(strDir, "006_DigiStorePersistentAccess"))
+        Do Until IO.Directory.Exists(IO.Path.Combine(strDir, "DigiStorePersistentAccess"))
             strDir = IO.Path.GetDirectoryName(strDir)
         Loop
-        Return IO.Path.Combine(strDir, "006_DigiStorePersistentAccess", "sql", vstrName)
+        Return IO.Path.Combine(strDir, "DigiStorePersistentAccess", "sql", vstrName)
     End Function
 
     ''' <summary>A new PostgreSQL database of that name with the schema; an older one goes first.</summary>
