@@ -3,7 +3,7 @@ Imports System.IO
 Imports Stubs.OleDb
 Imports DigiStore.DataSets
 
-' J10 archive: FrmArchiveCo created directly behind the licence, on a database of the test's own in
+' The archive: FrmArchiveCo created directly behind the licence, on a database of the test's own in
 ' either mode: a PostgreSQL database (SQL Server mode) or a SQLite .mdb in a temporary folder (Access
 ' mode). The form is driven through its own buttons; a timer answers its message boxes as a user
 ' would, pressing Yes (or OK).

@@ -4,7 +4,7 @@ Imports DigiStore.Consumer
 ' Part of ConfigurationClientTests; it joins the build with FrmMainSummaryCo.
 Partial Public Class ConfigurationClientTests
 
-    ' J13: the password set in FrmSetPasswordCo is the one the main window asks for before it
+    ' The password set in FrmSetPasswordCo is the one the main window asks for before it
     ' opens the client configuration: a wrong one is refused, the right one opens it; the captions
     ' saved there are then the main window's list headers.
     <Fact>

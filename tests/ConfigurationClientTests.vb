@@ -55,7 +55,7 @@ Partial Public Class ConfigurationClientTests
         Next
     End Sub
 
-    ' J13: two user fields made visible, one of them mandatory, the scanner option and the period
+    ' Two user fields made visible, one of them mandatory, the scanner option and the period
     ' saved through the form's Save load back the same in a new form.
     <Theory>
     <InlineData(1)>
@@ -125,7 +125,7 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal(0, New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows.Count)
     End Sub
 
-    ' J13: a new root folder gets the .fit images (".FIT" too) and the .mdb, and AccessDBPath
+    ' A new root folder gets the .fit images (".FIT" too) and the .mdb, and AccessDBPath
     ' points at it; the first save of a configuration as well as a later one; the old folder goes
     ' if asked.
     <Theory>
@@ -163,7 +163,7 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal("Cabinet", row("Index1Text"))
     End Sub
 
-    ' J14: a value added to index level 1 and renamed, with defaults for keys 2 and 3 chosen from
+    ' A value added to index level 1 and renamed, with defaults for keys 2 and 3 chosen from
     ' their lists, is what ClsIndexDefaultReferenceAp returns for it.
     <Theory>
     <InlineData(1)>
@@ -248,7 +248,7 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal(0, New ClsIndexValueReferenceAp(mdsUser).GetIndexValueReference(ClsIndexValueReferenceDs.IndexNameListEnum.IndexLevel1).Tables(0).Rows.Count)
     End Sub
 
-    ' J13: the password set in FrmSetPasswordCo is the AccessKey that the main window asks for;
+    ' The password set in FrmSetPasswordCo is the AccessKey that the main window asks for;
     ' two different entries are refused; an empty one means no password is asked.
     <Fact>
     Public Sub SetPasswordWritesTheAccessKey()

@@ -47,7 +47,7 @@ Public Class FrmBackupCoTests
         Directory.Delete(mstrFolder, True)
     End Sub
 
-    ' J11: two documents found by Show All, added to the backup list and backed up to a new folder.
+    ' Two documents found by Show All, added to the backup list and backed up to a new folder.
     <Theory>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.Access)>
@@ -83,7 +83,7 @@ Public Class FrmBackupCoTests
         Assert.Equal(0, Control(Of ListView)("lstvwDocumentToBeBackuped").Items.Count)
     End Sub
 
-    ' J12: the backup folder read back into an empty database adds both documents again, under their
+    ' The backup folder read back into an empty database adds both documents again, under their
     ' own GUIDs, with their images.
     <Theory>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
@@ -112,7 +112,7 @@ Public Class FrmBackupCoTests
         Next
     End Sub
 
-    ' J12: a document that is still in the database asks FrmRestoreConfirmationCo; Replace puts the
+    ' A document that is still in the database asks FrmRestoreConfirmationCo; Replace puts the
     ' backed-up name and image back over the changed ones, and adds no row.
     <Fact>
     Public Sub RestoreOfAnExistingDocumentWithReplaceOverwritesIt()
@@ -138,7 +138,7 @@ Public Class FrmBackupCoTests
         Assert.Equal(ImageOf(astrGuid(0)), File.ReadAllBytes(Path.Combine(mstrRoot, astrGuid(0) & ".fit")))
     End Sub
 
-    ' J11's search: the fields are joined with OR, and a text field beside a date range still matches
+    ' The backup search: the fields are joined with OR, and a text field beside a date range still matches
     ' part of the text; the keyword search looks through the index fields.
     <Theory>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
@@ -158,7 +158,7 @@ Public Class FrmBackupCoTests
         Assert.Empty(mcolDialogs)
     End Sub
 
-    ' J12: Add restores a document that is still in the database as a new one, under a new GUID, with
+    ' Add restores a document that is still in the database as a new one, under a new GUID, with
     ' a copy of its backed-up image; the one in the database stays as it is.
     <Fact>
     Public Sub RestoreOfAnExistingDocumentWithAddKeepsBothUnderANewGuid()

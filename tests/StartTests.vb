@@ -31,7 +31,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J1: on a fresh registry the start shows the registration form in its first-time state, and
+    ' On a fresh registry the start shows the registration form in its first-time state, and
     ' its Close ends the program before the login or the main window.
     <Fact>
     Public Sub TheStartOnAFreshRegistryAsksForRegistrationAndItsCloseEndsTheProgram()
@@ -60,7 +60,7 @@ Public Class StartTests
         Assert.Equal(KeyManager.enumRegState.Not_Registered, New KeyManager(REG_MAIN_PATH_2).CurrentState)
     End Sub
 
-    ' J2: with the key boxes empty, Initial Register changes neither the licence nor the settings.
+    ' With the key boxes empty, Initial Register changes neither the licence nor the settings.
     <Fact>
     Public Sub InitialRegisterWithEmptyKeyBoxesChangesNothing()
         SetClientValue("CompanyName", "Registration Test Company")
@@ -78,7 +78,7 @@ Public Class StartTests
         Assert.Equal(KeyManager.enumRegState.Not_Registered, New KeyManager(REG_MAIN_PATH_2).QueryRegistration())
     End Sub
 
-    ' J16: About shows the registration details that the registry holds.
+    ' About shows the registration details that the registry holds.
     <Fact>
     Public Sub AboutShowsTheRegistrationDetailsThatTheRegistryHolds()
         SetClientValue("CompanyName", "About Test Company")
@@ -92,7 +92,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' J3: the login form refuses a wrong password (the offer of a new login is declined, or taken
+    ' The login form refuses a wrong password (the offer of a new login is declined, or taken
     ' with the same wrong password for the existing login), then lets the user in with the right
     ' one and makes the user a database user.
     <Fact>
@@ -135,7 +135,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' J3: an unknown user is offered a new login, made through SQL-DMO once the password is entered
+    ' An unknown user is offered a new login, made through SQL-DMO once the password is entered
     ' again; the new login is then a database user that connects.
     <Fact>
     Public Sub AnUnknownUserGetsANewLoginOnceThePasswordIsEnteredAgain()
