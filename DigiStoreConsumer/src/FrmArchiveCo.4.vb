@@ -272,7 +272,7 @@ Partial Friend Class FrmArchiveCo
             If chkSearchWithin.Checked = True Then
                 If lstvwDocument.Items.Count > 0 Then
                     For i = 0 To lstvwDocument.Items.Count - 1
-                        strDocumentList &= lstvwDocument.Items(i).SubItems(1).Text
+                        strDocumentList &= lstvwDocument.Items(i).SubItems(DocumentListViewColumnEnum.RecNum).Text
                         If i <> lstvwDocument.Items.Count - 1 Then strDocumentList &= ", "
                     Next i
 

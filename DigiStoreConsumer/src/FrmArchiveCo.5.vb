@@ -205,7 +205,7 @@ Partial Friend Class FrmArchiveCo
                         ' Column 1 of each list row holds the document ID, and the IDs are
                         ' joined with ", ". For example, rows with IDs 5, 9 and 12 give 5, 9,
                         ' 12.
-                        strDocumentID += lstvwDocument.Items(intIndex).SubItems(1).Text
+                        strDocumentID += lstvwDocument.Items(intIndex).SubItems(DocumentListViewColumnEnum.RecNum).Text
                         If intIndex <> lstvwDocument.Items.Count - 1 Then
                             strDocumentID = strDocumentID & ", "
                         Else

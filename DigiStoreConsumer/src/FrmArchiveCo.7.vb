@@ -582,7 +582,7 @@ Partial Friend Class FrmArchiveCo
                 ' Subitem 1 is the RecNum column (column 0 is the item's own text), so this index
                 ' must follow the column order set in InitDocumentListViewColumnArchive. A
                 ' non-numeric value makes CInt throw and ends the loop in the Catch below.
-                intDocRecNum = CInt(lstvwDocument.SelectedItems(intIndex).SubItems(1).Text)
+                intDocRecNum = CInt(lstvwDocument.SelectedItems(intIndex).SubItems(DocumentListViewColumnEnum.RecNum).Text)
 
                 ' The archive call runs before the item is moved, so a document whose call throws
                 ' stays in the document list. Documents already handled in earlier passes stay

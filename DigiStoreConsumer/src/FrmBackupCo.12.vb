@@ -48,9 +48,9 @@ Partial Friend Class FrmBackupCo
             mstrSelectedQuery = mstrSelectedQuery & mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGUID) & " "
             mstrSelectedQuery = mstrSelectedQuery & "IN ("
             For mintRowCounter = 0 To lstvwDocumentToBeRestored.Items.Count - 1
-                ' SubItems(7) holds the document GUID. Quotes are doubled so the value stays one
+                ' The DocGuid sub-item holds the document GUID. Quotes are doubled so the value stays one
                 ' DataTable.Select string literal, e.g. a'b is written as 'a''b'.
-                mstrSelectedQuery = mstrSelectedQuery & "'" & Replace(lstvwDocumentToBeRestored.Items(mintRowCounter).SubItems(7).Text, "'", "''") & "' "
+                mstrSelectedQuery = mstrSelectedQuery & "'" & Replace(lstvwDocumentToBeRestored.Items(mintRowCounter).SubItems(DocumentListViewColumnEnum.DocGuid).Text, "'", "''") & "' "
                 aintRowChecked = aintRowChecked + 1
                 ' A comma goes only between values, so three GUIDs give "DocGUID IN ('a' , 'b' ,
                 ' 'c' ) ".
@@ -313,7 +313,7 @@ Partial Friend Class FrmBackupCo
         CanFindSameItemInToBeRestoredListView = False
 
         For mintListViewCounter = 0 To lstvwDocumentToBeRestored.Items.Count - 1
-            If StrComp(lstvwDocumentToBeRestored.Items(mintListViewCounter).SubItems(7).Text, vstrDocGuid, CompareMethod.Text) = 0 Then
+            If StrComp(lstvwDocumentToBeRestored.Items(mintListViewCounter).SubItems(DocumentListViewColumnEnum.DocGuid).Text, vstrDocGuid, CompareMethod.Text) = 0 Then
                 CanFindSameItemInToBeRestoredListView = True
                 Exit Function
             End If

@@ -430,7 +430,7 @@ Partial Friend Class FrmBackupCo
                         ' The text of the second column goes into the IN list without quotes or
                         ' escaping, so that column must hold values that are valid as bare SQL
                         ' literals.
-                        strDocumentsId &= lstvwDocument.Items(docIdx).SubItems(1).Text
+                        strDocumentsId &= lstvwDocument.Items(docIdx).SubItems(DocumentListViewColumnEnum.RecNum).Text
                         ' A separator is added after every item except the last, so ids 7, 9 and
                         ' 12 give 7, 9, 12.
                         If docIdx <> lstvwDocument.Items.Count - 1 Then

@@ -164,7 +164,7 @@ Partial Friend Class FrmBackupCo
                 ' ", " and no trailing separator, so 12, 15 and 20 give "12, 15, 20" for the
                 ' IN clause.
                 For lintIndex = 0 To lstvwDocument.Items.Count - 1
-                    lstrSearchResult = lstrSearchResult & lstvwDocument.Items(lintIndex).SubItems(1).Text
+                    lstrSearchResult = lstrSearchResult & lstvwDocument.Items(lintIndex).SubItems(DocumentListViewColumnEnum.RecNum).Text
                     If lintIndex <> lstvwDocument.Items.Count - 1 Then lstrSearchResult = lstrSearchResult & ", "
                 Next
 
@@ -356,7 +356,7 @@ Partial Friend Class FrmBackupCo
                 lfrmMessage.ProgressBarCurrentValue = i
                 ' Column 1 of each listed item must hold an integer document ID. CInt throws
                 ' otherwise, and the backup stops before BackupDigiDocument is called.
-                liDocumentID = CInt(lstvwDocumentToBeBackuped.Items(i).SubItems(1).Text)
+                liDocumentID = CInt(lstvwDocumentToBeBackuped.Items(i).SubItems(DocumentListViewColumnEnum.RecNum).Text)
                 ldsDocumentMaster = oapDocumentEntry.GetDigiDocumentMaster(liDocumentID)
                 ldsDigiDocumentMaster.Merge(ldsDocumentMaster)
 

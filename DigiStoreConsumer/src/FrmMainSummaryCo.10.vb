@@ -201,10 +201,9 @@ Partial Friend Class FrmMainSummaryCo
 
                 For i = 0 To lstvwDocument.Items.Count - 1
 
-                    ' The second column of each row is used as a DigiDocumentGuid value, so it
-                    ' must hold that value as text. Values are joined without quotes; three
-                    ' rows give "a, b, c".
-                    strDigiDocuments = strDigiDocuments & lstvwDocument.Items(i).SubItems(1).Text
+                    ' Each row's RecNum sub-item holds the document's record number. Values are
+                    ' joined without quotes; three rows give "5, 9, 12".
+                    strDigiDocuments = strDigiDocuments & lstvwDocument.Items(i).SubItems(DocumentListViewColumnEnum.RecNum).Text
                     ' The ", " separator is added after every row but the last, so the list
                     ' never ends with a comma.
                     If i <> lstvwDocument.Items.Count - 1 Then
@@ -215,7 +214,7 @@ Partial Friend Class FrmMainSummaryCo
 
                 ' The OR chain is wrapped in parentheses because AND binds tighter than OR.
                 ' Without them, the IN limit would apply only to the Keyword term. The result
-                ' reads like (A = 'k' OR B = 'k') AND DigiDocumentGuid IN (a, b).
+                ' reads like (A = 'k' OR B = 'k') AND RecNum IN (5, 9).
                 If strFirstSearchCriteria <> String.Empty Then
                     strFirstSearchCriteria = "(" & strFirstSearchCriteria
                     strFirstSearchCriteria = strFirstSearchCriteria & ") "

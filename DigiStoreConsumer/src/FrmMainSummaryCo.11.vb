@@ -26,7 +26,7 @@ Partial Friend Class FrmMainSummaryCo
                     ' Column 7 holds the document guid; rows are matched on it here, in
                     ' DeleteDocument and after a backup. A guid that matches no row leaves the
                     ' list unchanged.
-                    If lstvwDocument.Items.Item(vintCount).SubItems(7).Text = CStr(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocGuid))) Then
+                    If lstvwDocument.Items.Item(vintCount).SubItems(DocumentListViewColumnEnum.DocGuid).Text = CStr(vdrDigiDocMaster.Item(vdsData.GetColumnName(ColumnNameEnum.DocGuid))) Then
                         lsiUpdate = lstvwDocument.Items.Item(vintCount)
                         ' The row is filled again below, so its old sub-items go first.
                         Do While lsiUpdate.SubItems.Count > 1
@@ -393,7 +393,7 @@ Partial Friend Class FrmMainSummaryCo
                 objClientConfigurationAp = New ClsClientConfigurationAp(mdsDigiUser)
                 If objClientConfigurationAp.CanFindClientConfiguration = mconOk Then
                     ' A document recorded as open in an entry screen cannot be deleted.
-                    If Not CanFindDocGuidInAccessedCol(lstvwDocument.Items(lstvwDocument.SelectedIndices(0)).SubItems(7).Text) Then
+                    If Not CanFindDocGuidInAccessedCol(lstvwDocument.Items(lstvwDocument.SelectedIndices(0)).SubItems(DocumentListViewColumnEnum.DocGuid).Text) Then
 
                         lobjRegistryManagerAp = New ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
                         lblnDeleteOk = False
@@ -429,11 +429,11 @@ Partial Friend Class FrmMainSummaryCo
                             mintIndex = CInt(lstvwDocument.SelectedIndices(0))
 
                             ' Button2 makes No the default, so pressing Enter does not delete.
-                            If System.Windows.Forms.MessageBox.Show("Are you sure you want to delete this document """ & lstvwDocument.Items(mintIndex).SubItems(8).Text & """?" & vbCrLf & "Click Yes to permanently delete this row. You won't be able to undo this change.", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                            If System.Windows.Forms.MessageBox.Show("Are you sure you want to delete this document """ & lstvwDocument.Items(mintIndex).SubItems(DocumentListViewColumnEnum.Name).Text & """?" & vbCrLf & "Click Yes to permanently delete this row. You won't be able to undo this change.", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
 
                                 ' CInt throws when column 1 is not numeric. There is no Catch in
                                 ' this method, so the exception leaves the click handler.
-                                mintLoop = CInt(lstvwDocument.Items(mintIndex).SubItems(1).Text)
+                                mintLoop = CInt(lstvwDocument.Items(mintIndex).SubItems(DocumentListViewColumnEnum.RecNum).Text)
 
                                 objDocumentEntryAp = New ClsDocumentEntryAp(mdsDigiUser)
                                 objDocumentEntryAp.DeleteDigiDocumentMaster(mintLoop)
@@ -590,7 +590,7 @@ Partial Friend Class FrmMainSummaryCo
             ' not yet visited.
             For lintCount = lstvwDocument.Items.Count - 1 To 0 Step -1
 
-                lstrDigiDocGuid = lstvwDocument.Items(lintCount).SubItems(7).Text
+                lstrDigiDocGuid = lstvwDocument.Items(lintCount).SubItems(DocumentListViewColumnEnum.DocGuid).Text
 
                 If objDocumentEntryAp.CanFindDocGuid(lstrDigiDocGuid) = False Then
                     lstvwDocument.Items(lintCount).Remove()

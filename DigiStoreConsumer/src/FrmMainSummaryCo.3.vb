@@ -113,9 +113,9 @@ Partial Friend Class FrmMainSummaryCo
                 If oClientConfigurationAp.CanFindClientConfiguration = CONST_Success Then
                     ' Sub-item 7 of the row decides whether the document may be opened. A False
                     ' result means the document is already open in another viewer.
-                    If Me.ModifyDocument(Me.lstvwDocument.Items(Me.lstvwDocument.SelectedIndices(0)).SubItems(7).Text) = CONST_Success Then
+                    If Me.ModifyDocument(Me.lstvwDocument.Items(Me.lstvwDocument.SelectedIndices(0)).SubItems(DocumentListViewColumnEnum.DocGuid).Text) = CONST_Success Then
                         ' CInt throws if sub-item 1 does not hold a whole number.
-                        Dim lngDigiId As Integer = CInt(Me.lstvwDocument.Items(Me.lstvwDocument.SelectedIndices(0)).SubItems(1).Text)
+                        Dim lngDigiId As Integer = CInt(Me.lstvwDocument.Items(Me.lstvwDocument.SelectedIndices(0)).SubItems(DocumentListViewColumnEnum.RecNum).Text)
 
                         Dim oArchiveAp As New ClsArchiveAp(mdsDigiUser)
                         ' The document is unarchived before its entry screen opens.

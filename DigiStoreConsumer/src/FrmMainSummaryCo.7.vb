@@ -420,10 +420,10 @@ Partial Friend Class FrmMainSummaryCo
 					' Index 7 is filled from the DocGuid column and index 1 from RecNum in both
 					' DisplayDigiDocumentData overloads. Reordering those inserts changes what is
 					' passed here and what CInt parses below.
-					If ViewDocument(lstvwDocument.Items.Item(lstvwDocument.SelectedIndices(0)).SubItems(7).Text) = True Then
+					If ViewDocument(lstvwDocument.Items.Item(lstvwDocument.SelectedIndices(0)).SubItems(DocumentListViewColumnEnum.DocGuid).Text) = True Then
 						Dim mintDocumentID As Integer
 						' CInt throws if the ID column text is empty or not numeric.
-						mintDocumentID = CInt(lstvwDocument.Items.Item(lstvwDocument.SelectedIndices(0)).SubItems(1).Text)
+						mintDocumentID = CInt(lstvwDocument.Items.Item(lstvwDocument.SelectedIndices(0)).SubItems(DocumentListViewColumnEnum.RecNum).Text)
 						Dim mclsArchive As New ClsArchiveAp(mdsDigiUser)
 						' Unarchiving runs only after ViewDocument has returned True, and before
 						' the entry form opens.
