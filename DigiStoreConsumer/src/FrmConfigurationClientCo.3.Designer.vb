@@ -1,4 +1,0 @@
-Partial Class FrmConfigurationClientCo
-    Inherits System.Windows.Forms.Form
-
-End Class
