@@ -45,25 +45,25 @@ Partial Friend Class FrmEntryCo
         Dim _strFileNameToRetrieve As String = _
             CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item( _
                                             mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif"
-        Dim _str3 As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve
+        Dim _strFilePath As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve
         'BACKUP FILE
         Dim _strFileNameToRetrieve2 As String = _
     CStr(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0).Item( _
                                     mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid))) & ".tif.BAK.tif"
 
-        Dim _str4 As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve2
-        System.IO.File.Move(_str3, _str4)
+        Dim _strBackupFilePath As String = mstrLocalWorkspaceDirectory & "\" & _strFileNameToRetrieve2
+        System.IO.File.Move(_strFilePath, _strBackupFilePath)
 
 
         ' Pages are zero based, so with 5 pages this copies pages 0 to 3.
         For _intI As Integer = 0 To CInt(mshortTotalPage - 2)
             With AxDigiDoc1
-                .ReadImage(_str4, CShort(_intI))
-                .WriteTif(_str3, mshortCompress, mshortResolution, False, CShort(_intI))
+                .ReadImage(_strBackupFilePath, CShort(_intI))
+                .WriteTif(_strFilePath, mshortCompress, mshortResolution, False, CShort(_intI))
             End With
         Next _intI
         ' Reached only after every page is written; if a write throws, the backup stays on disk.
-        System.IO.File.Delete(_str4)
+        System.IO.File.Delete(_strBackupFilePath)
     End Sub
 
     Private Sub mnuRefreshThumbnail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRefreshThumbnail.Click
