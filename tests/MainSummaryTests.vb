@@ -301,7 +301,7 @@ Public MustInherit Class MainSummaryTests
         ds.Tables(0).Rows(0)("Name") = "Final"
         docEntry.UpdateDigiDocumentMaster(ds)
 
-        frm.NotiftReturnFromScanScreen(strGuid, False, True, docEntry.GetDigiDocumentMasterViaDocGuid(strGuid).Tables(0).Rows(0))
+        frm.NotifyReturnFromScanScreen(strGuid, False, True, docEntry.GetDigiDocumentMasterViaDocGuid(strGuid).Tables(0).Rows(0))
 
         Assert.Equal(New String() {"Final"}, ListedNames())
         Assert.Equal(frm.lstvwDocument.Columns.Count, frm.lstvwDocument.Items(0).SubItems.Count)

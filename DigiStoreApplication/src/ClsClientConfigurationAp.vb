@@ -33,7 +33,7 @@ Public Class ClsClientConfigurationAp
                                                                       msqlTransaction)
 
         ' Return the client configuration data set.
-        Return objClientConfigurationPa.Fecth
+        Return objClientConfigurationPa.Fetch
 
     End Function
 

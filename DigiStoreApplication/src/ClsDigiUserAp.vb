@@ -34,7 +34,7 @@ Public Class ClsDigiUserAp
                         msqlConnection, msqlTransaction)
 
         ' Make the call to the fetch method.
-        objDigiUserPa.Fecth(vstrUserID, vdsDigiUser)
+        objDigiUserPa.Fetch(vstrUserID, vdsDigiUser)
 
     End Sub
 

@@ -33,7 +33,7 @@ Public Class ClsIndexDefaultReferenceAp
                                                                       msqlTransaction)
 
         ' Return the index default reference data set.
-        Return objIndexDefaultReferencePa.Fecth(vint32RecNum)
+        Return objIndexDefaultReferencePa.Fetch(vint32RecNum)
 
     End Function
 

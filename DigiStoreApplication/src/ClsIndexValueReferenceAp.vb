@@ -21,13 +21,13 @@ Public Class ClsIndexValueReferenceAp
     Public Function GetIndexValueReference(ByVal venumIndexListName As ClsIndexValueReferenceDs.IndexNameListEnum) As ClsIndexValueReferenceDs
         Dim clsIndexValueReferencePa As New ClsIndexValueReferencePa(msqlConnection, msqlTransaction)
 
-        Return clsIndexValueReferencePa.Fecth(venumIndexListName)
+        Return clsIndexValueReferencePa.Fetch(venumIndexListName)
     End Function
 
     Public Function GetIndexValueReference(ByVal vint32RecNum As Integer) As ClsIndexValueReferenceDs
         Dim clsIndexValueReferencePa As New ClsIndexValueReferencePa(msqlConnection, msqlTransaction)
 
-        Return clsIndexValueReferencePa.Fecth(vint32RecNum)
+        Return clsIndexValueReferencePa.Fetch(vint32RecNum)
     End Function
 
     Public Sub UpdateIndexValueReference(ByVal vdsIndexValueReference As ClsIndexValueReferenceDs)

@@ -365,14 +365,14 @@ Partial Friend Class FrmEntryCo
                     Case FormActionEnum.Add
                         ' Assign DocRecNum field value so that in summary screen will able to call update function.
                         ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)) = New DigiStore.Application.ClsDocumentEntryAp(mdsDigiUser).GetDocRecNumViaDocGuid(ldtrDigiDocumentEntryRow(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), True, False, ldtrDigiDocumentEntryRow)
+                        mcoDigiSummaryScreen.NotifyReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), True, False, ldtrDigiDocumentEntryRow)
                     Case FormActionEnum.Edit
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, True, ldtrDigiDocumentEntryRow)
+                        mcoDigiSummaryScreen.NotifyReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, True, ldtrDigiDocumentEntryRow)
                     Case FormActionEnum.View
-                        mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
+                        mcoDigiSummaryScreen.NotifyReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
                 End Select
             Else
-                mcoDigiSummaryScreen.NotiftReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
+                mcoDigiSummaryScreen.NotifyReturnFromScanScreen(mdsDigiDocMaster.Tables(mdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster)).Rows(0)(mdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)), False, False, ldtrDigiDocumentEntryRow)
             End If
         End If
     End Sub

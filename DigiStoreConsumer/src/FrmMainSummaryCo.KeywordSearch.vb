@@ -265,7 +265,7 @@ Partial Friend Class FrmMainSummaryCo
     ''' This is called when the scanning screen closes for one document. The guid is removed
     ''' from the accessed collection first, whether or not anything changed.
     ''' </summary>
-    Public Sub NotiftReturnFromScanScreen(ByVal vstrDigiDocGuid As String, ByVal vblnNewAdded As Boolean, ByVal vblnModified As Boolean, ByVal vdrDigiDoc As DataRow)
+    Public Sub NotifyReturnFromScanScreen(ByVal vstrDigiDocGuid As String, ByVal vblnNewAdded As Boolean, ByVal vblnModified As Boolean, ByVal vdrDigiDoc As DataRow)
         Const blnModifyStatus As Boolean = True
 
         RemoveDigiDocGuidInAccessedCol(vstrDigiDocGuid)

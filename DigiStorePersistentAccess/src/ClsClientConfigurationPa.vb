@@ -82,7 +82,7 @@ Public Class ClsClientConfigurationPa
    ''' Returns a new dataset whose main table holds the configuration row with the highest
    ''' CLIENTCONFIGURATIONID. If several rows share that id, all of them are returned.
    ''' </summary>
-   Public Function Fecth() As ClsClientConfigurationDs
+   Public Function Fetch() As ClsClientConfigurationDs
       Dim sqlAdapter As OleDbDataAdapter
       Dim dsClientConfiguration As ClsClientConfigurationDs
       Dim strTableName As String

@@ -121,7 +121,7 @@ Public Class ClsDigiUserPa
     ''' same as the record-number overload. Errors report their source as ClsDigiUserPa\Fetch,
     ''' so the two overloads cannot be told apart by message.
     ''' </summary>
-    Public Sub Fecth(ByVal vstrDigiUserID As String, _
+    Public Sub Fetch(ByVal vstrDigiUserID As String, _
             ByVal vdsDigiUser As ClsDigiUserDs)
 
         Dim dataAdapter As OleDbDataAdapter

@@ -75,7 +75,7 @@ Public Class ClsIndexDefaultReferencePa
     End Sub
 
     '******************************************************************'
-    'Function Name  : Fecth()
+    'Function Name  : Fetch()
     'Type           : Function 
     'Parameters     : vint32IndexDefaultRecNum
     'Return         : DataSets.ClsIndexDefaultReferenceDs
@@ -83,7 +83,7 @@ Public Class ClsIndexDefaultReferencePa
     'Pre-condition  :
     'Post-condition :
     '******************************************************************'
-    Public Function Fecth(ByVal vint32IndexDefaultRecNum As Integer) As DataSets.ClsIndexDefaultReferenceDs
+    Public Function Fetch(ByVal vint32IndexDefaultRecNum As Integer) As DataSets.ClsIndexDefaultReferenceDs
 
         Try
             Dim vdsIndex As New DataSets.ClsIndexDefaultReferenceDs

@@ -62,7 +62,7 @@ Public Class ClsIndexValueReferencePa
     ''' <param name="venumIndexNameList"></param>
     ''' <returns>ClsIndexValueReferenceDs</returns>
     ''' <remarks></remarks>
-    Public Function Fecth(ByVal venumIndexNameList As DataSets.ClsIndexValueReferenceDs.IndexNameListEnum) As DataSets.ClsIndexValueReferenceDs
+    Public Function Fetch(ByVal venumIndexNameList As DataSets.ClsIndexValueReferenceDs.IndexNameListEnum) As DataSets.ClsIndexValueReferenceDs
         Try
             Dim dsIndexValueReferece As New DataSets.ClsIndexValueReferenceDs
             Dim strTableName, strSql As String
@@ -85,7 +85,7 @@ Public Class ClsIndexValueReferencePa
     ''' <param name="vint32RecNum"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function Fecth(ByVal vint32RecNum As Integer) As DataSets.ClsIndexValueReferenceDs
+    Public Function Fetch(ByVal vint32RecNum As Integer) As DataSets.ClsIndexValueReferenceDs
         Try
             Dim dsIndexValueReferece As New DataSets.ClsIndexValueReferenceDs
             Dim strTableName, strSql As String
@@ -236,7 +236,7 @@ Public Class ClsIndexValueReferencePa
     End Function
 #End Region
 
-#Region "FecthDistinctIndexValue"
+#Region "FetchDistinctIndexValue"
     ''' <summary>
     ''' Fetch Distinct Index Value, this method will based on the result user want to view some specific indexvalue for some index name.
     ''' </summary>
