@@ -236,7 +236,7 @@ Partial Friend Class FrmMainSummaryCo
 				' other overload matched nothing. Clear has not run yet, so the list keeps its
 				' previous items and Finally closes the progress form.
 				If mintLoopCount = 0 Then
-					MessageBox.Show("No matched document is found. " & vbCrLf & "Please change your search criteria. ", "No Document Found", 0, MessageBoxIcon.Information)
+					MessageBox.Show("No matched document is found. " & vbCrLf & "Please change your search criteria. ", "No Document Found", MessageBoxButtons.OK, MessageBoxIcon.Information)
 					Exit Sub
 				End If
 			End If
@@ -436,13 +436,13 @@ Partial Friend Class FrmMainSummaryCo
 						' while the entry form stays open.
 						_oFrmEntry.Show(Me)
 					Else
-						MessageBox.Show("The document has been openned in other viewer. ", "Configuration", 0, MessageBoxIcon.Information)
+						MessageBox.Show("The document has been openned in other viewer. ", "Configuration", MessageBoxButtons.OK, MessageBoxIcon.Information)
 					End If
 				Else
-					MessageBox.Show("The client configuration not found. Please provide the configuration.", "Configuration", 0, MessageBoxIcon.Information)
+					MessageBox.Show("The client configuration not found. Please provide the configuration.", "Configuration", MessageBoxButtons.OK, MessageBoxIcon.Information)
 				End If
 			Else
-				MessageBox.Show("Please select a document to view.", "Configuration", 0, MessageBoxIcon.Information)
+				MessageBox.Show("Please select a document to view.", "Configuration", MessageBoxButtons.OK, MessageBoxIcon.Information)
 				lstvwDocument.Focus()
 			End If
 		Finally
