@@ -24,7 +24,7 @@ Module ModMain
         Dim objRegistryMgr As New ClsRegistryMgrAp(REG_MAIN_PATH)
         Dim dsUser As New ClsDigiUserDs(String.Empty, String.Empty, objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME2), _
                                         System.Windows.Forms.Application.ProductName, "(local)", objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME1))
-        If CInt(objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME6)) = 2 Then
+        If CInt(objRegistryMgr.Read(REG_CLIENT_DATABASE_KEYNAME6)) = ClsDigiUserDs.DataSourceTypeEnum.Access Then
             dsUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.Access
         Else
             dsUser.DataSource = ClsDigiUserDs.DataSourceTypeEnum.SqlServer
