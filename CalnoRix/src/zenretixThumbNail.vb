@@ -121,6 +121,18 @@ Partial Public Class zenretixThumbNail
         End If
     End Sub
 
+    ''' <summary>
+    ''' Decodes the reader's file; a file that is no image is closed before the error goes on.
+    ''' </summary>
+    Private Function decodeImage(ByVal imgStream As StreamReader) As Image
+        Try
+            Return Image.FromStream(imgStream.BaseStream)
+        Catch
+            imgStream.Close()
+            Throw
+        End Try
+    End Function
+
     Private Sub clearButtons()
         Dim oldControls(Me.btnPanel.Controls.Count - 1) As Control
         Me.btnPanel.Controls.CopyTo(oldControls, 0)
@@ -155,13 +167,7 @@ Partial Public Class zenretixThumbNail
         clearButtons()
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Nothing
-        Try
-            imgTemp = Image.FromStream(imgBase)
-        Catch
-            imgStream.Close()
-            Throw
-        End Try
+        Dim imgTemp As Image = decodeImage(imgStream)
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         totalPage = imgTemp.GetFrameCount(dimension)
         Dim i As Integer
@@ -204,13 +210,7 @@ Partial Public Class zenretixThumbNail
         clearButtons()
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Nothing
-        Try
-            imgTemp = Image.FromStream(imgBase)
-        Catch
-            imgStream.Close()
-            Throw
-        End Try
+        Dim imgTemp As Image = decodeImage(imgStream)
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         totalPage = imgTemp.GetFrameCount(dimension)
         Dim i As Integer
@@ -239,13 +239,7 @@ Partial Public Class zenretixThumbNail
         Dim btnName As String = "ThumbNail" & PageNum
         Dim imgStream As StreamReader = New StreamReader(fileName)
         Dim imgBase As System.IO.Stream = imgStream.BaseStream
-        Dim imgTemp As Image = Nothing
-        Try
-            imgTemp = Image.FromStream(imgBase)
-        Catch
-            imgStream.Close()
-            Throw
-        End Try
+        Dim imgTemp As Image = decodeImage(imgStream)
         Dim dimension As New FrameDimension(imgTemp.FrameDimensionsList(0))
         ' totalPage is reset from the file. A PageNum at or beyond it returns False and leaves the
         ' button untouched.
