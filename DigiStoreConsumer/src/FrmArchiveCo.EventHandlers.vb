@@ -200,7 +200,6 @@ Partial Friend Class FrmArchiveCo
 	Private Sub btnGetDocumentDateFrom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetDocumentDateFrom.Click
 		Dim objFrmDateTimeCo As New FrmDateTimeCo
 		Dim objDate As Object = objFrmDateTimeCo.ShowDialog
-		objFrmDateTimeCo.Dispose()
 		If objDate Is Nothing = False Then
 			' Day as two digits, abbreviated month name in the current culture, and a four-digit
 			' year.
@@ -211,7 +210,6 @@ Partial Friend Class FrmArchiveCo
 	Private Sub btnGetDocumentDateTo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGetDocumentDateTo.Click
 		Dim objFrmDateTimeCo As New FrmDateTimeCo
 		Dim objDate As Object = objFrmDateTimeCo.ShowDialog
-		objFrmDateTimeCo.Dispose()
 		If objDate Is Nothing = False Then
 			Me.cboDocumentDateTo.Text = Format(CType(objDate, Date), "dd-MMM-yyyy")
 		End If

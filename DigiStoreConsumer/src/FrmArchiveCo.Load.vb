@@ -63,7 +63,6 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
-        frm.Dispose()
         If Not dtResult Is Nothing Then
             cboCreatedDateFrom.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -73,7 +72,6 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
-        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboCreatedDateTo.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -83,7 +81,6 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
-        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboLastModifiedDateFrom.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If
@@ -93,7 +90,6 @@ Partial Friend Class FrmArchiveCo
         Dim frm As New FrmDateTimeCo()
         Dim dtResult As Object
         dtResult = frm.ShowDialog()
-        frm.Dispose()
         If Not dtResult Is Nothing Then
             Me.cboLastModifiedDateTo.Text = Format(CDate(dtResult), "dd-MMM-yyyy")
         End If

@@ -412,7 +412,6 @@ Partial Friend Class FrmBackupCo
         ' A result of Nothing leaves the box as it was. Any other result must convert with CDate,
         ' or this handler throws.
         lobjDateTime = lfrmDate.ShowDialog()
-        lfrmDate.Dispose()
         If Not lobjDateTime Is Nothing Then
             ' The short date format of the current culture is used, which matches what
             ' cboDate_Validating accepts and rewrites.
@@ -426,7 +425,6 @@ Partial Friend Class FrmBackupCo
 
         ' Nothing from the dialog keeps the current text. Other results go through CDate.
         lobjDateTime = lfrmDate.ShowDialog()
-        lfrmDate.Dispose()
         If Not lobjDateTime Is Nothing Then
             cboCreatedDateTo.Text = CDate(lobjDateTime).ToShortDateString
         End If
@@ -438,7 +436,6 @@ Partial Friend Class FrmBackupCo
 
         ' Nothing from the dialog keeps the current text. Other results go through CDate.
         lobjDateTime = lfrmDate.ShowDialog()
-        lfrmDate.Dispose()
         If Not lobjDateTime Is Nothing Then
             cboLastModifiedDateFrom.Text = CDate(lobjDateTime).ToShortDateString
         End If
@@ -450,7 +447,6 @@ Partial Friend Class FrmBackupCo
 
         ' Nothing from the dialog keeps the current text. Other results go through CDate.
         lobjDateTime = lfrmDate.ShowDialog()
-        lfrmDate.Dispose()
         If Not lobjDateTime Is Nothing Then
             cboLastModifiedDateTo.Text = CDate(lobjDateTime).ToShortDateString
         End If

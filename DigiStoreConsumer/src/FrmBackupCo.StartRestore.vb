@@ -354,7 +354,6 @@ Partial Friend Class FrmBackupCo
 
         maFrmDateTimeCo = New FrmDateTimeCo
         mdteDateTime = maFrmDateTimeCo.ShowDialog()
-        maFrmDateTimeCo.Dispose()
         ' A Nothing result leaves the text unchanged. Otherwise the date is shown as two-digit
         ' day, short month name and four-digit year.
         If Not mdteDateTime Is Nothing Then
@@ -368,7 +367,6 @@ Partial Friend Class FrmBackupCo
 
         maFrmDateTimeCo = New FrmDateTimeCo
         mdteDateTime = maFrmDateTimeCo.ShowDialog()
-        maFrmDateTimeCo.Dispose()
         If Not mdteDateTime Is Nothing Then
             cboDocumentDateTo.Text = Format(CDate(mdteDateTime), "dd-MMM-yyyy")
         End If

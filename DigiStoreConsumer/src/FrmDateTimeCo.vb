@@ -16,10 +16,11 @@ Friend Class FrmDateTimeCo
 
     ''' <summary>
     ''' Returns the picked Date after OK, or Nothing if the dialog was closed any other way, so
-    ''' callers must check before converting.
+    ''' callers must check before converting. Each instance asks once: it is disposed on return.
     ''' </summary>
     Public Overloads Function ShowDialog() As Object
         MyBase.ShowDialog()
+        Me.Dispose()
         If mblnOKIsClicked = True Then
             Return mdtSelectedDateTime
         Else

@@ -471,7 +471,6 @@ Handles txtOwnerName.MouseEnter, txtStatus.MouseEnter, _
         Dim dtTime As Object
 
         dtTime = objFrmDateTime.ShowDialog()
-        objFrmDateTime.Dispose()
 
         If dtTime Is Nothing = True Then
             Exit Sub

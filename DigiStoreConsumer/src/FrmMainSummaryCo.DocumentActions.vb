@@ -235,7 +235,6 @@ Partial Friend Class FrmMainSummaryCo
         ' Only a non-Nothing answer is written into the box. Any other answer leaves the current
         ' text untouched.
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             ' The same day, abbreviated month and four-digit year form is written by every date
             ' button and by cboDate_Validating, so all date boxes hold one format.
@@ -248,7 +247,6 @@ Partial Friend Class FrmMainSummaryCo
         Dim vobjAnswer As Object
 
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             cboCreatedDateTo.Text = Format(CDate(vobjAnswer), "dd-MMM-yyyy")
         End If
@@ -259,7 +257,6 @@ Partial Friend Class FrmMainSummaryCo
         Dim vobjAnswer As Object
 
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             cboLastModifiedDateFrom.Text = Format(CDate(vobjAnswer), "dd-MMM-yyyy")
         End If
@@ -270,7 +267,6 @@ Partial Friend Class FrmMainSummaryCo
         Dim vobjAnswer As Object
 
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             cboLastModifiedDateTo.Text = Format(CDate(vobjAnswer), "dd-MMM-yyyy")
         End If
@@ -553,7 +549,6 @@ Partial Friend Class FrmMainSummaryCo
         Dim vobjAnswer As Object
 
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             cboDocumentDateFrom.Text = Format(CDate(vobjAnswer), "dd-MMM-yyyy")
         End If
@@ -564,7 +559,6 @@ Partial Friend Class FrmMainSummaryCo
         Dim vobjAnswer As Object
 
         vobjAnswer = lfrmDateTime.ShowDialog()
-        lfrmDateTime.Dispose()
         If Not vobjAnswer Is Nothing Then
             cboDocumentDateTo.Text = Format(CDate(vobjAnswer), "dd-MMM-yyyy")
         End If
