@@ -114,7 +114,8 @@ Public Class ArchiveFormTests
         Assert.Equal(New String() {"4"}, RecNums("lstvwDocumentArchive"))
     End Sub
 
-    ' Fields are joined with OR; a text field matches by LIKE also when a date range follows it.
+    ' Fields are joined with OR; a text field matches by LIKE also when a date range follows it. The
+    ' dates are read the same under a day-first culture.
     <Theory>
     <InlineData("sql")>
     <InlineData("access")>
@@ -123,7 +124,7 @@ Public Class ArchiveFormTests
         Find(Of ComboBox)("cboOwnerName").Text = "lice"
         Find(Of ComboBox)("cboCreatedDateFrom").Text = "05-Mar-2021"
         Find(Of ComboBox)("cboCreatedDateTo").Text = "05-Mar-2021"
-        Click("btnSearchByField")
+        FormDriver.UnderDayFirstCulture(Sub() Click("btnSearchByField"))
 
         Assert.Empty(mcolAnswered)
         Assert.Equal(New String() {"1", "2"}, RecNums("lstvwDocument"))

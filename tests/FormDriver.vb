@@ -48,6 +48,17 @@ Public Class FormDriver
         Return vform.GetType().Name = "MessageBoxForm"
     End Function
 
+    ''' <summary>Runs the step under a day-first culture, as on a machine set to British dates.</summary>
+    Public Shared Sub UnderDayFirstCulture(ByVal vstep As Action)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            vstep()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         mtimer.Stop()
         mtimer.Dispose()

@@ -139,7 +139,8 @@ Public Class FrmBackupCoTests
     End Sub
 
     ' The backup search: the fields are joined with OR, and a text field beside a date range still matches
-    ' part of the text; the keyword search looks through the index fields.
+    ' part of the text; a date alone is read the same under a day-first culture; the keyword search
+    ' looks through the index fields.
     <Theory>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.SqlServer)>
     <InlineData(ClsDigiUserDs.DataSourceTypeEnum.Access)>
@@ -151,6 +152,11 @@ Public Class FrmBackupCoTests
         Control(Of ComboBox)("cboDocumentDateFrom").Text = New Date(2020, 1, 11).ToShortDateString()
         Handler("btnSearchByField_Click")
         Assert.Equal({"Document 1"}, lstvwDocument.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(8).Text).ToArray())
+
+        Control(Of ComboBox)("cboOwnerName").Text = ""
+        Control(Of ComboBox)("cboDocumentDateFrom").Text = "10-Jan-2026"
+        FormDriver.UnderDayFirstCulture(Sub() Handler("btnSearchByField_Click"))
+        Assert.Equal({"Document 0"}, lstvwDocument.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(8).Text).ToArray())
 
         Control(Of ComboBox)("cboKeyword").Text = "ey 0"
         Handler("btnSerachByKeyword_Click")

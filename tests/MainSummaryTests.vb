@@ -158,7 +158,8 @@ Public MustInherit Class MainSummaryTests
         Type(frm.cboOwnerName, "Smith")
         Type(frm.cboDocumentDateFrom, "01-Mar-2024")
         Type(frm.cboDocumentDateTo, "31-Mar-2024")
-        Click(frm.btnSearchByField)
+        ' The dates are read the same under a day-first culture.
+        FormDriver.UnderDayFirstCulture(Sub() Click(frm.btnSearchByField))
 
         Assert.Equal(Sorted("A", "B"), Sorted(ListedNames()))
         ' The row follows the header: RecNum at 1, the owner at 3 and the GUID at 7.

@@ -85,26 +85,26 @@ Partial Friend Class FrmArchiveCo
                 If cboDocumentDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59# "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboDocumentDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CStr(CDate(cboDocumentDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CStr(CDate(cboDocumentDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If
@@ -209,26 +209,26 @@ Partial Friend Class FrmArchiveCo
                 If cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59# "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboCreatedDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CStr(CDate(cboCreatedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CStr(CDate(cboCreatedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If
@@ -243,26 +243,26 @@ Partial Friend Class FrmArchiveCo
                 If cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59# "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 23:59:59' "
+                            strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     If cboLastModifiedDateFrom.Text = String.Empty Then
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     Else
                         Select Case mdsDigiUser.DataSource
                             Case ClsDigiUserDs.DataSourceTypeEnum.Access
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59# "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                             Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
-                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CStr(CDate(cboLastModifiedDateFrom.Text)) & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CStr(CDate(cboLastModifiedDateTo.Text)) & " 23:59:59' "
+                                strFirstCriteria &= dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & dsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                         End Select
                         strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                     End If

@@ -143,30 +143,29 @@ Partial Friend Class FrmBackupCo
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
                             ' Access date literals need # delimiters. CDate parses the text with
                             ' the current culture and throws on unparsable text, which jumps
-                            ' straight to Catch. A date with no time part converts to text without
-                            ' a time, so the appended time completes the literal.
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateFrom.Text) & " 23:59:59# "
+                            ' straight to Catch. The date is written year first, which Access reads
+                            ' the same under any culture, and the appended time completes the literal.
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
                             ' SQL Server takes the date as a quoted string and parses it on the
-                            ' server, so the client culture's date format has to be one the server
-                            ' accepts.
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateFrom.Text) & " 23:59:59' "
+                            ' server. The yyyyMMdd form reads the same under any server language.
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboDocumentDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & CDate(cboDocumentDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(cboDocumentDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & Format(CDate(cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & CDate(cboDocumentDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(cboDocumentDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & Format(CDate(cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If
@@ -357,25 +356,25 @@ Partial Friend Class FrmBackupCo
                 If cboCreatedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateFrom.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateFrom.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboCreatedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & CDate(cboCreatedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(cboCreatedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & Format(CDate(cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & CDate(cboCreatedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(cboCreatedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & Format(CDate(cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If
@@ -396,25 +395,25 @@ Partial Friend Class FrmBackupCo
                 If cboLastModifiedDateTo.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateFrom.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 ElseIf cboLastModifiedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateTo.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.Access
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59# "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case DataSets.ClsDigiUserDs.DataSourceTypeEnum.SQLServer
-                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & CDate(cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(cboLastModifiedDateTo.Text) & " 23:59:59' "
+                            strFirstCriteria = strFirstCriteria & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & Format(CDate(cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & sstrField.GetColumnName(DataSets.ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     strSecondCriteria &= Mid(strFirstCriteria, intDateStart + 1)
                 End If

@@ -135,36 +135,36 @@ Partial Friend Class FrmMainSummaryCo
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
-                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(Me.cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
-                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateFrom.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(Me.cboDocumentDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboDocumentDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
-                                CDate(Me.cboDocumentDateTo.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboDocumentDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(Me.cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
-                                CDate(Me.cboDocumentDateTo.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboDocumentDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(Me.cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= #" & _
-                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboDocumentDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= #" & Format(CDate(Me.cboDocumentDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " >= '" & _
-                                CDate(Me.cboDocumentDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & CDate(Me.cboDocumentDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboDocumentDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate) & " <= '" & Format(CDate(Me.cboDocumentDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
@@ -365,36 +365,36 @@ Partial Friend Class FrmMainSummaryCo
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
-                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(Me.cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
-                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateFrom.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(Me.cboCreatedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboCreatedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
-                                CDate(Me.cboCreatedDateTo.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboCreatedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(Me.cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
-                                CDate(Me.cboCreatedDateTo.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboCreatedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(Me.cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= #" & _
-                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboCreatedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= #" & Format(CDate(Me.cboCreatedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " >= '" & _
-                                CDate(Me.cboCreatedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & CDate(Me.cboCreatedDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboCreatedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn) & " <= '" & Format(CDate(Me.cboCreatedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
@@ -415,36 +415,36 @@ Partial Friend Class FrmMainSummaryCo
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
-                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
-                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateFrom.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 ElseIf Me.cboLastModifiedDateFrom.Text = String.Empty Then
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
-                                CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
-                                CDate(Me.cboLastModifiedDateTo.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 Else
                     Select Case mdsDigiUser.DataSource
                         Case ClsDigiUserDs.DataSourceTypeEnum.Access
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= #" & _
-                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00# AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59# "
+                                Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyy-MM-dd") & " 00:00:00# AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= #" & Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyy-MM-dd") & " 23:59:59# "
                         Case ClsDigiUserDs.DataSourceTypeEnum.SqlServer
                             mstrFirstSearchCriteria = mstrFirstSearchCriteria & mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " >= '" & _
-                                CDate(Me.cboLastModifiedDateFrom.Text) & " 00:00:00' AND " & _
-                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & CDate(Me.cboLastModifiedDateTo.Text) & " 23:59:59' "
+                                Format(CDate(Me.cboLastModifiedDateFrom.Text), "yyyyMMdd") & " 00:00:00' AND " & _
+                                mdsDocument.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn) & " <= '" & Format(CDate(Me.cboLastModifiedDateTo.Text), "yyyyMMdd") & " 23:59:59' "
                     End Select
                     mstrSecondSearchCriteria = mstrSecondSearchCriteria & Mid(mstrFirstSearchCriteria, mintDateClauseStart)
                 End If
