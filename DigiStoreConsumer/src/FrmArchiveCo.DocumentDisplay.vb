@@ -32,185 +32,187 @@ Partial Friend Class FrmArchiveCo
 
 		Dim frmMessage As New FrmMessageCo()
 		frmMessage.Show("Loading document, please wait...", ContentAlignment.MiddleCenter, True, False, 100)
+		' The Finally block closes the progress form and ends the list update whether the loop
+		' ends normally, is cancelled or throws.
+		Try
+			' Both lists read this same table and split it by the Archive column. The dataset must
+			' already hold the document table under the name GetTableName returns.
+			Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
 
-		' Both lists read this same table and split it by the Archive column. The dataset must
-		' already hold the document table under the name GetTableName returns.
-		Dim objTable As DataTable = vdsDigiDocMaster.Tables(vdsDigiDocMaster.GetTableName(ClsDocumentDs.TableNameEnum.DocumentMaster))
+			' Cleared before loading so that a reload replaces the rows rather than appending
+			' duplicates.
+			lstvwDocument.Items.Clear()
 
-		' Cleared before loading so that a reload replaces the rows rather than appending
-		' duplicates.
-		lstvwDocument.Items.Clear()
+			Dim intTotalRows As Integer = objTable.Rows.Count
+			lstvwDocument.BeginUpdate()
 
-		Dim intTotalRows As Integer = objTable.Rows.Count
-		lstvwDocument.BeginUpdate()
+			Dim intCntrRecPc As Integer
 
-		Dim intCntrRecPc As Integer
+			For intCntr = 0 To intTotalRows - 1
 
-		For intCntr = 0 To intTotalRows - 1
+				' The progress text is 1-based, e.g. "1 of 40" on the first row. It counts every row
+				' in the table, including those skipped because they belong to the other list.
+				frmMessage.AppendMessage = (intCntr + 1).ToString + " of " + intTotalRows.ToString
 
-			' The progress text is 1-based, e.g. "1 of 40" on the first row. It counts every row
-			' in the table, including those skipped because they belong to the other list.
-			frmMessage.AppendMessage = (intCntr + 1).ToString + " of " + intTotalRows.ToString
-
-			intCntrRecPc += 1
-			' Every 16th row (the counter passes 15), redrawing is released and
-			' Application.DoEvents pumps pending messages. This lets the progress text repaint and
-			' a Cancel click register. With 40 rows, the list yields after rows 16 and 32. Raising
-			' the threshold makes cancelling slower to react; lowering it makes loading slower.
-			If intCntrRecPc > 15 Then
-				lstvwDocument.EndUpdate()
-				System.Windows.Forms.Application.DoEvents()
-				lstvwDocument.BeginUpdate()
-				' Cancel is only checked at these yield points, so up to 16 more rows can be added
-				' after the click. Rows already added stay in the list; it is not cleared on
-				' cancel.
-				If frmMessage.Cancel = blnTRUE Then
+				intCntrRecPc += 1
+				' Every 16th row (the counter passes 15), redrawing is released and
+				' Application.DoEvents pumps pending messages. This lets the progress text repaint and
+				' a Cancel click register. With 40 rows, the list yields after rows 16 and 32. Raising
+				' the threshold makes cancelling slower to react; lowering it makes loading slower.
+				If intCntrRecPc > 15 Then
 					lstvwDocument.EndUpdate()
-					Exit For
-				Else
-					intCntrRecPc = 0
+					System.Windows.Forms.Application.DoEvents()
+					lstvwDocument.BeginUpdate()
+					' Cancel is only checked at these yield points, so up to 16 more rows can be added
+					' after the click. Rows already added stay in the list; it is not cleared on
+					' cancel.
+					If frmMessage.Cancel = blnTRUE Then
+						lstvwDocument.EndUpdate()
+						Exit For
+					Else
+						intCntrRecPc = 0
+					End If
 				End If
-			End If
 
-			' Always overwritten by the Select below, since every other Archive value throws.
-			blnStatus = True
+				' Always overwritten by the Select below, since every other Archive value throws.
+				blnStatus = True
 
-			' The Archive column must convert to Integer and be exactly 0 (current) or 1
-			' (archived). Any other value throws, which stops the load partway with the rows so
-			' far already in the list.
-			Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
-				Case Is = 0
-					blnStatus = True
-				Case Is = 1
-					blnStatus = False
-				Case Else
-					Throw New Exception("Invalid index. Source: DisplayDigiDocumentData")
-			End Select
+				' The Archive column must convert to Integer and be exactly 0 (current) or 1
+				' (archived). Any other value throws, which stops the load partway with the rows so
+				' far already in the list.
+				Select Case CInt(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ArchiveFlag)))
+					Case Is = 0
+						blnStatus = True
+					Case Is = 1
+						blnStatus = False
+					Case Else
+						Throw New Exception("Invalid index. Source: DisplayDigiDocumentData")
+				End Select
 
-			If blnStatus = True Then
+				If blnStatus = True Then
 
-				' A new ListViewItem starts with its own text as subitem 0, left empty here. The
-				' fields therefore go in at positions 1 to 26, in order. These positions must
-				' match the column order of the list view, so adding, removing or reordering a
-				' field here means changing the columns too.
-				objListView = New ListViewItem()
-				objListViewSub = New ListViewItem.ListViewSubItem()
+					' A new ListViewItem starts with its own text as subitem 0, left empty here. The
+					' fields therefore go in at positions 1 to 26, in order. These positions must
+					' match the column order of the list view, so adding, removing or reordering a
+					' field here means changing the columns too.
+					objListView = New ListViewItem()
+					objListViewSub = New ListViewItem.ListViewSubItem()
 
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
-				objListView.SubItems.Insert(1, objListViewSub)
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum)))
+					objListView.SubItems.Insert(1, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
-				objListView.SubItems.Insert(2, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerRecNum)))
+					objListView.SubItems.Insert(2, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
-				objListView.SubItems.Insert(3, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.OwnerName)))
+					objListView.SubItems.Insert(3, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
-				objListView.SubItems.Insert(4, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel1)))
+					objListView.SubItems.Insert(4, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
-				objListView.SubItems.Insert(5, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel2)))
+					objListView.SubItems.Insert(5, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
-				objListView.SubItems.Insert(6, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel3)))
+					objListView.SubItems.Insert(6, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
-				objListView.SubItems.Insert(7, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocGuid)))
+					objListView.SubItems.Insert(7, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
-				objListView.SubItems.Insert(8, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Name)))
+					objListView.SubItems.Insert(8, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
-				objListView.SubItems.Insert(9, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMajor)))
+					objListView.SubItems.Insert(9, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
-				objListView.SubItems.Insert(10, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.VersionMinor)))
+					objListView.SubItems.Insert(10, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
-				objListView.SubItems.Insert(11, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.DocumentDate)))
+					objListView.SubItems.Insert(11, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
-				objListView.SubItems.Insert(12, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.Remark)))
+					objListView.SubItems.Insert(12, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
-				objListView.SubItems.Insert(13, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel4)))
+					objListView.SubItems.Insert(13, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
-				objListView.SubItems.Insert(14, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel5)))
+					objListView.SubItems.Insert(14, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
-				objListView.SubItems.Insert(15, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel6)))
+					objListView.SubItems.Insert(15, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
-				objListView.SubItems.Insert(16, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel7)))
+					objListView.SubItems.Insert(16, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
-				objListView.SubItems.Insert(17, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel8)))
+					objListView.SubItems.Insert(17, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
-				objListView.SubItems.Insert(18, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel9)))
+					objListView.SubItems.Insert(18, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
-				objListView.SubItems.Insert(19, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel10)))
+					objListView.SubItems.Insert(19, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
-				objListView.SubItems.Insert(20, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel11)))
+					objListView.SubItems.Insert(20, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
-				objListView.SubItems.Insert(21, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel12)))
+					objListView.SubItems.Insert(21, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
-				objListView.SubItems.Insert(22, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.IndexLevel13)))
+					objListView.SubItems.Insert(22, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
-				objListView.SubItems.Insert(23, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedBy)))
+					objListView.SubItems.Insert(23, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
-				objListView.SubItems.Insert(24, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.CreatedOn)))
+					objListView.SubItems.Insert(24, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
-				objListView.SubItems.Insert(25, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedBy)))
+					objListView.SubItems.Insert(25, objListViewSub)
 
-				objListViewSub = New ListViewItem.ListViewSubItem()
-				objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
-				objListView.SubItems.Insert(26, objListViewSub)
+					objListViewSub = New ListViewItem.ListViewSubItem()
+					objListViewSub.Text = GetDBStringValue(objTable.Rows(intCntr)(vdsDigiDocMaster.GetColumnName(ClsDocumentDs.ColumnNameEnum.ModifiedOn)))
+					objListView.SubItems.Insert(26, objListViewSub)
 
-				' The item is added only after all 26 fields are filled, so a conversion failure
-				' on one row never leaves a partial item in the list.
-				lstvwDocument.Items.Add(objListView)
+					' The item is added only after all 26 fields are filled, so a conversion failure
+					' on one row never leaves a partial item in the list.
+					lstvwDocument.Items.Add(objListView)
 
-			End If
+				End If
 
-		Next
+			Next
 
-		' Reached after a normal finish or after a cancel leaves the loop.
-		frmMessage.Close()
-
-		lstvwDocument.EndUpdate()
+		Finally
+			frmMessage.Close()
+			lstvwDocument.EndUpdate()
+		End Try
 
 	End Sub
 
