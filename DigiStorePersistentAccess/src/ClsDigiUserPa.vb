@@ -102,6 +102,7 @@ Public Class ClsDigiUserPa
                      & vint32DigiUserRecNum
 
             dataAdapter = New OleDbDataAdapter(strSql, msqlConnection)
+            dataAdapter.SelectCommand.Transaction = msqlTransaction
 
             ' FillSchema runs before Fill so the table gets its columns and key from the
             ' database. If no row matches, the table is left empty but still has that shape.
@@ -143,6 +144,7 @@ Public Class ClsDigiUserPa
                      & " = ?"
 
             dataAdapter = New OleDbDataAdapter(strSql, msqlConnection)
+            dataAdapter.SelectCommand.Transaction = msqlTransaction
             ' Concatenating with "" turns a Nothing ID into an empty string, so a null is
             ' never sent. The size of 50 matches the DigiUserID parameter used for insert and
             ' update.

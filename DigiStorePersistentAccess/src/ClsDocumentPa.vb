@@ -104,6 +104,7 @@ Public Class ClsDocumentPa
                 "SELECT * " & _
                     "FROM " & strTableName & " "
             Dim sqlDataAdapter As New OleDbDataAdapter(strCommand, msqlConnection)
+            sqlDataAdapter.SelectCommand.Transaction = msqlTransaction
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
             sqlDataAdapter.Fill(dsClsDocuments, strTableName)
 
@@ -140,6 +141,7 @@ Public Class ClsDocumentPa
                     "WHERE " & dsClsDocuments.GetColumnName(ClsDocumentDs.ColumnNameEnum.RecNum) & _
                         " = " & CType(vint32DigiDocMasterRecNum, String)
             sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
+            sqlDataAdapter.SelectCommand.Transaction = msqlTransaction
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
             sqlDataAdapter.Fill(dsClsDocuments, strTableName)
 
@@ -175,6 +177,7 @@ Public Class ClsDocumentPa
                         Replace(vstrSearchCriteria, "[", "")
 
             sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
+            sqlDataAdapter.SelectCommand.Transaction = msqlTransaction
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
             sqlDataAdapter.Fill(dsClsDocuments, strTableName)
 
@@ -211,6 +214,7 @@ Public Class ClsDocumentPa
                         " = ? "
 
             sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
+            sqlDataAdapter.SelectCommand.Transaction = msqlTransaction
             sqlDataAdapter.SelectCommand.Parameters.Add("@" & ClsDocumentDs.ColumnNameEnum.DocGuid.ToString(), _
                 OleDbType.VarChar, 150).Value = vstrDigiDocGuid & ""
             sqlDataAdapter.FillSchema(dsClsDocuments, SchemaType.Source, strTableName)
@@ -506,6 +510,7 @@ Public Class ClsDocumentPa
         strCommand = "SELECT DISTINCT(" & strColumnName & ") " & _
             "FROM " & strTableName & " "
         sqlDataAdapter = New OleDbDataAdapter(strCommand, msqlConnection)
+        sqlDataAdapter.SelectCommand.Transaction = msqlTransaction
         'Create a DataTable to contain the distinct items
         dtDistinct = New DataTable(strColumnName)
         sqlDataAdapter.Fill(dtDistinct)

@@ -100,6 +100,7 @@ Public Class ClsIndexDefaultReferencePa
             Dim vdaDataAdapter As OleDbDataAdapter
             ' Retrieve the schema for the current query.
             vdaDataAdapter = New OleDbDataAdapter(vstrSqlSelectCommand, msqlConnection)
+            vdaDataAdapter.SelectCommand.Transaction = msqlTransaction
             ' FillSchema runs first so the table gets the source schema, including its key,
             ' before rows arrive. Fill then merges rows by that key. A closed connection is
             ' opened for the call and closed again afterwards.

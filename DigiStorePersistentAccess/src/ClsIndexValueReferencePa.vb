@@ -69,6 +69,7 @@ Public Class ClsIndexValueReferencePa
             strTableName = dsIndexValueReferece.GetTableName(DataSets.ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference)
             strSql = "SELECT * FROM " + strTableName + " WHERE " + dsIndexValueReferece.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(venumIndexNameList)
             Dim dataAdapter As New OleDbDataAdapter(strSql, msqlConnection)
+            dataAdapter.SelectCommand.Transaction = msqlTransaction
             dataAdapter.FillSchema(dsIndexValueReferece, SchemaType.Mapped, strTableName)
             dataAdapter.Fill(dsIndexValueReferece, strTableName)
             Return dsIndexValueReferece
@@ -92,6 +93,7 @@ Public Class ClsIndexValueReferencePa
             strTableName = dsIndexValueReferece.GetTableName(DataSets.ClsIndexValueReferenceDs.TableNameEnum.IndexValueReference)
             strSql = "SELECT * FROM " + strTableName + " WHERE " + dsIndexValueReferece.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.RecNum) + " = " + CStr(vint32RecNum)
             Dim dataAdapter As New OleDbDataAdapter(strSql, msqlConnection)
+            dataAdapter.SelectCommand.Transaction = msqlTransaction
             dataAdapter.FillSchema(dsIndexValueReferece, SchemaType.Mapped, strTableName)
             dataAdapter.Fill(dsIndexValueReferece, strTableName)
 
@@ -258,6 +260,7 @@ Public Class ClsIndexValueReferencePa
                         + "FROM " + strTableName + " WHERE " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.IndexLevel) + " = " + CStr(numVenumString)
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
+        dataAdapter.SelectCommand.Transaction = msqlTransaction
         dataTable = New DataTable(venumIndexName.ToString)
         dataAdapter.Fill(dataTable)
         Dim arrValue As New ArrayList
@@ -294,6 +297,7 @@ Public Class ClsIndexValueReferencePa
                         + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + " = ? "
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
+        dataAdapter.SelectCommand.Transaction = msqlTransaction
         dataAdapter.SelectCommand.Parameters.AddWithValue("@IndexValue", If(vstrIndexValue, String.Empty))
         dataTable = New DataTable(venumIndexName.ToString)
         dataAdapter.Fill(dataTable)
@@ -329,6 +333,7 @@ Public Class ClsIndexValueReferencePa
                         + " AND " + dsIndexValueReference.GetColumnName(DataSets.ClsIndexValueReferenceDs.ColumnNameEnum.Name) + " = ? "
 
         Dim dataAdapter As New OleDbDataAdapter(strCriteria, msqlConnection)
+        dataAdapter.SelectCommand.Transaction = msqlTransaction
         dataAdapter.SelectCommand.Parameters.AddWithValue("@IndexValue", If(vstrIndexValue, String.Empty))
 
         '-------------------- fill dataset ------------------------------
