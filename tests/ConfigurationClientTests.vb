@@ -126,8 +126,8 @@ Partial Public Class ConfigurationClientTests
     End Sub
 
     ' A new root folder gets the .fit images (".FIT" too) and the .mdb, and AccessDBPath
-    ' points at it; the first save of a configuration as well as a later one; the old folder goes
-    ' if asked.
+    ' points at it; the first save of a configuration as well as a later one; if asked, the copied
+    ' files leave the old folder, and the folder goes too unless it holds a file of another type.
     <Theory>
     <InlineData(1, True, False)>
     <InlineData(1, False, True)>
@@ -139,6 +139,7 @@ Partial Public Class ConfigurationClientTests
         File.WriteAllText(Path.Combine(mstrRoot, "a1.fit"), "page one")
         File.WriteAllText(Path.Combine(mstrRoot, "b2.fit"), "page two")
         File.WriteAllText(Path.Combine(mstrRoot, "C3.FIT"), "page three")
+        If source = 2 Then File.WriteAllText(Path.Combine(mstrRoot, "notes.txt"), "notes")
         Dim newRoot As String = mstrNewRoot
         Directory.CreateDirectory(newRoot)
 
@@ -154,7 +155,12 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal("page one", File.ReadAllText(Path.Combine(newRoot, "a1.fit")))
         Assert.Equal("page two", File.ReadAllText(Path.Combine(newRoot, "b2.fit")))
         Assert.Equal("page three", File.ReadAllText(Path.Combine(newRoot, "C3.FIT")))
-        Assert.Equal(Not deleteOld, Directory.Exists(mstrRoot))
+        If source = 2 Then
+            Assert.Equal(Not deleteOld, File.Exists(Path.Combine(mstrRoot, "a1.fit")))
+            Assert.Equal("notes", File.ReadAllText(Path.Combine(mstrRoot, "notes.txt")))
+        Else
+            Assert.Equal(Not deleteOld, Directory.Exists(mstrRoot))
+        End If
         If source = 2 Then
             Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))
         End If

@@ -394,10 +394,14 @@ Partial Friend Class FrmConfigurationClientCo
         objRegistry = New ClsRegistryMgrAp("SOFTWARE\\Calderia\\DigitalStorageSystem\\Client")
         objRegistry.Write("AccessDBPath", vstrNewRootDirectory)
 
-        ' The whole old directory is deleted recursively. That includes subfolders and files of
-        ' other extensions, which were never copied.
-        If vblnDeleteOldFile = True Then
-            Directory.Delete(vstrOldRootDirectory, True)
+        ' Only the .fit and .mdb files that were copied are deleted, and the old directory only
+        ' once nothing else is left in it, so subfolders and files of other extensions stay.
+        If vblnDeleteOldFile = True AndAlso vblnCopyFileOver = True Then
+            For Each strFileName In arrFiles
+                If String.Equals(Path.GetExtension(strFileName), ".fit", StringComparison.OrdinalIgnoreCase) _
+                OrElse String.Equals(Path.GetExtension(strFileName), ".mdb", StringComparison.OrdinalIgnoreCase) Then File.Delete(strFileName)
+            Next
+            If Directory.GetFileSystemEntries(vstrOldRootDirectory).Length = 0 Then Directory.Delete(vstrOldRootDirectory)
         End If
 
 
