@@ -156,13 +156,11 @@ Partial Public Class ConfigurationClientTests
         Assert.Equal("page two", File.ReadAllText(Path.Combine(newRoot, "b2.fit")))
         Assert.Equal("page three", File.ReadAllText(Path.Combine(newRoot, "C3.FIT")))
         If source = 2 Then
+            Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))
             Assert.Equal(Not deleteOld, File.Exists(Path.Combine(mstrRoot, "a1.fit")))
             Assert.Equal("notes", File.ReadAllText(Path.Combine(mstrRoot, "notes.txt")))
         Else
             Assert.Equal(Not deleteOld, Directory.Exists(mstrRoot))
-        End If
-        If source = 2 Then
-            Assert.True(File.Exists(Path.Combine(newRoot, DATABASE_NAME & ".mdb")))
         End If
         ' The user's connection now reaches the configuration in its new place.
         Dim row As DataRow = New ClsClientConfigurationAp(mdsUser).GetClientConfiguration().Tables(0).Rows(0)
